@@ -1,0 +1,54 @@
+Partial Class ReoInput
+    Inherits System.Windows.Forms.Form
+
+    Public WithEvents _txtNegReoStrength_3 As System.Windows.Forms.TextBox
+    Public WithEvents _txtNegReoStrength_2 As System.Windows.Forms.TextBox
+    Public WithEvents _txtNegReoArea_10 As System.Windows.Forms.TextBox
+    Public WithEvents _txtNegReoArea_9 As System.Windows.Forms.TextBox
+    Public WithEvents _txtNegReoArea_8 As System.Windows.Forms.TextBox
+    Public WithEvents _txtNegReoArea_7 As System.Windows.Forms.TextBox
+    Public WithEvents _txtNegReoArea_6 As System.Windows.Forms.TextBox
+    Public WithEvents _txtNegReoArea_5 As System.Windows.Forms.TextBox
+    Public WithEvents _txtNegReoArea_4 As System.Windows.Forms.TextBox
+    Public WithEvents _txtNegReoArea_3 As System.Windows.Forms.TextBox
+    Public WithEvents _txtNegReoArea_2 As System.Windows.Forms.TextBox
+    Public WithEvents lblPosReoDuctility As System.Windows.Forms.Label
+    Public WithEvents lblNegReoEffRHS As System.Windows.Forms.Label
+    Public WithEvents lblCentreNegReo As System.Windows.Forms.Label
+    Public WithEvents lblDuctilityClass As System.Windows.Forms.Label
+    Public WithEvents _lblSpanNo_30 As System.Windows.Forms.Label
+    Public WithEvents _lblSpanNo_29 As System.Windows.Forms.Label
+    Public WithEvents _lblSpanNo_28 As System.Windows.Forms.Label
+    Public WithEvents _lblSpanNo_27 As System.Windows.Forms.Label
+    Public WithEvents _lblSpanNo_26 As System.Windows.Forms.Label
+    Public WithEvents _lblSpanNo_25 As System.Windows.Forms.Label
+    Public WithEvents _lblSpanNo_24 As System.Windows.Forms.Label
+    Public WithEvents _lblSpanNo_23 As System.Windows.Forms.Label
+    Public WithEvents _lblSpanNo_22 As System.Windows.Forms.Label
+    Public WithEvents _lblSpanNo_21 As System.Windows.Forms.Label
+    Public WithEvents lblSpanNoPosReo As System.Windows.Forms.Label
+    Public WithEvents _lblSpanNo_20 As System.Windows.Forms.Label
+    Public WithEvents _lblSpanNo_19 As System.Windows.Forms.Label
+    Public WithEvents _lblSpanNo_18 As System.Windows.Forms.Label
+    Public WithEvents _lblSpanNo_17 As System.Windows.Forms.Label
+    Public WithEvents _lblSpanNo_16 As System.Windows.Forms.Label
+    Public WithEvents _lblSpanNo_15 As System.Windows.Forms.Label
+    Public WithEvents _lblSpanNo_14 As System.Windows.Forms.Label
+    Public WithEvents _lblSpanNo_13 As System.Windows.Forms.Label
+    Public WithEvents _lblSpanNo_12 As System.Windows.Forms.Label
+    Public WithEvents _lblSpanNo_11 As System.Windows.Forms.Label
+    Public WithEvents lblSpanNoFER As System.Windows.Forms.Label
+    Public WithEvents _lblSupportNo_10 As System.Windows.Forms.Label
+    Public WithEvents _lblSupportNo_9 As System.Windows.Forms.Label
+    Public WithEvents _lblSupportNo_8 As System.Windows.Forms.Label
+    Public WithEvents _lblSupportNo_7 As System.Windows.Forms.Label
+    Public WithEvents _lblSupportNo_6 As System.Windows.Forms.Label
+    Public WithEvents _lblSupportNo_5 As System.Windows.Forms.Label
+    Public WithEvents _lblSupportNo_4 As System.Windows.Forms.Label
+    Public WithEvents _lblSupportNo_3 As System.Windows.Forms.Label
+    Public WithEvents _lblSupportNo_2 As System.Windows.Forms.Label
+    Public WithEvents lblSupNo As System.Windows.Forms.Label
+    Public WithEvents _lblSpanNo_10 As System.Windows.Forms.Label
+    Public WithEvents _lblSpanNo_9 As System.Windows.Forms.Label
+    Public WithEvents _lblSpanNo_8 As System.Windows.Forms.Label
+End Class

@@ -1,0 +1,52 @@
+Partial Class SpanInformation
+    Inherits System.Windows.Forms.Form
+
+    Public WithEvents _txtSlabDepth_3 As System.Windows.Forms.TextBox
+    Public WithEvents _txtSlabDepth_2 As System.Windows.Forms.TextBox
+    Public WithEvents _txtSlabDepth_1 As System.Windows.Forms.TextBox
+    Public WithEvents _txtSpanLength_10 As System.Windows.Forms.TextBox
+    Public WithEvents _txtSpanLength_9 As System.Windows.Forms.TextBox
+    Public WithEvents _txtSpanLength_8 As System.Windows.Forms.TextBox
+    Public WithEvents _txtSpanLength_7 As System.Windows.Forms.TextBox
+    Public WithEvents _txtSpanLength_6 As System.Windows.Forms.TextBox
+    Public WithEvents _txtSpanLength_5 As System.Windows.Forms.TextBox
+    Public WithEvents _txtSpanLength_4 As System.Windows.Forms.TextBox
+    Public WithEvents _txtSpanLength_3 As System.Windows.Forms.TextBox
+    Public WithEvents _txtSpanLength_2 As System.Windows.Forms.TextBox
+    Public WithEvents _txtSpanLength_1 As System.Windows.Forms.TextBox
+    Public WithEvents txtNoofSpans As System.Windows.Forms.TextBox
+    Public WithEvents Picture2 As System.Windows.Forms.PictureBox
+    Public WithEvents lblBandBeamDepth As System.Windows.Forms.Label
+    Public WithEvents _LblSpanNo_10 As System.Windows.Forms.Label
+    Public WithEvents _lblSupportNo_11 As System.Windows.Forms.Label
+    Public WithEvents _lblSupportNo_10 As System.Windows.Forms.Label
+    Public WithEvents _lblSupportNo_9 As System.Windows.Forms.Label
+    Public WithEvents _lblSupportNo_8 As System.Windows.Forms.Label
+    Public WithEvents _lblSupportNo_7 As System.Windows.Forms.Label
+    Public WithEvents _lblSupportNo_6 As System.Windows.Forms.Label
+    Public WithEvents _lblSupportNo_5 As System.Windows.Forms.Label
+    Public WithEvents _lblSupportNo_4 As System.Windows.Forms.Label
+    Public WithEvents _lblSupportNo_3 As System.Windows.Forms.Label
+    Public WithEvents _lblSupportNo_2 As System.Windows.Forms.Label
+    Public WithEvents _lblSupportNo_1 As System.Windows.Forms.Label
+    Public WithEvents _LblSpanNo_9 As System.Windows.Forms.Label
+    Public WithEvents _LblSpanNo_8 As System.Windows.Forms.Label
+    Public WithEvents _LblSpanNo_7 As System.Windows.Forms.Label
+    Public WithEvents _LblSpanNo_6 As System.Windows.Forms.Label
+    Public WithEvents _LblSpanNo_5 As System.Windows.Forms.Label
+    Public WithEvents _LblSpanNo_4 As System.Windows.Forms.Label
+    Public WithEvents _LblSpanNo_3 As System.Windows.Forms.Label
+    Public WithEvents _LblSpanNo_2 As System.Windows.Forms.Label
+    Public WithEvents _LblSpanNo_1 As System.Windows.Forms.Label
+    Public WithEvents labelSpanNumber As System.Windows.Forms.Label
+    Public WithEvents lblDeckTerminate As System.Windows.Forms.Label
+    Public WithEvents lblSupNo As System.Windows.Forms.Label
+    Public WithEvents lblProjectName As System.Windows.Forms.Label
+    Public WithEvents lblRHSDeckOverhang As System.Windows.Forms.Label
+    Public WithEvents lblOverhang As System.Windows.Forms.Label
+    Public WithEvents lblDeckEnd As System.Windows.Forms.Label
+    Public WithEvents _lblIsCantilever_10 As System.Windows.Forms.Label
+    Public WithEvents _lblIsCantilever_9 As System.Windows.Forms.Label
+    Public WithEvents _lblIsCantilever_8 As System.Windows.Forms.Label
+    Public WithEvents _lblIsCantilever_7 As System.Windows.Forms.Label
+End Class
