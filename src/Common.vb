@@ -12,7 +12,7 @@ Module Common
     Public CompDesignForm As CompDesign
     Public FormPointLoadForm As FormPointload
     Public Printer As New PowerPacks.Printing.Compatibility.VB6.Printer
-    Public pdoc As Printing.PrintDocument
+    Public pdoc As System.Drawing.Printing.PrintDocument
     Public RegistrationInfo As New RegistrationFields
     Public CHPStarted As Boolean = False
     Public NowRegistered As Boolean = False
@@ -117,13 +117,6 @@ Module Common
         End If
     End Sub
 
-    Private Declare Function apiFindWindowEx Lib "user32" _
-        Alias "FindWindowExA" (ByVal hWnd1 As Integer, _
-            ByVal hWnd2 As Integer, ByVal lpsz1 As String, _
-            ByVal lpsz2 As String) As Integer
-    Private Declare Function ShowWindow Lib "user32" _
-        (ByVal handle As IntPtr, ByVal nCmdShow As Integer) As _
-        Integer
 
     Sub PreviewMaximize()
         Dim kid As Integer
@@ -329,8 +322,8 @@ Public Class RegistrationFields
 End Class
 Public Class PrinterOptionsClass
     Public PrintSpans() As Integer
-    Public Property Duplex As Printing.Duplex = Printing.Duplex.Default
-    Public Property PrintAction As Printing.PrintAction = Printing.PrintAction.PrintToPreview
+    Public Property Duplex As System.Drawing.Printing.Duplex = System.Drawing.Printing.Duplex.Default
+    Public Property PrintAction As System.Drawing.Printing.PrintAction = System.Drawing.Printing.PrintAction.PrintToPreview
 
     Public Sub New()
         ReDim PrintSpans(10)

@@ -83,7 +83,7 @@ Partial Public Class CompAnalOutput
       ' is only overridden when a setting other than Default was chosen.
       If PrinterOptions.PrintAction = PrintAction.PrintToPreview Then
         Printer.KillDoc()
-        If Not PrinterOptions.Duplex = Printing.Duplex.Default Then Printer.Duplex = PrinterOptions.Duplex
+        If Not PrinterOptions.Duplex = System.Drawing.Printing.Duplex.Default Then Printer.Duplex = PrinterOptions.Duplex
         Printer.PrintAction = PrinterOptions.PrintAction
 
 propresstdummy:
@@ -169,7 +169,7 @@ propresp:
 
 composite2P:
             Printer.KillDoc()
-            If Not PrinterOptions.Duplex = Printing.Duplex.Default Then Printer.Duplex = PrinterOptions.Duplex
+            If Not PrinterOptions.Duplex = System.Drawing.Printing.Duplex.Default Then Printer.Duplex = PrinterOptions.Duplex
             Printer.PrintAction = PrinterOptions.PrintAction
 
             MaxSteps += 8

@@ -53,11 +53,11 @@ Partial Public Class CompAnalOutput
                 If PrintOptionOK Then
                     Dim FirstTime As Boolean = True
 
-                    If PrinterOptions.PrintAction = Printing.PrintAction.PrintToPreview Or PrinterOptions.PrintAction = Printing.PrintAction.PrintToPrinter Then
+                    If PrinterOptions.PrintAction = System.Drawing.Printing.PrintAction.PrintToPreview Or PrinterOptions.PrintAction = System.Drawing.Printing.PrintAction.PrintToPrinter Then
                         Printer.KillDoc()
                         ' A Default duplex setting leaves the printer's own duplex choice in
                         ' place.
-                        If PrinterOptions.Duplex <> Printing.Duplex.Default Then
+                        If PrinterOptions.Duplex <> System.Drawing.Printing.Duplex.Default Then
                             Printer.Duplex = PrinterOptions.Duplex
                         End If
                         Printer.PrintAction = PrinterOptions.PrintAction
@@ -71,7 +71,7 @@ Partial Public Class CompAnalOutput
                         Loop While FirstTime = True
                         SpanInputCheck.ThisCancel = False
 
-                    ElseIf PrinterOptions.PrintAction = Printing.PrintAction.PrintToFile Then
+                    ElseIf PrinterOptions.PrintAction = System.Drawing.Printing.PrintAction.PrintToFile Then
                         initializeprintdocument = False
                         If Not pdoc Is Nothing Then
                             pdoc = Nothing

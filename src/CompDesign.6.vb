@@ -207,7 +207,7 @@ Partial Public Class CompDesign
                     pdoc = Nothing
                 End If
                 Dim NewFolder As Boolean = False
-                Dim NewPdoc As New Printing.PrintDocument
+                Dim NewPdoc As New System.Drawing.Printing.PrintDocument
 
                 Common.pdoc = NewPdoc
                 PrintPageNoFile = 1
@@ -358,7 +358,7 @@ Partial Public Class CompDesign
                         End If
                         pdoc.Dispose()
                         System.GC.Collect()
-                        Dim myprintdoc As New Printing.PrintDocument
+                        Dim myprintdoc As New System.Drawing.Printing.PrintDocument
 
                         pdoc = myprintdoc
                         pdoc.Dispose()

@@ -6,7 +6,7 @@ Partial Module CompositeCalculations
     ''' same order: draw, return X to the left margin, advance Y, store the next label, then run the
     ''' page check.
     ''' </summary>
-    Private Sub PrintingSlabFlexCrackControlResultsFile(sender As Object, ByVal e As Printing.PrintPageEventArgs)
+    Private Sub PrintingSlabFlexCrackControlResultsFile(sender As Object, ByVal e As System.Drawing.Printing.PrintPageEventArgs)
         Dim ColumnOffset As Short
         Dim TitleFont As New Font("Times New Roman", 12, FontStyle.Bold)
         Dim SubTitleFont As New Font("Times New Roman", 10, FontStyle.Bold)

@@ -7,7 +7,7 @@ Partial Module CompositeCalculations
     ''' call straight to that label. Row order, label values and stored values must stay in step, or
     ''' a page break would repeat or drop a row.
     ''' </summary>
-    Private Sub PrintingSlabShearResultsFile(ByVal sender As Object, ByVal e As Printing.PrintPageEventArgs)
+    Private Sub PrintingSlabShearResultsFile(ByVal sender As Object, ByVal e As System.Drawing.Printing.PrintPageEventArgs)
         ' Printing out shear results
 
         Dim ft As New Font("Times New Roman", 12, FontStyle.Bold)

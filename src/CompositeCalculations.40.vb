@@ -10,7 +10,7 @@ Partial Module CompositeCalculations
     ''' row is a label at the left margin followed by one value per span or per support, centred on
     ''' its column.
     ''' </summary>
-    Private Sub PrintSlabDefASFile(sender As Object, e As Printing.PrintPageEventArgs)
+    Private Sub PrintSlabDefASFile(sender As Object, e As System.Drawing.Printing.PrintPageEventArgs)
 
         Dim fntTitle As New Font("Times New Roman", 12, FontStyle.Bold)
         Dim fntSubTitle As New Font("Times New Roman", 10, FontStyle.Bold)

@@ -9,7 +9,7 @@ Imports JalroLia.SpanInputCheck
 ''' it a size. ErasingArraysComposite puts them back to that state, so values from one calculation
 ''' cannot be read by the next.
 ''' </summary>
-Module CompositeCalculations
+Partial Module CompositeCalculations
 
 #Region "Dimension Public Variables"
 
@@ -111,18 +111,6 @@ Module CompositeCalculations
     Private MaxSlabPosMomShortTerm1() As Single
     Private MinSlabPosMomShortTerm1() As Single
     Private MaxShortTerm1LiveLoad() As Single
-    ''' <summary>
-    ''' This is one of the two public arrays, and the reset zeroes it in place rather than erasing
-    ''' it. So it must be sized before ErasingArraysComposite first runs. After a reset it keeps its
-    ''' length, with every element at 0.
-    ''' </summary>
-    Public MaxSlabDef() As Double
-    ''' <summary>
-    ''' The same rule applies as for MaxSlabDef: this array is cleared in place, so it has to be
-    ''' allocated before the first reset. Code outside the module that holds a reference to it still
-    ''' sees the same array, now filled with zeros.
-    ''' </summary>
-    Public MidspanMoment() As Single
     Private dShearLHS() As Single
     Private dShearRHS() As Single
     Private LoadCaseDef() As Short

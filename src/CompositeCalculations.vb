@@ -169,46 +169,10 @@ Partial Module CompositeCalculations
     Public PhiNegMom(11), PhiNegMomBandBeam(11) As Single
     Public PhiNegReoLHS(10), PhiNegReoRHS(10), PhiNegReo(10), PhiPosMom(10) As Single
     ''' <summary>
-    ''' These 2 x 2 (0 to 1 each) arrays must be ReDimmed to their working size before use. ReDim
-    ''' Preserve on a two-dimensional array may change only the last dimension.
-    ''' </summary>
-    Dim ShortTermNegMomLHS(1, 1), ShortTermNegMomRHS(1, 1) As Single
-    Dim ShortTermPosMom(1, 1), MinShortTermPosMom(1, 1), ShortTermShearLHS(1, 1), ShortTermShearRHS(1, 1) As Single
-    Dim ShortTermLiveLoad(1, 1), ShortTermPosMomPostn(1, 1), ShortTermMidspanMoment(1, 1) As Single
-    Dim ShortTerm1NegMomLHS(1, 1), ShortTerm1NegMomRHS(1, 1) As Single
-    Dim ShortTerm1PosMom(1, 1), MinShortTerm1PosMom(1, 1), ShortTerm1ShearLHS(1, 1), ShortTerm1ShearRHS(1, 1) As Single
-    Dim ShortTerm1LiveLoad(1, 1), ShortTerm1PosMomPostn(1, 1), ShortTerm1MidspanMoment(1, 1) As Single
-    Dim SlabLoad(1, 1) As Short
-    Dim SaveTsh(1, 1), SaveTysh(1, 1), SaveTyst(1, 1), SaveTysec(1, 1), SaveT(1, 1) As Single
-    Dim SaveBeta1(1, 1), SaveK(1, 1), Saveysh(1, 1), Saveycst(1, 1) As Single
-    ''' <summary>
     ''' Temp and FireDist are Short, so any fractional value assigned to them is rounded to a whole
     ''' number.
     ''' </summary>
     Dim Temp(14), FireDist(14) As Short
-    Dim SavePhimuo(1, 1), SaveMposSlab(1, 1), SaveMposSlabDef(1, 1) As Single
-    Dim C1MomDef(1, 1), C2MomDef(1, 1), C3MomDef(1, 1), C4MomDef(1, 1), C5MomDef(1, 1), C6MomDef(1, 1) As Single
-    Dim wSlabDef(1), C1SlabDef(1), C2SlabDef(1), C3SlabDef(1), C4SlabDef(1), C5SlabDef(1), C6SlabDef(1) As Double
-    Dim CC1PointDef(1, 1), CC2PointDef(1, 1), CC3PointDef(1, 1), CC4PointDef(1, 1), CC5PointDef(1, 1), CC6PointDef(1, 1), CC7PointDef(1, 1), CC8PointDef(1, 1) As Double
-    Dim NegativeMomentLiveLoadLHS(1, 1), NegativeMomentLiveLoadRHS(1, 1), ShearForceLiveLoadLHS(1, 1), ShearForceLiveLoadRHS(1, 1) As Double
-    Dim NegativeMomentDeadLoadLHS(1, 1), NegativeMomentDeadLoadRHS(1, 1), ShearForceDeadLoadLHS(1, 1), ShearForceDeadLoadRHS(1, 1) As Double
-    Dim ShearForcePtLHS(1, 1), ShearForcePtRHS(1, 1) As Double
-    Dim NegativeMomentPtLHS(1, 1), NegativeMomentPtRHS(1, 1) As Double
-    ''' <summary>
-    ''' Three-dimensional arrays, each index 0 to 1, holding 8 cells until resized. ReDim Preserve
-    ''' may change only the last of the three dimensions.
-    ''' </summary>
-    Dim SaveNegMomPtMovLHS(1, 1, 1), SaveNegMomPtMovRHS(1, 1, 1) As Single
-    Dim SaveShearPtMovLHS(1, 1, 1), SaveShearPtMovRHS(1, 1, 1) As Single
-    Dim SaveNegMomLivePtLHS(1, 1, 1), SaveNegMomLivePtRHS(1, 1, 1) As Single
-    Dim SaveShearLivePtLHS(1, 1, 1), SaveShearLivePtRHS(1, 1, 1) As Single
-    Dim MomWidth(10, 10), ShearWidth(10, 10) As Single
-    Dim NegMomSlabLHS(1, 1), NegMomSlabRHS(1, 1), ShearSlabLHS(1, 1), ShearSlabRHS(1, 1), PosMomSlab(1, 1) As Double
-    ''' <summary>
-    ''' These redistribution arrays are Single while the matching NegMomSlab and ShearSlab arrays
-    ''' above are Double. Copying across reduces precision to Single.
-    ''' </summary>
-    Dim NegMomSlabRedistLHS(1, 1), NegMomSlabRedistRHS(1, 1), ShearSlabRedistLHS(1, 1), ShearSlabRedistRHS(1, 1) As Single
     Dim Maximum As Double
     Dim MaximumPositive As Double
     Dim p As Double

@@ -7,12 +7,6 @@ Imports System.Math
 
 Partial Public Class CompositeInput
 	Inherits System.Windows.Forms.Form
-	Public txtImposedLoad () As System.Windows.Forms.TextBox
-	Public txtConcStrength () As System.Windows.Forms.TextBox
-	Public txtImpLdDefLim2 () As System.Windows.Forms.TextBox
-	Public txtSlabDefCriterion () As System.Windows.Forms.TextBox
-	Public txtSlabDefLimit () As System.Windows.Forms.TextBox
-	Public txtkcs () As System.Windows.Forms.TextBox
 	Private Sub txtImpLdDefLim2_Validating(ByVal eventSender As System.Object, ByVal eventArgs As System.ComponentModel.CancelEventArgs) Handles _txtImpLdDefLim2_10.Validating, _txtImpLdDefLim2_9.Validating, _txtImpLdDefLim2_8.Validating, _txtImpLdDefLim2_7.Validating, _txtImpLdDefLim2_6.Validating, _txtImpLdDefLim2_5.Validating, _txtImpLdDefLim2_4.Validating, _txtImpLdDefLim2_3.Validating, _txtImpLdDefLim2_2.Validating, _txtImpLdDefLim2_1.Validating
         ' The handler does nothing while InitializeCompositeInput is False.
         If Not InitializeCompositeInput Then Exit Sub

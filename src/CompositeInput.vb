@@ -101,5 +101,4 @@ Partial Public Class CompositeInput
     ''' the Integer parameters must match how every caller passes the handle and the two parameter
     ''' words.
     ''' </summary>
-    Private Declare Function POSTMESSAGE Lib "USER32" Alias "PostMessageA" (ByVal hWnd As Integer, ByVal wmsg As Integer, ByVal wparam As Integer, ByVal lparam As Integer) As Integer
 End Class

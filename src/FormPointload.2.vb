@@ -15,9 +15,6 @@ Partial Public Class FormPointload
     Public WithEvents _txtloadlength_9 As System.Windows.Forms.TextBox
     Public WithEvents frapointload As System.Windows.Forms.GroupBox
 
-    Private Declare Function POSTMESSAGE Lib "USER32" Alias "PostMessageA" _
-    (ByVal hWnd As Integer, ByVal wmsg As Integer, ByVal wparam As Integer, _
-    ByVal lparam As Integer) As Integer
 
     Private Sub ForceMouseUp()
         ' This routine checks every control on the current form.

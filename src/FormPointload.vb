@@ -93,6 +93,5 @@ Partial Public Class FormPointload
     Private Const WM_LBUTTONUP As Short = 514
 
     ' ... API call to generate a mouse click event.
-    Private Declare Function POSTMESSAGE Lib "USER32" Alias "PostMessageA" (ByVal hWnd As Integer, ByVal wmsg As Integer, ByVal wparam As Integer, ByVal lparam As Integer) As Integer
 
 End Class

@@ -195,7 +195,7 @@ Partial Public Class FormworkAnalOutput
                     pdoc = Nothing
                 End If
                 Dim diffpaths As Boolean = False
-                Dim pdoc2 As New Printing.PrintDocument
+                Dim pdoc2 As New System.Drawing.Printing.PrintDocument
                 pdoc = pdoc2
                 PrintPageNoFile = 0
                 InputDataComplete = False
@@ -252,7 +252,7 @@ Partial Public Class FormworkAnalOutput
                 End If
 
 
-                pdoc.PrintController = New Printing.PreviewPrintController
+                pdoc.PrintController = New System.Drawing.Printing.PreviewPrintController
                 ppc = pdoc.PrintController
                 pdoc.DefaultPageSettings.Landscape = True
 
@@ -367,13 +367,13 @@ Partial Public Class FormworkAnalOutput
                         End If
                         pdoc.Dispose()
                         GC.Collect()
-                        Dim pdoc1 = New Printing.PrintDocument
+                        Dim pdoc1 = New System.Drawing.Printing.PrintDocument
                         pdoc = pdoc1
                         pdoc1.Dispose()
                         ' PreviewPrintController renders pages into in-memory images instead of
                         ' sending them to a printer. The EndPrint handler is what writes those
                         ' images out as files.
-                        pdoc.PrintController = New Printing.PreviewPrintController
+                        pdoc.PrintController = New System.Drawing.Printing.PreviewPrintController
                         ppc = pdoc.PrintController
                         pdoc.DefaultPageSettings.Landscape = True
                         Dim NewDoc As Boolean = True

@@ -5,84 +5,25 @@ Partial Module FormworkCalculations
 
     'Load 1
     'Load 1 - Positive Moments
-    Private Load1LHSSpanNegMomLHS#(,)
-    Private Load1SpanNegMomLHS#(,)
-    Private Load1SpanNegMomRHS#(,)
-    Private Load1RHSSpanNegMomRHS#(,)
-    Private Load1SpanPosMom#(,)
 
     'Reactions
-    Private ReactionLHS1#(,)
-    Private ReactionRHS1#(,)
 
     'Load 1 - Negative moments [Positive moments program IDEAL deflection = 0]
-    Private PosMom1#(,)
     'Load on right span cant. (LHSSRNegMomLHS)
     'Static moments on left of support on right span cantilever e.g. SR
-    Private PosMom1NegMomLHS#(,)
-    Private PosMom1ShearLHS#(,) 'i.e. not shear at support on an end span
-    Private NegMomLHS2a#(,)
-    Private NegMomRHS2a#(,)
     'Load 2
-    Private Load2aLHSSpanNegMomLHS#(,)
-    Private Load2aSpanNegMomLHS#(,)
-    Private Load2aSpanNegMomRHS#(,)
-    Private Load2aRHSSpanNegMomRHS#(,)
-    Private Load2aSpanPosMom#(,)
 
 
-    Private ShearLHS2a#(,)
-    Private ShearRHS2a#(,)
-    Private ReactionLHS2a#(,)
-    Private ReactionRHS2a#(,)
-    Private PosMom2a#(,)
-    Private PosMom2aNegMomLHS#(,)
-    Private PosMom2aShearLHS#(,)
-    Private NegMomLHS2b#(,)
-    Private NegMomRHS2b#(,)
     'Load 2
-    Private Load2bLHSSpanNegMomLHS#(,)
-    Private Load2bSpanNegMomLHS#(,)
-    Private Load2bSpanNegMomRHS#(,)
-    Private Load2bRHSSpanNegMomRHS#(,)
-    Private Load2bSpanPosMom#(,)
-    Private ShearLHS2b#(,)
-    Private ShearRHS2b#(,)
-    Private ReactionLHS2b#(,)
-    Private ReactionRHS2b#(,)
-    Private PosMom2b#(,)
 
-    Private PosMom2bNegMomLHS#(,)
-    Private PosMom2bShearLHS#(,)
-    Private NegMomLHS1#(,)
-    Private NegMomRHS1#(,)
-    Private ShearLHS1#(,)
-    Private ShearRHS1#(,)
-    Private LoadPosition3kPaPosMom#(,)
-    Private LoadPosition3kPaNegMomLHS#(,)
-    Private LoadPosition3kPaNegMomRHS#(,)
 
     'Deflection Coefficients Arrays
     'Intermediate Spans Positive Moments
     'Intermediate Spans Negative Moments
     'End Spans Positive Moments
     'End Spans Negative Moments (only two)
-    Private C1Def#(,)
-    Private C2Def#(,)
     'Utility Variables
 
-    Public IdeckDef#(,)
-    Public OldConcWt!(,)
-    Public MaxDef#(,)
-    Public Deflection#(,)
-    Public NegMomDefLHS#(,)
-    Public NegMomDefRHS#(,)
-    Public ShearDefLHS#(,)
-    Public ShearDefRHS#(,)
-    Public wDef!(,)
-    Public w1cDef!(,)
-    Public w2cDef!(,)
-    Public w3cDef!(,)
 
 
     Public Sub NewProjectFmwkZeros()

@@ -2,7 +2,7 @@ Option Strict Off
 Option Explicit On
 
 Imports System.Math
-Module FormworkCalculations
+Partial Module FormworkCalculations
     ''' <summary>
     ''' A module-level Dim is Private, so these tables are reachable only inside this module and
     ''' ErasingArraysFormwork is the only outside way to reset them. Any table added to this list
@@ -175,10 +175,6 @@ Module FormworkCalculations
     ''' </summary>
     Dim NegativeMoment3kPaLHS() As Double
     Dim NegativeMoment3kPaRHS() As Double
-    ''' <summary>
-    ''' Short elements hold only whole numbers from -32768 to 32767.
-    ''' </summary>
-    Dim HPPlusAllSpans() As Short
 
     ''' <summary>
     ''' Releases every stored result table before a new calculation, so no value from the previous

@@ -10,7 +10,7 @@ Partial Module FormworkCalculations
     ''' Each call jumps straight to the first section not yet drawn, and it leaves by Exit Sub when
     ''' CheckPageNewFile reports a new page.
     ''' </summary>
-    Public Sub PrintFmwkResultsSummaryFile(sender As Object, e As Printing.PrintPageEventArgs)
+    Public Sub PrintFmwkResultsSummaryFile(sender As Object, e As System.Drawing.Printing.PrintPageEventArgs)
 
         Dim helveticaBold12 As New Font("Times New Roman", 12, FontStyle.Bold)
         Dim helveticaBold10 As New Font("Times New Roman", 10, FontStyle.Bold)

@@ -61,6 +61,5 @@ Partial Public Class FormworkInput
     ''' whatever the message triggers runs after the calling code has finished. It returns nonzero
     ''' when the message was queued and zero when it was not.
     ''' </summary>
-    Private Declare Function POSTMESSAGE Lib "USER32" Alias "PostMessageA" (ByVal hWnd As Integer, ByVal wmsg As Integer, ByVal wparam As Integer, ByVal lparam As Integer) As Integer
 
 End Class

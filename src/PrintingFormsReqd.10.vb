@@ -1,30 +1,6 @@
 Imports System.Drawing.Printing
 Partial Module PrintingFormsReqd
 
-    Private Structure RECT
-        Dim Left_Renamed As Integer
-        Dim Top As Integer
-        Dim Right_Renamed As Integer
-        Dim Bottom As Integer
-    End Structure
-    Private Structure PicBmp
-        Dim Size As Integer
-        Dim Type As Integer
-        Dim hBmp As Integer
-        Dim hPal As Integer
-        Dim Reserved As Integer
-    End Structure
-    Private Structure GUID
-        Dim Data1 As Integer
-        Dim Data2 As Short
-        Dim Data3 As Short
-
-        <VBFixedArray(7)> Dim Data4() As Byte
-
-        Public Sub Initialize()
-            ReDim Data4(7)
-        End Sub
-    End Structure
 
     Public Sub CheckPageNewCompositeFile(ByVal sender As Object, ByVal e As PrintPageEventArgs)
         On Error GoTo ErrHand

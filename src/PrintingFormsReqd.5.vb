@@ -12,12 +12,12 @@ Partial Module PrintingFormsReqd
         Dim ThisNoBlocks As Single
         ThisNoBlocks = XCount
         On Error GoTo ErrorHandler
-        If PrinterOptions.PrintAction = Printing.PrintAction.PrintToPrinter Or PrinterOptions.PrintAction = Printing.PrintAction.PrintToPreview Then
+        If PrinterOptions.PrintAction = System.Drawing.Printing.PrintAction.PrintToPrinter Or PrinterOptions.PrintAction = System.Drawing.Printing.PrintAction.PrintToPreview Then
 
             Dim revivethread4 As New System.Threading.Thread(AddressOf PreviewMaximize)
             revivethread4.Start()
             ' Default duplex leaves the printer's own setting untouched.
-            If PrinterOptions.Duplex = Printing.Duplex.Default Then
+            If PrinterOptions.Duplex = System.Drawing.Printing.Duplex.Default Then
             Else
                 Printer.Duplex = PrinterOptions.Duplex
             End If
@@ -90,7 +90,7 @@ ErrorHandler:
         ' NewBlock is cleared on every page and set only when a block starts. The header therefore
         ' repeats the status and support rows only on continuation pages.
         NewBlock = False
-        If PrinterOptions.PrintAction = Printing.PrintAction.PrintToPrinter Or PrinterOptions.PrintAction = Printing.PrintAction.PrintToPreview Then
+        If PrinterOptions.PrintAction = System.Drawing.Printing.PrintAction.PrintToPrinter Or PrinterOptions.PrintAction = System.Drawing.Printing.PrintAction.PrintToPreview Then
 
         Else
             Dim ThisPrintThisBlock As Boolean = True

@@ -18,20 +18,7 @@ Partial Module PrintingFormsReqd
     ''' These handle declarations are 32-bit Integers and must match what the GDI and USER32 calls
     ''' are passed and return.
     ''' </summary>
-    Private Declare Function CreateCompatibleDC Lib "GDI32" (ByVal hDC As Integer) As Integer
-    Private Declare Function CreateCompatibleBitmap Lib "GDI32" (ByVal hDC As Integer, ByVal nWidth As Integer, ByVal nHeight As Integer) As Integer
-    Private Declare Function GetDeviceCaps Lib "GDI32" (ByVal hDC As Integer, ByVal iCapabilitiy As Integer) As Integer
-    Private Declare Function SelectObject Lib "GDI32" (ByVal hDC As Integer, ByVal hObject As Integer) As Integer
-    Private Declare Function BitBlt Lib "GDI32" (ByVal hDCDest As Integer, ByVal XDest As Integer, ByVal YDest As Integer, ByVal nWidth As Integer, ByVal nHeight As Integer, ByVal hDCSrc As Integer, ByVal XSrc As Integer, ByVal YSrc As Integer, ByVal dwRop As Integer) As Integer
-    Private Declare Function DeleteDC Lib "GDI32" (ByVal hDC As Integer) As Integer
-    Private Declare Function GetForegroundWindow Lib "USER32" () As Integer
-    Private Declare Function GetWindowDC Lib "USER32" (ByVal hWnd As Integer) As Integer
-    Private Declare Function GetDC Lib "USER32" (ByVal hWnd As Integer) As Integer
 
-    Private Declare Function GetWindowRect Lib "USER32" (ByVal hWnd As Integer, ByRef lpRect As RECT) As Integer
-    Private Declare Function ReleaseDC Lib "USER32" (ByVal hWnd As Integer, ByVal hDC As Integer) As Integer
-    Private Declare Function GetDesktopWindow Lib "USER32" () As Integer
-    Private Declare Function OleCreatePictureIndirect Lib "olepro32.dll" (ByRef PicDesc As PicBmp, ByRef RefIID As GUID, ByVal fPictureOwnsHandle As Integer, ByRef IPic As Image) As Integer
 
     ''' <summary>
     ''' This record is passed by reference to native code, so its field order and widths must not

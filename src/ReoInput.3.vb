@@ -7,7 +7,6 @@ Partial Public Class ReoInput
     Inherits System.Windows.Forms.Form
 
     Private Const WM_LBUTTONUP As Short = &H202S '514
-    Private Declare Function POSTMESSAGE Lib "USER32" Alias "PostMessageA" (ByVal hWnd As Integer, ByVal wmsg As Integer, ByVal wparam As Integer, ByVal lparam As Integer) As Integer
 
     Public WithEvents _txtTopDefReoCentre_6 As TextBox
     Public WithEvents _txtTopDefReoCentre_7 As TextBox

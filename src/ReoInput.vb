@@ -63,6 +63,5 @@ Partial Public Class ReoInput
     ''' WM_LBUTTONUP the lparam carries the cursor position, with x in the low word and y in the
     ''' high word.
     ''' </summary>
-    Private Declare Function POSTMESSAGE Lib "USER32" Alias "PostMessageA" (ByVal hWnd As Integer, ByVal wmsg As Integer, ByVal wparam As Integer, ByVal lparam As Integer) As Integer
 
 End Class

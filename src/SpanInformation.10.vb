@@ -3,29 +3,7 @@ Option Explicit On
 
 Partial Public Class SpanInformation
 	Inherits System.Windows.Forms.Form
-	Dim n As Short
-	Private FormStart As Short
-	Private NoSpanLengthChange As Short
-	Private NoSlabDepthChange As Short
-	Private NoSupportWidthChange As Short
-	Private NoBandBeamDepthChange As Short
-	Private OldNoofSpans As Short
-	Private LHSValid As Boolean
-	Private RHSValid As Boolean
-    Public LblSpanNo As System.Windows.Forms.Label()
-    Public txtSpanLength As System.Windows.Forms.TextBox()
-    Public txtSlabDepth As System.Windows.Forms.TextBox()
-    Public lblSupportNo As System.Windows.Forms.Label()
-    Public txtSupportWidth As System.Windows.Forms.TextBox()
-    Public txtBandBeamDepth As System.Windows.Forms.TextBox()
-    Public txtRHSDeckEnd As System.Windows.Forms.TextBox()
-    Public lblIsCantilever As System.Windows.Forms.Label()
-    Public txtLHSDeckOverhang As System.Windows.Forms.TextBox()
-    Public txtRHSDeckOverhang As System.Windows.Forms.TextBox()
     Private FormFlag As Boolean
-    Public WithEvents txtProjectName As System.Windows.Forms.TextBox
-    Public WithEvents txtNoofSpans As System.Windows.Forms.TextBox
-    Public WithEvents lblCantilever As System.Windows.Forms.Label
 
     Private Sub txtNoofSpans_Validating(ByVal eventSender As System.Object, ByVal eventArgs As System.ComponentModel.CancelEventArgs) Handles txtNoofSpans.Validating
         ' Cancel is copied here and written back only at EventExitSub. Every exit path must pass

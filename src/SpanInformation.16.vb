@@ -91,13 +91,13 @@ Partial Public Class SpanInformation
             Refresh()
             System.Windows.Forms.Application.DoEvents()
 
-            If PrinterOptions.PrintAction = Printing.PrintAction.PrintToPreview Then
+            If PrinterOptions.PrintAction = System.Drawing.Printing.PrintAction.PrintToPreview Then
                 ' PreviewMaximize runs on its own thread while the preview is built, and the
                 ' thread is aborted after EndDoc.
                 Dim PrintAreaThread As New System.Threading.Thread(AddressOf Common.PreviewMaximize)
                 PrintAreaThread.Start()
 
-                Printer.PrintAction = Printing.PrintAction.PrintToPreview
+                Printer.PrintAction = System.Drawing.Printing.PrintAction.PrintToPreview
                 PrintInputFmwk = True
                 PrintInputComp = True
                 PrintingInputData()
@@ -106,7 +106,7 @@ Partial Public Class SpanInformation
                 Printer.EndDoc()
                 PrintAreaThread.Abort()
 
-            ElseIf PrinterOptions.PrintAction = Printing.PrintAction.PrintToPrinter Then
+            ElseIf PrinterOptions.PrintAction = System.Drawing.Printing.PrintAction.PrintToPrinter Then
                 PrintInputFmwk = True
                 PrintInputComp = True
 
@@ -114,7 +114,7 @@ Partial Public Class SpanInformation
                 PrintingFooterPageNo()
 
                 Printer.EndDoc()
-            ElseIf PrinterOptions.PrintAction = Printing.PrintAction.PrintToFile Then
+            ElseIf PrinterOptions.PrintAction = System.Drawing.Printing.PrintAction.PrintToFile Then
                 PrintInputFmwk = True
                 PrintInputComp = True
                 SummaryPrint = True
@@ -183,7 +183,7 @@ Partial Public Class SpanInformation
                     MainFileName = Microsoft.VisualBasic.Left(MainFileName, Len(MainFileName) - 4)
                 End If
 
-                pdoc.PrintController = New Printing.PreviewPrintController
+                pdoc.PrintController = New System.Drawing.Printing.PreviewPrintController
                 ppc = CType(pdoc.PrintController, System.Drawing.Printing.PreviewPrintController)
 
                 pdoc.DefaultPageSettings.Landscape = True
@@ -305,7 +305,7 @@ Partial Public Class SpanInformation
                         pdoc = pdoc2
                         pdoc2.Dispose()
 
-                        pdoc.PrintController = New Printing.PreviewPrintController
+                        pdoc.PrintController = New System.Drawing.Printing.PreviewPrintController
                         ppc = CType(pdoc.PrintController, System.Drawing.Printing.PreviewPrintController)
 
                         pdoc.DefaultPageSettings.Landscape = True

@@ -127,5 +127,4 @@ Partial Public Class SpanInformation
     ''' the target window has handled the click. A nonzero result means the message was queued, not
     ''' that it was processed.
     ''' </summary>
-    Private Declare Function POSTMESSAGE Lib "USER32" Alias "PostMessageA" (ByVal hWnd As Integer, ByVal wmsg As Integer, ByVal wparam As Integer, ByVal lparam As Integer) As Integer
 End Class
