@@ -1,0 +1,6 @@
+Imports System.Reflection
+
+<Assembly: AssemblyTitle("JalroLia")>
+<Assembly: AssemblyCompany("JalroLia")>
+<Assembly: AssemblyProduct("JalroLia")>
+<Assembly: AssemblyVersion("3.0.0.0")>

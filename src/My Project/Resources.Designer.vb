@@ -1,0 +1,38 @@
+Option Strict On
+Option Explicit On
+
+Namespace My.Resources
+
+    <Global.Microsoft.VisualBasic.HideModuleNameAttribute()> _
+    Friend Module Resources
+
+        Private resourceMan As Global.System.Resources.ResourceManager
+
+        Friend ReadOnly Property ResourceManager() As Global.System.Resources.ResourceManager
+            Get
+                If Object.ReferenceEquals(resourceMan, Nothing) Then
+                    resourceMan = New Global.System.Resources.ResourceManager("JalroLia.Resources", GetType(Resources).Assembly)
+                End If
+                Return resourceMan
+            End Get
+        End Property
+
+        Friend ReadOnly Property [new]() As System.Drawing.Bitmap
+            Get
+                Return CType(ResourceManager.GetObject("new"), System.Drawing.Bitmap)
+            End Get
+        End Property
+
+        Friend ReadOnly Property print() As System.Drawing.Bitmap
+            Get
+                Return CType(ResourceManager.GetObject("print"), System.Drawing.Bitmap)
+            End Get
+        End Property
+
+        Friend ReadOnly Property Questionmark() As System.Drawing.Bitmap
+            Get
+                Return CType(ResourceManager.GetObject("Questionmark"), System.Drawing.Bitmap)
+            End Get
+        End Property
+    End Module
+End Namespace
