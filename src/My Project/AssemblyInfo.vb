@@ -4,3 +4,4 @@ Imports System.Reflection
 <Assembly: AssemblyCompany("JalroLia")>
 <Assembly: AssemblyProduct("JalroLia")>
 <Assembly: AssemblyVersion("3.0.0.0")>
+<Assembly: Runtime.CompilerServices.InternalsVisibleTo("JalroLia.Tests")>
