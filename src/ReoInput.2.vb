@@ -31,26 +31,26 @@ Partial Public Class ReoInput
     ''' A VB array size is its upper bound, so this holds 41 labels (0 to 40) and each (10) array
     ''' below holds 11 (0 to 10).
     ''' </summary>
-    Public lblSpanNo(40) As System.Windows.Forms.Label
-    Public lblSpanLength(10) As System.Windows.Forms.Label
-    Public lblSlabDepth(10) As System.Windows.Forms.Label
-    Public lblSupportNo(10) As System.Windows.Forms.Label
-    Public txtNegReoArea(10) As System.Windows.Forms.TextBox
-    Public txtNegReoStrength(10) As System.Windows.Forms.TextBox
-    Public txtDuctilityClass(10) As System.Windows.Forms.TextBox
-    Public txtNegReoCentre(10) As System.Windows.Forms.TextBox
-    Public txtNegReoEffLHS(10) As System.Windows.Forms.TextBox
-    Public txtNegReoEffRHS(10) As System.Windows.Forms.TextBox
-    Public txtTopDefReoArea(10) As System.Windows.Forms.TextBox
-    Public txtTopDefReoCentre(10) As System.Windows.Forms.TextBox
-    Public txtFERArea(10) As System.Windows.Forms.TextBox
-    Public txtFERStrength(10) As System.Windows.Forms.TextBox
-    Public txtPosReoArea(10) As System.Windows.Forms.TextBox
-    Public txtPosReoStrength(10) As System.Windows.Forms.TextBox
-    Public txtPosReoDuctility(10) As System.Windows.Forms.TextBox
-    Public txtPosReoEffDepth(10) As System.Windows.Forms.TextBox
-    Public txtPosReoEffLHS(10) As System.Windows.Forms.TextBox
-    Public txtPosReoEffRHS(10) As System.Windows.Forms.TextBox
+    Public lblSpanNo As New List(Of System.Windows.Forms.Label)(New System.Windows.Forms.Label(40) {})
+    Public lblSpanLength As New List(Of System.Windows.Forms.Label)(New System.Windows.Forms.Label(10) {})
+    Public lblSlabDepth As New List(Of System.Windows.Forms.Label)(New System.Windows.Forms.Label(10) {})
+    Public lblSupportNo As New List(Of System.Windows.Forms.Label)(New System.Windows.Forms.Label(10) {})
+    Public txtNegReoArea As New List(Of System.Windows.Forms.TextBox)(New System.Windows.Forms.TextBox(10) {})
+    Public txtNegReoStrength As New List(Of System.Windows.Forms.TextBox)(New System.Windows.Forms.TextBox(10) {})
+    Public txtDuctilityClass As New List(Of System.Windows.Forms.TextBox)(New System.Windows.Forms.TextBox(10) {})
+    Public txtNegReoCentre As New List(Of System.Windows.Forms.TextBox)(New System.Windows.Forms.TextBox(10) {})
+    Public txtNegReoEffLHS As New List(Of System.Windows.Forms.TextBox)(New System.Windows.Forms.TextBox(10) {})
+    Public txtNegReoEffRHS As New List(Of System.Windows.Forms.TextBox)(New System.Windows.Forms.TextBox(10) {})
+    Public txtTopDefReoArea As New List(Of System.Windows.Forms.TextBox)(New System.Windows.Forms.TextBox(10) {})
+    Public txtTopDefReoCentre As New List(Of System.Windows.Forms.TextBox)(New System.Windows.Forms.TextBox(10) {})
+    Public txtFERArea As New List(Of System.Windows.Forms.TextBox)(New System.Windows.Forms.TextBox(10) {})
+    Public txtFERStrength As New List(Of System.Windows.Forms.TextBox)(New System.Windows.Forms.TextBox(10) {})
+    Public txtPosReoArea As New List(Of System.Windows.Forms.TextBox)(New System.Windows.Forms.TextBox(10) {})
+    Public txtPosReoStrength As New List(Of System.Windows.Forms.TextBox)(New System.Windows.Forms.TextBox(10) {})
+    Public txtPosReoDuctility As New List(Of System.Windows.Forms.TextBox)(New System.Windows.Forms.TextBox(10) {})
+    Public txtPosReoEffDepth As New List(Of System.Windows.Forms.TextBox)(New System.Windows.Forms.TextBox(10) {})
+    Public txtPosReoEffLHS As New List(Of System.Windows.Forms.TextBox)(New System.Windows.Forms.TextBox(10) {})
+    Public txtPosReoEffRHS As New List(Of System.Windows.Forms.TextBox)(New System.Windows.Forms.TextBox(10) {})
     Public WithEvents Picture1 As PictureBox
     Public WithEvents cmdCapture As System.Windows.Forms.Button
     Public WithEvents cmdPrintForm As System.Windows.Forms.Button
