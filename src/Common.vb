@@ -54,6 +54,8 @@ Module Common
         CompositeAnalysisResults = 1
         CompositeSlabDesign = 2
         FormworkAnalysisResults = 3
+        SpanInformation = 4
+        AllSpanInputData = 5
     End Enum
 
     Sub ScaleControls(ByVal sender As Object, _
@@ -207,7 +209,7 @@ Module Common
                 FirstTimeLoad()
             Else
                 Dim DaysRunning As Long
-                DaysRunning = DateDiff(DateInterval.Day, RegistrationInfo.RegistrationDate, Date.Now)
+                DaysRunning = DateDiff(DateInterval.Day, CDate(RegistrationInfo.RegistrationDate), Date.Now)
                 If DaysRunning > 14 Then
                     RegistrationInfo.IsOutOfTime = True
                     RegistrationInfo.MustQuit = True
@@ -329,3 +331,33 @@ Public Class PrinterOptionsClass
         ReDim PrintSpans(10)
     End Sub
 End Class
+Public Module Validation
+    Public Class ValidateEventArgs
+        Inherits System.EventArgs
+        Public FormName As String
+        Public OpenForm As String
+    End Class
+
+    ''' <summary>
+    ''' Checks the span input with the span screen's own checks and, when they pass, opens the
+    ''' input screen that OpenForm names ("Formwork" or "Composite"). The screen FormName names is
+    ''' then left: the span screen is hidden, any other screen is closed.
+    ''' </summary>
+    Public Sub ValidateSpanInfo(ByVal Sender As Form, ByVal e As ValidateEventArgs)
+        Dim Opened As Form
+        If e.OpenForm = "Formwork" Then
+            SpanInformationForm.cmdFmwkInput_Click(Sender, e)
+            Opened = FormworkInputForm
+        Else
+            SpanInformationForm.cmdCompositeInput_Click(Sender, e)
+            Opened = CompositeInputForm
+        End If
+        If Opened Is Nothing OrElse Not Opened.Visible Then Exit Sub
+        If e.FormName = "SpanInformationForm" Then
+            SpanInformationForm.Visible = False
+            SpanInformationForm.SpanInformationFormClosing()
+        Else
+            Sender.Close()
+        End If
+    End Sub
+End Module

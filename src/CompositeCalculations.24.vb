@@ -9,6 +9,8 @@ Partial Module CompositeCalculations
         Dim drawFont As New Drawing.Font("MS Sans Serif", 8, FontStyle.Bold)
         Dim stringSize As New SizeF
         Dim LX3, LY3 As Integer
+        ' The moment baseline sits 1200 units down, as BaseY in DrawOutputSlab.
+        Dim StartingY As Single = 1200 * heightfac
 
         ' Any run-time error in the drawing jumps to lbl_Exit, so no partial-error recovery
         ' happens inside the loops.

@@ -21,6 +21,8 @@ Partial Module CompositeCalculations
 
         Dim midpoint As Integer = 0
         Dim StartPosY As Integer = 0
+        Dim Length As Single
+        Dim yProfile As Single = 1200 * heightfac
 
         ' Any runtime error below jumps to ErrHandler. Lines already drawn stay on the Graphics.
         On Error GoTo ErrHandler

@@ -22,6 +22,7 @@ Partial Module CompositeCalculations
         Dim FType As New Font("MS Sans Serif", 8, FontStyle.Bold)
         Dim G As New SizeF
         Dim iLine, iHeight As Integer
+        Dim x, BaseLineY As Single
         ' Any runtime error jumps to PROC_ERR and abandons the rest of the drawing, leaving
         ' whatever was drawn so far.
         On Error GoTo PROC_ERR

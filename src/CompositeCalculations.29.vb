@@ -4,6 +4,9 @@ Option Explicit On
 Imports Microsoft.VisualBasic.PowerPacks.Printing.Compatibility.VB6
 Imports System.Drawing.Printing
 Partial Module CompositeCalculations
+    ' The project's yes/no switches (BandBeam, RibAttach, HPPlusEnds, RHSDeckEnd) hold 1 or 0.
+    Const YES As Short = 1
+    Const NO As Short = 0
 
 
     ''' <summary>
@@ -2733,5 +2736,2462 @@ Err1:
 
     End Sub
 
+
+
+    ''' <summary>
+    ''' Page-by-page (PrintPage) form of PrintingCompSlabAudit, called once a page by pdoc_PrintPage.
+    ''' PrintLineFile 10000 starts it (message form, analysis, design, header), 10010 marks its own rows,
+    ''' resumed at AuditFileResume; the sections with a page-by-page form print through it in their
+    ''' PrintLineFile ranges (11010-15450). Leaves with ThisNewPage when the page is full.
+    ''' </summary>
+    Public Sub PrintingCompSlabAuditFile(ByVal sender As Object, ByVal e As System.Drawing.Printing.PrintPageEventArgs)
+        Dim disx As Single
+        Dim TotalLiveLoads As Short
+        Dim LoadCount(10) As Short
+        Dim IValueMsg As String
+        Dim NegMomSlabGerman(11) As Single, MAXLIVELOADSHEARSLABLHS(10) As Single, MAXLIVELOADSHEARSLABRHS(10) As Single
+        Dim G1(10), G2(10), G3(10) As Single
+        Dim XDist1(10, 10), XDist2(10, 10) As Single
+        Dim PtInLoadClass(10, 10) As String
+        Dim MomWid(10, 10), ShearWid(10, 10), PtLoadVal(10, 10) As Single
+        Dim u, w, k, k1 As Short
+        Dim NoofDeadLoads, NoofPtloads As Short
+        Dim IncrementMovLoad, LoadMoved As Boolean
+        Dim AuditFileHeader As Boolean = (PrintLineFile = 10000)
+
+        On Error GoTo Err1
+        If AuditFileHeader Then
+            MaxSteps = 20
+            If NoofPointloads = 0 Then MaxSteps = MaxSteps - 1
+            If FireResPeriod = 0 Then MaxSteps = MaxSteps - 1
+            If FlexCrackControl = 0 Or FlexCrackControl = 2 Then MaxSteps = MaxSteps - 1
+            thisstep = 1
+            InitializeMessageForm = False
+            If MessageformForm Is Nothing Then
+            Else
+                MessageformForm = Nothing
+            End If
+            MessageformForm = New MessageForm
+            MessageformForm.Cursor = Cursors.WaitCursor
+            MessageformForm.Height = MessageformForm.Panel1.Height
+            MessageformForm.lblSubMessage2.Visible = True
+            MessageformForm.BtnCancel.Visible = True
+            MessageformForm.Width = MessageformForm.Panel1.Width
+            System.Windows.Forms.Application.DoEvents()
+            Dim thisform
+            thisform = New System.Object
+            If Not CompDesignForm Is Nothing Then
+                If CompDesignForm.Visible = True Then
+                    thisform = CompDesignForm
+                End If
+            Else
+                If Not CompAnalOutputForm Is Nothing Then
+                    If CompAnalOutputForm.Visible = True Then
+                        thisform = CompAnalOutputForm
+                    End If
+                End If
+            End If
+            MessageformForm.Location = New System.Drawing.Point(thisform.location.x + (thisform.width / 2) - (MessageformForm.Width / 2), thisform.location.y + (thisform.height / 2) - (MessageformForm.Height / 2))
+
+            MessageformForm.lblMessage.Text = "Please wait while audit report is prepared ...."
+            MessageformForm.lblSubMessage.Visible = True
+            System.Windows.Forms.Application.DoEvents()
+            MessageformForm.Show()
+            System.Windows.Forms.Application.DoEvents()
+            MessageformForm.Refresh()
+            System.Windows.Forms.Application.DoEvents()
+
+            MessageformForm.lblMessage.Visible = True
+            System.Windows.Forms.Application.DoEvents()
+
+            System.Windows.Forms.Application.DoEvents()
+            If ThisCancel = True Then Exit Sub
+            AuditPrint = True
+
+            MessageformForm.lblSubMessage.Text = "Analysing slab system ..."
+            MessageformForm.lblSubMessage2.Text = "Step " & thisstep & " of " & MaxSteps
+            MessageformForm.Refresh()
+            thisstep = thisstep + 1
+            AnalyseSlab()
+
+            If DesignStandard = "AS" Then
+                System.Windows.Forms.Application.DoEvents()
+                If ThisCancel = True Then Exit Sub
+                MessageformForm.lblSubMessage.Text = "Design of slab system ..."
+                MessageformForm.lblSubMessage2.Text = "Step " & thisstep & " of " & MaxSteps
+                MessageformForm.Refresh()
+                thisstep = thisstep + 1
+                SlabDesignAS()
+            Else
+                SlabDesignBS()
+            End If
+            System.Windows.Forms.Application.DoEvents()
+            If ThisCancel = True Then Exit Sub
+
+
+            AuditPrint = False
+            PrintLineFile = 10010
+            AuditFileResume = 0
+        End If
+        If NoofBlocks = 0 Or SelfwtDeck = 0 Then
+            If BMT = 0.6 Then
+                SelfwtDeck = 0.007957872 * 10
+                If DesignStandard = "BS" Then SelfwtDeck = 0.007761672 * 10
+            ElseIf BMT = 0.75 Then
+                SelfwtDeck = 0.00994734 * 10
+                If DesignStandard = "BS" Then SelfwtDeck = 0.00970209 * 10
+            ElseIf BMT = 0.9 Then
+                SelfwtDeck = 0.01181124 * 10
+                If DesignStandard = "BS" Then SelfwtDeck = 0.0115758 * 10
+            Else
+                SelfwtDeck = 0.01305711 * 10
+                If DesignStandard = "BS" Then SelfwtDeck = 0.01282167 * 10
+            End If
+            If RibAttach = YES Then SelfwtDeckPlus = 0.03561575
+        End If
+
+        For n = 1 To NoofSpans
+            If BandBeam = YES Then
+                G1(n) = 1000 / 12 * (BandBeamDepth(n)) ^ 3
+                G2(n) = 1000 / 12 * (SlabDepth(n)) ^ 3
+                G3(n) = 1000 / 12 * (BandBeamDepth(n + 1)) ^ 3
+            Else
+                G1(n) = 1000 / 12 * (SlabDepth(n)) ^ 3
+                G2(n) = 1000 / 12 * (SlabDepth(n)) ^ 3
+                G3(n) = 1000 / 12 * (SlabDepth(n)) ^ 3
+            End If
+        Next
+        AuditFileStart()
+
+
+        System.Windows.Forms.Application.DoEvents()
+        If ThisCancel = True Then Exit Sub
+        MessageformForm.lblSubMessage.Text = "Generating span data...."
+        MessageformForm.lblSubMessage2.Text = "Step " & thisstep & " of " & MaxSteps
+        MessageformForm.Refresh()
+        If AuditFileLine >= AuditFileResume Then thisstep += 1
+        MsgStatus = "COMPOSITE SLAB ANALYSIS AND DESIGN (CONTINUED)"
+        If AuditFileHeader Then PrintingHeaderwithSupportsFile(sender, e)
+        AuditFilePrint(e)
+        AuditFilePrint(e)
+        If AuditFilePageFull(sender, e) Then Exit Sub
+        AuditFileBold = True
+        AuditFileSize = 12
+        AuditFileX = 7.5
+        AuditFileWrite(e, "COMPOSITE SLAB ANALYSIS AND DESIGN RESULTS")
+        AuditFilePrint(e)
+        AuditFileBold = False
+        AuditFilePrint(e)
+        AuditFileX = 7.5
+        AuditFileSize = 10
+        AuditFileWrite(e, "Design per metre width of slab unless stated otherwise")
+        AuditFilePrint(e)
+        AuditFileX = 7.5
+        AuditFileX = 7.5
+        If DesignStandard = "AS" Then
+            If Standard = "Amended" Then
+                msg = "Design according to Australian Standards - AS3600:2001 including Amendments 1 and 2"
+            End If
+            If Standard = "Current" Then
+                msg = "Design according to Australian Standards - AS3600:1994"
+            End If
+        End If
+        If DesignStandard = "BS" Then msg = "Design according to British Standards"
+        AuditFileWrite(e, msg)
+        AuditFilePrint(e)
+        AuditFileX = 7.5
+        If NoofPointloads > 0 And DesignStandard = "AS" Then
+            AuditFileX = 7.5
+            AuditFileSize = 10
+            AuditFileWrite(e, "Effective slab widths and punching shear perimeters for point load design determined from BS5950:Part 4:1994")
+            AuditFilePrint(e)
+            AuditFileX = 7.5
+        End If
+        AuditFileSize = 10
+        If MomRedist = YES Then
+            msg = "Redistribution of negative moments allowed"
+        Else
+            msg = "No redistribution of negative moments considered"
+        End If
+        AuditFileWrite(e, msg)
+        AuditFilePrint(e)
+        AuditFileX = 7.5
+        AuditFileSize = 10
+        AuditFileWrite(e, "Exposure condition - " & Exposure)
+        AuditFilePrint(e)
+        AuditFileX = 7.5
+        AuditFileSize = 10
+        If DesignStandard = "AS" Then
+            If Standard = "Amended" Then
+                msg = "Location of building - "
+                If ThisLocation = 1 Then msg = msg & "Sydney/Brisbane"
+                If ThisLocation = 2 Then msg = msg & "Melbourne"
+                If ThisLocation = 3 Then msg = msg & "Not specified - Other"
+                AuditFileWrite(e, msg)
+                AuditFilePrint(e)
+                AuditFileX = 7.5
+                AuditFileSize = 10
+                If CompDesMtd = "Unrestrained" Then msg = "Slab unrestrained in secondary direction for shrinkage and temperature movements"
+                If CompDesMtd = "Restrained" Then msg = "Slab restrained in secondary direction for shrinkage and temperature movements"
+                AuditFileWrite(e, msg)
+                AuditFilePrint(e)
+                AuditFileX = 7.5
+                AuditFileSize = 10
+            End If
+            If Standard = "Current" Or (Standard = "Amended" And CompDesMtd = "Restrained") Then
+                AuditFileWrite(e, "Degree of crack control required - " & CrackControl)
+                AuditFilePrint(e)
+                AuditFileX = 7.5
+                AuditFileSize = 10
+            End If
+            msg = "Position of crack control mesh - "
+            If CrackControlReoPos = "Bottom" Then
+                msg = msg & "Placed on deck with main bars across decking"
+            Else
+                msg = msg & "Placed with negative reinforcement at top of slab"
+            End If
+            AuditFileWrite(e, msg)
+            AuditFilePrint(e)
+            AuditFileX = 7.5
+            AuditFileSize = 10
+            msg = "Type of crack control mesh - "
+            If DuctileMesh = "Low" Then
+                msg = msg & "Low ductility mesh"
+            Else
+                msg = msg & "Ductilemesh"
+            End If
+            AuditFileWrite(e, msg)
+            AuditFilePrint(e)
+            If MomRedist = YES And Standard = "Amended" Then
+                AuditFileX = 7.5
+                AuditFileSize = 10
+                If ShrinkReoRedist = 1 Then
+                    msg = "Shrinkage reinforcement included in calculations for moment capacity with 20% reduction"
+                ElseIf ShrinkReoRedist = 2 Then
+                    msg = "Shrinkage reinforcement ignored in calculations for moment capacity"
+                End If
+                AuditFileWrite(e, msg)
+                AuditFilePrint(e)
+                AuditFileX = 7.5
+            End If
+            If Standard = "Amended" And FireResPeriod > 0 Then
+                AuditFileX = 7.5
+                AuditFileSize = 10
+                If ShrinkReoFire = 1 Then
+                    msg = "Shrinkage reinforcement included in calculations for fire design - NOT RECOMMENDED IN AS3600"
+                ElseIf ShrinkReoFire = 2 Then
+                    msg = "Shrinkage reinforcement ignored in calculations for fire design"
+                End If
+                AuditFileWrite(e, msg)
+                AuditFilePrint(e)
+                AuditFileX = 7.5
+            End If
+            If FireResPeriod > 0 And FireResPeriod <= 120 Then
+                If DeckIncluded = YES Then
+                    msg = "Tops of decking ribs assumed to contribute towards fire emergency reinforcement"
+                    AuditFileX = 7.5
+                    AuditFileSize = 10
+                    AuditFileWrite(e, msg)
+                    AuditFilePrint(e)
+                    AuditFileX = 7.5
+                End If
+            End If
+        End If
+        If BandBeam = YES Then
+            AuditFileX = 7.5
+            AuditFileSize = 10
+            AuditFileWrite(e, "Band beams included in analysis of slabs")
+            AuditFilePrint(e)
+            AuditFileX = 7.5
+        End If
+
+        AuditFilePrint(e)
+        AuditFileX = 7.5
+        AuditFileBold = True
+        AuditFilePrint(e)
+        AuditFileX = 7.5
+        AuditFileWrite(e, "Composite Slab Analysis and Design Results")
+        AuditFilePrint(e)
+        AuditFilePrint(e)
+        AuditFileX = 7.5
+        If AuditFilePageFull(sender, e) Then Exit Sub
+        AuditFileBold = False
+        AuditFileWrite(e, "Number of spans = " & NoofSpans)
+        AuditFilePrint(e)
+        AuditFileX = 7.5
+        AuditFilePrint(e)
+        If AuditFilePageFull(sender, e) Then Exit Sub
+        AuditFileBold = True
+        AuditFileWrite(e, "Support number")
+        For n = 1 To NoofSpans + 1
+            msg = n
+            AuditFileX = 40 + ((n - 1) * 5) - AuditFileTextWidth(e, msg) / 2
+            AuditFileWrite(e, msg)
+        Next
+        AuditFilePrint(e)
+        If AuditFilePageFull(sender, e) Then Exit Sub
+        AuditFileBold = True
+        AuditFileWrite(e, "Span number")
+        For n = 1 To NoofSpans
+            msg = n
+            AuditFileX = 42.5 + ((n - 1) * 5) - AuditFileTextWidth(e, msg) / 2
+            AuditFileWrite(e, msg)
+        Next
+        AuditFilePrint(e)
+        If AuditFilePageFull(sender, e) Then Exit Sub
+        AuditFileBold = True
+        AuditFileWrite(e, "Span length (mm)")
+        For n = 1 To NoofSpans
+            msg = SpanLength(n)
+            AuditFileX = 42.5 + ((n - 1) * 5) - AuditFileTextWidth(e, msg) / 2
+            AuditFileWrite(e, msg)
+        Next
+        AuditFilePrint(e)
+        If AuditFilePageFull(sender, e) Then Exit Sub
+        AuditFileBold = True
+        AuditFileWrite(e, "Slab depth (mm)")
+        For n = 1 To NoofSpans
+            msg = SlabDepth(n)
+            AuditFileX = 42.5 + ((n - 1) * 5) - AuditFileTextWidth(e, msg) / 2
+            AuditFileWrite(e, msg)
+        Next
+        AuditFileBold = True
+        AuditFilePrint(e)
+        If AuditFilePageFull(sender, e) Then Exit Sub
+        AuditFileBold = True
+        If BandBeam = YES Then
+            AuditFileWrite(e, "Band Beam Width (mm)")
+            For n = 1 To NoofSpans + 1
+                msg = SupportWidth(n)
+                AuditFileX = 40 + ((n - 1) * 5) - AuditFileTextWidth(e, msg) / 2
+                AuditFileWrite(e, msg)
+            Next
+            AuditFileBold = True
+            AuditFilePrint(e)
+            If AuditFilePageFull(sender, e) Then Exit Sub
+            AuditFileWrite(e, "Band Beam Depth (mm)")
+            For n = 1 To NoofSpans + 1
+                msg = BandBeamDepth(n)
+                AuditFileX = 40 + ((n - 1) * 5) - AuditFileTextWidth(e, msg) / 2
+                AuditFileWrite(e, msg)
+            Next
+            AuditFileBold = True
+            AuditFilePrint(e)
+            If AuditFilePageFull(sender, e) Then Exit Sub
+        End If
+        AuditFileBold = True
+        AuditFileWrite(e, "Concrete Compressive Strength (MPa)")
+        For n = 1 To NoofSpans
+            msg = ConcStrength(n)
+            AuditFileX = 42.5 + ((n - 1) * 5) - AuditFileTextWidth(e, msg) / 2
+            AuditFileWrite(e, msg)
+        Next
+        AuditFilePrint(e)
+        If AuditFilePageFull(sender, e) Then Exit Sub
+        AuditFileBold = True
+        AuditFileWrite(e, "Obsatra JalroLia® Deck Thickness (mm)")
+        For n = 1 To NoofSpans
+            msg = BMT
+            AuditFileX = 42.5 + ((n - 1) * 5) - AuditFileTextWidth(e, msg) / 2
+            AuditFileWrite(e, msg)
+        Next
+        AuditFilePrint(e)
+        If AuditFilePageFull(sender, e) Then Exit Sub
+        AuditFileBold = True
+        AuditFileWrite(e, "Does Deck End at Support?")
+        For n = 1 To NoofSpans + 1
+            If RHSDeckEnd(n - 1) = YES Then
+                msg = "Yes"
+            Else
+                msg = "No"
+            End If
+            AuditFileX = 40 + ((n - 1) * 5) - AuditFileTextWidth(e, msg) / 2
+            AuditFileWrite(e, msg)
+        Next
+        AuditFileBold = True
+        AuditFilePrint(e)
+        AuditFilePrint(e)
+        If AuditFilePageFull(sender, e) Then Exit Sub
+        AuditFileBold = False
+        AuditFileWrite(e, "Effective span length (mm)")
+        For n = 1 To NoofSpans
+            msg = SpanLength(n)
+            AuditFileX = 42.5 + ((n - 1) * 5) - AuditFileTextWidth(e, msg) / 2
+            AuditFileWrite(e, msg)
+        Next
+        AuditFileBold = False
+        AuditFilePrint(e)
+        If AuditFilePageFull(sender, e) Then Exit Sub
+        AuditFileWrite(e, "Includes Obsatra JalroLia Plus™?")
+        Dim HPPlus As Short
+        HPPlus = 2
+        For n = 1 To NoofSpans
+            If RibAttach = NO Then
+                LoadCount(n) = NO
+            Else
+                If HPPlusEnds = NO Then
+                    LoadCount(n) = 123
+                Else
+                    If n = 1 Or n = NoofSpans Or RHSDeckEnd(n) = YES Or RHSDeckEnd(n - 1) = YES Then
+                        LoadCount(n) = 123
+                    ElseIf n = 2 Or n = NoofSpans - 1 Or RHSDeckEnd(n - 2) = YES Or RHSDeckEnd(n + 1) = YES Then
+                        If SupportWidth(n - 1) = 0 Or SupportWidth(n + 2) = 0 Then
+                            LoadCount(n) = 123
+                        ElseIf RHSDeckEnd(n - 2) = YES And RHSDeckEnd(n + 1) = YES Then
+                            LoadCount(n) = 13
+                            HPPlus = 6
+                        ElseIf RHSDeckEnd(n - 2) = YES Then
+                            LoadCount(n) = 1
+                            If HPPlus = 2 Then HPPlus = 4
+                        ElseIf RHSDeckEnd(n + 1) = YES Then
+                            LoadCount(n) = 3
+                            If HPPlus = 2 Then HPPlus = 4
+                        End If
+                    Else
+                        If SupportWidth(n - 2) = 0 And SupportWidth(n + 3) = 0 Then
+                            LoadCount(n) = 13
+                            HPPlus = 6
+                        ElseIf SupportWidth(n - 2) = 0 Then
+                            LoadCount(n) = 1
+                            If HPPlus = 2 Then HPPlus = 4
+                        ElseIf SupportWidth(n + 3) = 0 Then
+                            LoadCount(n) = 3
+                            If HPPlus = 2 Then HPPlus = 4
+                        Else
+                            LoadCount(n) = 0
+                        End If
+                    End If
+                End If
+            End If
+        Next
+
+        For n = 1 To NoofSpans
+            If LoadCount(n) = NO Then
+                msg = "No"
+            ElseIf LoadCount(n) = 123 Then
+                msg = "Yes"
+            ElseIf LoadCount(n) = 1 Or LoadCount(n) = 3 Or LoadCount(n) = 13 Then
+                msg = "Part"
+            End If
+            AuditFileX = 42.5 + ((n - 1) * 5) - AuditFileTextWidth(e, msg) / 2
+            AuditFileWrite(e, msg)
+        Next
+        AuditFileBold = False
+        AuditFilePrint(e)
+        If AuditFilePageFull(sender, e) Then Exit Sub
+        If BandBeam = NO Then
+            If DesignStandard = "AS" Then
+                AuditFileWrite(e, "I value (x 10^8 mm4)")
+            Else
+                AuditFileWrite(e, "Gross I value (x 10^8 mm4)")
+            End If
+        Else
+            AuditFileWrite(e, "I value of LHS (x 10^8 mm4)")
+        End If
+        For n = 1 To NoofSpans
+            If BandBeam = NO Then
+                IValueMsg = G2(n) / 100000000
+            Else
+                IValueMsg = G1(n) / 100000000
+            End If
+            IValueMsg = Int(CDbl(IValueMsg) * 100 + 0.5) / 100
+            AuditFileX = 42.5 + (n - 1) * 5 - AuditFileTextWidth(e, IValueMsg) / 2
+            AuditFileWrite(e, IValueMsg)
+        Next
+        If BandBeam = YES Then
+            AuditFileBold = False
+            AuditFilePrint(e)
+            If AuditFilePageFull(sender, e) Then Exit Sub
+            AuditFileWrite(e, "Dist from LHS support at I change (mm)")
+            For n = 1 To NoofSpans
+                IValueMsg = Int(ChangeDist1(n) * 100 + 0.5) / 100
+                AuditFileX = 42.5 + (n - 1) * 5 - AuditFileTextWidth(e, IValueMsg) / 2
+                AuditFileWrite(e, IValueMsg)
+            Next
+            AuditFileBold = False
+            AuditFilePrint(e)
+            If AuditFilePageFull(sender, e) Then Exit Sub
+            AuditFileWrite(e, "Slab I value (x 10^8 mm4)")
+            For n = 1 To NoofSpans
+                IValueMsg = G2(n) / 100000000
+                IValueMsg = Int(CDbl(IValueMsg) * 100 + 0.5) / 100
+                AuditFileX = 42.5 + (n - 1) * 5 - AuditFileTextWidth(e, IValueMsg) / 2
+                AuditFileWrite(e, IValueMsg)
+            Next
+            AuditFileBold = False
+            AuditFilePrint(e)
+            If AuditFilePageFull(sender, e) Then Exit Sub
+            AuditFileWrite(e, "Dist from LHS support at I change (mm)")
+            For n = 1 To NoofSpans
+                IValueMsg = Int(ChangeDist2(n) * 100 + 0.5) / 100
+                AuditFileX = 42.5 + (n - 1) * 5 - AuditFileTextWidth(e, IValueMsg) / 2
+                AuditFileWrite(e, IValueMsg)
+            Next
+            AuditFileBold = False
+            AuditFilePrint(e)
+            If AuditFilePageFull(sender, e) Then Exit Sub
+            AuditFileWrite(e, "I value of RHS (x 10^8 mm4)")
+            For n = 1 To NoofSpans
+                IValueMsg = G3(n) / 100000000
+                IValueMsg = Int(CDbl(IValueMsg) * 100 + 0.5) / 100
+                AuditFileX = 42.5 + (n - 1) * 5 - AuditFileTextWidth(e, IValueMsg) / 2
+                AuditFileWrite(e, IValueMsg)
+            Next
+            AuditFileBold = False
+            AuditFilePrint(e)
+            If AuditFilePageFull(sender, e) Then Exit Sub
+            AuditFileWrite(e, "Dist from LHS support at I change (mm)")
+            For n = 1 To NoofSpans
+                IValueMsg = SpanLength(n)
+                AuditFileX = 42.5 + (n - 1) * 5 - AuditFileTextWidth(e, IValueMsg) / 2
+                AuditFileWrite(e, IValueMsg)
+            Next
+        End If
+
+        AuditFileBold = False
+        AuditFilePrint(e)
+        AuditFilePrint(e)
+        If AuditFilePageFull(sender, e) Then Exit Sub
+        System.Windows.Forms.Application.DoEvents()
+        If ThisCancel = True Then Exit Sub
+        MessageformForm.lblSubMessage.Text = "Generating load data...."
+        MessageformForm.lblSubMessage2.Text = "Step " & thisstep & " of " & MaxSteps
+        MessageformForm.Refresh()
+        If AuditFileLine >= AuditFileResume Then thisstep += 1
+        AuditFileBold = True
+        AuditFileWrite(e, "Loads")
+        AuditFilePrint(e)
+        AuditFileBold = False
+        If AuditFilePageFull(sender, e) Then Exit Sub
+        AuditFileWrite(e, "Self wt deck (kPa)")
+        For n = 1 To NoofSpans
+            msg = Int(CSng(SelfwtDeck) * 1000 + 0.5) / 1000
+            If LoadCount(n) = 123 And RibAttach = YES And HPPlusEnds = 0 Then
+                msg = Int((SelfwtDeck - 0.03561575) * 1000 + 0.5) / 1000
+            End If
+            AuditFileX = 42.5 + (n - 1) * 5 - AuditFileTextWidth(e, msg) / 2
+            AuditFileWrite(e, msg)
+        Next
+        AuditFileBold = False
+        If HPPlus > 2 Then
+            AuditFilePrint(e)
+            If AuditFilePageFull(sender, e) Then Exit Sub
+            AuditFileWrite(e, "Self wt Obsatra JalroLia Plus™ (kPa)")
+            For n = 1 To NoofSpans
+                If LoadCount(n) = NO Then
+                    msg = ""
+                Else
+                    msg = Int(0.03611575 * 1000) / 1000
+                End If
+                AuditFileX = 42.5 + (n - 1) * 5 - AuditFileTextWidth(e, msg) / 2
+                AuditFileWrite(e, msg)
+            Next
+            AuditFileBold = False
+        End If
+        AuditFileBold = True
+        AuditFilePrint(e)
+        If AuditFilePageFull(sender, e) Then Exit Sub
+        AuditFileBold = False
+        msg = "Superimposed dead loads (kPa)"
+        If DesignStandard = "BS" Then msg = "Additional dead loads (kPa)"
+        AuditFileWrite(e, msg)
+        For n = 1 To NoofSpans
+            msg = Int(CSng(SuperDeadLoad(n)) * 100 + 0.5) / 100
+            AuditFileX = 42.5 + (n - 1) * 5 - AuditFileTextWidth(e, msg) / 2
+            AuditFileWrite(e, msg)
+        Next
+        AuditFilePrint(e)
+        If AuditFilePageFull(sender, e) Then Exit Sub
+        msg = "Slab concrete loads (kPa)"
+        AuditFileWrite(e, msg)
+        For n = 1 To NoofSpans
+            msg = SlabDeadLoad2(n) - SuperDeadLoad(n) - SelfwtDeck
+            If LoadCount(n) = 123 Then
+                msg = msg - SelfwtDeckPlus
+            End If
+            msg = Int(msg * 100 + 0.5) / 100
+            AuditFileX = 42.5 + (n - 1) * 5 - AuditFileTextWidth(e, msg) / 2
+            AuditFileWrite(e, msg)
+        Next
+
+        If BandBeam = YES Then
+            AuditFilePrint(e)
+            If AuditFilePageFull(sender, e) Then Exit Sub
+            msg = "Band beam dead loads (kPa)"
+            AuditFileWrite(e, msg)
+            For n = 1 To NoofSpans + 1
+                If n <= NoofSpans Then
+                    msg = Int((SlabDeadLoad1(n) - SuperDeadLoad(n)) * 100 + 0.5) / 100
+                Else
+                    msg = Int((SlabDeadLoad3(n - 1) - SuperDeadLoad(n - 1)) * 100 + 0.5) / 100
+                End If
+                AuditFileX = 40 + (n - 1) * 5 - AuditFileTextWidth(e, msg) / 2
+                AuditFileWrite(e, msg)
+            Next
+        End If
+        AuditFilePrint(e)
+        If AuditFilePageFull(sender, e) Then Exit Sub
+        AuditFileWrite(e, "Imposed (live) load (kPa)")
+        For n = 1 To NoofSpans
+            msg = Int(CSng(ImposedLoad(n)) * 100 + 0.5) / 100
+            AuditFileX = 42.5 + (n - 1) * 5 - AuditFileTextWidth(e, msg) / 2
+            AuditFileWrite(e, msg)
+        Next
+
+        AuditFilePrint(e)
+        AuditFilePrint(e)
+        If AuditFilePageFull(sender, e) Then Exit Sub
+        If DesignStandard = "AS" And NoofPointloads > 0 Then
+            AuditFilePrint(e)
+            If AuditFilePageFull(sender, e) Then Exit Sub
+            Dim orgbndshear As Short
+            orgbndshear = TryBendingShear
+            TryBendingShear = 2
+            PTLocation()
+            TryBendingShear = 1
+            PTLocation()
+            AuditFileBold = True
+            AuditFileUnderline = True
+            AuditFileWrite(e, "Point loads on span")
+            AuditFilePrint(e)
+            If AuditFilePageFull(sender, e) Then Exit Sub
+            AuditFileBold = False
+            AuditFileUnderline = False
+            Dim maxptloadsonspan As Short
+            maxptloadsonspan = 0
+            For n = 1 To NoofSpans
+                Dim NoofPtloadsSpanAdjust As Short
+                NoofPtloadsSpanAdjust = 0
+                For Ln = 1 To NoofPtloadonSpan(n)
+                    If Wheel(PtLdNo(n, Ln)) = True Or MovingLoad(PtLdNo(n, Ln)) = True Then
+                        XDist1(n, Ln - NoofPtloadsSpanAdjust) = NO
+                        XDist2(n, Ln - NoofPtloadsSpanAdjust) = NO
+                        PtInLoadClass(n, Ln - NoofPtloadsSpanAdjust) = ""
+                        MomWid(n, Ln - NoofPtloadsSpanAdjust) = 0
+                        ShearWid(n, Ln - NoofPtloadsSpanAdjust) = 0
+                        PtLoadVal(n, Ln - NoofPtloadsSpanAdjust) = 0
+                        NoofPtloadsSpanAdjust = NoofPtloadsSpanAdjust + 1
+                    Else
+                        XDist1(n, Ln - NoofPtloadsSpanAdjust) = PTLOnSpan(n, Ln)
+                        XDist2(n, Ln - NoofPtloadsSpanAdjust) = PtLPosOnSpan(n, Ln)
+                        PtInLoadClass(n, Ln - NoofPtloadsSpanAdjust) = LoadClass(PtLdNo(n, Ln))
+                        PtLoadVal(n, Ln - NoofPtloadsSpanAdjust) = PointLoadValue(PtLdNo(n, Ln))
+                        MomWid(n, Ln - NoofPtloadsSpanAdjust) = MomWidth(n, Ln)
+                        ShearWid(n, Ln - NoofPtloadsSpanAdjust) = ShearWidth(n, Ln)
+                    End If
+                Next
+                If NoofPtloadonSpan(n) - NoofPtloadsSpanAdjust > maxptloadsonspan Then maxptloadsonspan = NoofPtloadonSpan(n) - NoofPtloadsSpanAdjust
+            Next
+
+            AuditFileBold = True
+            msg = "Point/Line loads"
+            AuditFileWrite(e, msg)
+            If AuditFilePageFull(sender, e) Then Exit Sub
+            AuditFileBold = False
+            For k = 1 To maxptloadsonspan
+                AuditFileWrite(e, "Load value (kN or kN/m)")
+                For n = 1 To NoofSpans
+                    msg = Int(CSng(PtLoadVal(n, k)) * 100 + 0.5) / 100
+                    If CDbl(msg) = 0 Then msg = "-"
+                    AuditFileX = 42.5 + (n - 1) * 5 - AuditFileTextWidth(e, msg) / 2
+                    AuditFileWrite(e, msg)
+                Next
+                AuditFilePrint(e)
+                If AuditFilePageFull(sender, e) Then Exit Sub
+                AuditFileWrite(e, "Effective slab width - moment design(mm)")
+                For n = 1 To NoofSpans
+                    msg = Int(CSng(MomWid(n, k)) + 0.5)
+                    If XDist1(n, k) = 0 Then msg = "-"
+                    AuditFileX = 42.5 + (n - 1) * 5 - AuditFileTextWidth(e, msg) / 2
+                    AuditFileWrite(e, msg)
+                Next
+                AuditFilePrint(e)
+                If AuditFilePageFull(sender, e) Then Exit Sub
+                AuditFileWrite(e, "Load value per metre width - moment design (kN/m)")
+                For n = 1 To NoofSpans
+                    msg = Int(CSng(XDist1(n, k)) * 100 + 0.5) / 100
+                    If CDbl(msg) = 0 Then msg = "-"
+                    AuditFileX = 42.5 + (n - 1) * 5 - AuditFileTextWidth(e, msg) / 2
+                    AuditFileWrite(e, msg)
+                Next
+                AuditFilePrint(e)
+                If AuditFilePageFull(sender, e) Then Exit Sub
+                AuditFileWrite(e, "Effective slab width - shear design(m)")
+                For n = 1 To NoofSpans
+                    msg = Int(CSng(ShearWid(n, k)) + 0.5)
+                    If XDist1(n, k) = 0 Then msg = "-"
+                    AuditFileX = 42.5 + (n - 1) * 5 - AuditFileTextWidth(e, msg) / 2
+                    AuditFileWrite(e, msg)
+                Next
+                AuditFilePrint(e)
+                If AuditFilePageFull(sender, e) Then Exit Sub
+                AuditFileWrite(e, "Load value per metre width - shear design (kN/m)")
+                For n = 1 To NoofSpans
+                    If XDist1(n, k) <> NO And ShearWid(n, k) > 0 Then
+                        msg = Int(XDist1(n, k) * MomWid(n, k) / ShearWid(n, k) * 100 + 0.5) / 100
+                    Else
+                        msg = 0
+                    End If
+                    If CDbl(msg) = 0 Then msg = "-"
+                    AuditFileX = 42.5 + (n - 1) * 5 - AuditFileTextWidth(e, msg) / 2
+                    AuditFileWrite(e, msg)
+                Next
+                AuditFilePrint(e)
+                If AuditFilePageFull(sender, e) Then Exit Sub
+                AuditFileWrite(e, "Load position (m)")
+                For n = 1 To NoofSpans
+                    msg = Int(CSng(XDist2(n, k)) + 0.5)
+                    If XDist1(n, k) = 0 Then msg = "-"
+                    AuditFileX = 42.5 + (n - 1) * 5 - AuditFileTextWidth(e, msg) / 2
+                    AuditFileWrite(e, msg)
+                Next
+                AuditFilePrint(e)
+                If AuditFilePageFull(sender, e) Then Exit Sub
+                AuditFileWrite(e, "Load classification")
+                For n = 1 To NoofSpans
+                    msg = PtInLoadClass(n, k)
+                    If XDist1(n, k) = 0 Then msg = "-"
+                    AuditFileX = 42.5 + (n - 1) * 5 - AuditFileTextWidth(e, msg) / 2
+                    AuditFileWrite(e, msg)
+                Next
+                AuditFilePrint(e)
+                If AuditFilePageFull(sender, e) Then Exit Sub
+            Next
+            AuditFilePrint(e)
+            If AuditFilePageFull(sender, e) Then Exit Sub
+            For u = 1 To NoofPointloads
+                If MovingLoad(u) = True Then
+                    StartMoving = True
+                    EndMoving = False
+                    AuditFileBold = True
+                    msg = "Moving/Wheel loads"
+                    AuditFileWrite(e, msg)
+                    If AuditFilePageFull(sender, e) Then Exit Sub
+                    AuditFileBold = False
+                    AuditFileWrite(e, "Moving/Wheel load value (kN)")
+                    msg = Int(CSng(PointLoadValue(u)) * 100 + 0.5) / 100
+                    If CDbl(msg) = 0 Then msg = "-"
+                    AuditFileX = 42.5 - AuditFileTextWidth(e, msg) / 2
+                    AuditFileWrite(e, msg)
+                    AuditFilePrint(e)
+                    If AuditFilePageFull(sender, e) Then Exit Sub
+                    AuditFileWrite(e, "Load classification")
+                    msg = "Live"
+                    AuditFileX = 42.5 - AuditFileTextWidth(e, msg) / 2
+                    AuditFileWrite(e, msg)
+                    AuditFilePrint(e)
+                    If AuditFilePageFull(sender, e) Then Exit Sub
+                    If Wheel(u) = True Then
+                        ThisWheelSpacing = WheelWidth(u)
+                        ThisWheelLength = WheelLength(u)
+                    Else
+                        ThisWheelSpacing = 0
+                        ThisWheelLength = 0
+                    End If
+                    For w = 0 To MovLdAnalPos(u)
+                        If maxptloadsonspan = 0 Then maxptloadsonspan = 1
+                        For n = 1 To NoofSpans
+                            For Ln = 1 To maxptloadsonspan
+                                XDist1(n, Ln) = NO
+                                XDist2(n, Ln) = NO
+                            Next
+                        Next
+                        PA(u) = StartPoint(u) + (EndPoint(u) - StartPoint(u) - ThisWheelSpacing) / MovLdAnalPos(u) * w
+                        TryBendingShear = 2
+                        PTLocation()
+                        TryBendingShear = 1
+                        PTLocation()
+                        maxptloadsonspan = 0
+                        For n = 1 To NoofSpans
+                            Dim NoofPtloadsSpanAdjust As Short
+                            NoofPtloadsSpanAdjust = 0
+                            For Ln = 1 To NoofPtloadonSpan(n)
+                                If Wheel(PtLdNo(n, Ln)) = True Or MovingLoad(PtLdNo(n, Ln)) = True Then
+                                    XDist1(n, Ln - NoofPtloadsSpanAdjust) = PTLOnSpan(n, Ln)
+                                    XDist2(n, Ln - NoofPtloadsSpanAdjust) = PtLPosOnSpan(n, Ln)
+                                    PtLoadVal(n, Ln - NoofPtloadsSpanAdjust) = PointLoadValue(PtLdNo(n, Ln))
+                                    MomWid(n, Ln - NoofPtloadsSpanAdjust) = MomWidth(n, Ln)
+                                    ShearWid(n, Ln - NoofPtloadsSpanAdjust) = ShearWidth(n, Ln)
+                                Else
+                                    XDist1(n, Ln - NoofPtloadsSpanAdjust) = NO
+                                    XDist2(n, Ln - NoofPtloadsSpanAdjust) = NO
+                                    MomWid(n, Ln - NoofPtloadsSpanAdjust) = 0
+                                    ShearWid(n, Ln - NoofPtloadsSpanAdjust) = 0
+                                    PtLoadVal(n, Ln - NoofPtloadsSpanAdjust) = 0
+                                    NoofPtloadsSpanAdjust = NoofPtloadsSpanAdjust + 1
+                                End If
+                            Next
+                            If NoofPtloadonSpan(n) - NoofPtloadsSpanAdjust > maxptloadsonspan Then maxptloadsonspan = NoofPtloadonSpan(n) - NoofPtloadsSpanAdjust
+                        Next
+                        AuditFileUnderline = True
+                        If Wheel(u) = True Then
+                            msg = "Wheel load position no " & (w + 1)
+                        Else
+                            msg = "Moving load position no " & (w + 1)
+                        End If
+                        AuditFileWrite(e, msg)
+                        AuditFileUnderline = False
+                        If AuditFilePageFull(sender, e) Then Exit Sub
+                        For k = 1 To maxptloadsonspan
+                            AuditFileWrite(e, "Effective slab width - moment design (mm)")
+                            For n = 1 To NoofSpans
+                                msg = Int(CSng(MomWid(n, k)) + 0.5)
+                                If XDist1(n, k) = NO Then msg = "-"
+                                AuditFileX = 42.5 + (n - 1) * 5 - AuditFileTextWidth(e, msg) / 2
+                                AuditFileWrite(e, msg)
+                            Next
+                            AuditFilePrint(e)
+                            If AuditFilePageFull(sender, e) Then Exit Sub
+                            AuditFileWrite(e, "Load value per metre width - moment design (kN/m)")
+                            For n = 1 To NoofSpans
+                                msg = Int(CSng(XDist1(n, k)) * 100 + 0.5) / 100
+                                If CDbl(msg) = 0 Then msg = "-"
+                                AuditFileX = 42.5 + (n - 1) * 5 - AuditFileTextWidth(e, msg) / 2
+                                AuditFileWrite(e, msg)
+                            Next
+                            AuditFilePrint(e)
+                            If AuditFilePageFull(sender, e) Then Exit Sub
+                            AuditFileWrite(e, "Effective slab width - shear design (mm)")
+                            For n = 1 To NoofSpans
+                                msg = Int(CSng(ShearWid(n, k)) + 0.5)
+                                If XDist1(n, k) = NO Then msg = "-"
+                                AuditFileX = 42.5 + (n - 1) * 5 - AuditFileTextWidth(e, msg) / 2
+                                AuditFileWrite(e, msg)
+                            Next
+                            AuditFilePrint(e)
+                            If AuditFilePageFull(sender, e) Then Exit Sub
+                            AuditFileWrite(e, "Load value per metre width - shear design (kN/m)")
+                            For n = 1 To NoofSpans
+                                If XDist1(n, k) <> NO And ShearWid(n, k) > 0 Then
+                                    msg = Int(XDist1(n, k) * MomWid(n, k) / ShearWid(n, k) * 100 + 0.5) / 100
+                                Else
+                                    msg = 0
+                                End If
+                                If CDbl(msg) = 0 Then msg = "-"
+                                AuditFileX = 42.5 + (n - 1) * 5 - AuditFileTextWidth(e, msg) / 2
+                                AuditFileWrite(e, msg)
+                            Next
+                            AuditFilePrint(e)
+                            If AuditFilePageFull(sender, e) Then Exit Sub
+                            AuditFileWrite(e, "Load position (m)")
+                            For n = 1 To NoofSpans
+                                msg = Int(CSng(XDist2(n, k)) + 0.5)
+                                If XDist1(n, k) = NO Then msg = "-"
+                                AuditFileX = 42.5 + (n - 1) * 5 - AuditFileTextWidth(e, msg) / 2
+                                AuditFileWrite(e, msg)
+                            Next
+                            AuditFilePrint(e)
+                            If AuditFilePageFull(sender, e) Then Exit Sub
+                        Next
+                        AuditFilePrint(e)
+                        If AuditFilePageFull(sender, e) Then Exit Sub
+                    Next  'w
+                    If MovingLoad(u) = True And Wheel(u) = True Then
+                        StartMoving = True
+                        EndMoving = False
+                        ThisWheelLength = WheelWidth(u)
+                        ThisWheelSpacing = WheelLength(u)
+                        For w = 0 To MovLdAnalPos(u)
+                            If maxptloadsonspan = 0 Then maxptloadsonspan = 1
+                            For n = 1 To NoofSpans
+                                For Ln = 1 To maxptloadsonspan
+                                    XDist1(n, Ln) = NO
+                                    XDist2(n, Ln) = NO
+                                Next
+                            Next
+                            PA(u) = StartPoint(u) + (EndPoint(u) - StartPoint(u) - ThisWheelSpacing) / MovLdAnalPos(u) * w
+                            TryBendingShear = 2
+                            PTLocation()
+                            TryBendingShear = 1
+                            PTLocation()
+                            maxptloadsonspan = 0
+                            For n = 1 To NoofSpans
+                                Dim NoofPtloadsSpanAdjust As Short
+                                NoofPtloadsSpanAdjust = 0
+                                For Ln = 1 To NoofPtloadonSpan(n)
+                                    If Wheel(PtLdNo(n, Ln)) = True Or MovingLoad(PtLdNo(n, Ln)) = True Then
+                                        XDist1(n, Ln - NoofPtloadsSpanAdjust) = PTLOnSpan(n, Ln)
+                                        XDist2(n, Ln - NoofPtloadsSpanAdjust) = PtLPosOnSpan(n, Ln)
+                                        PtLoadVal(n, Ln - NoofPtloadsSpanAdjust) = PointLoadValue(PtLdNo(n, Ln))
+                                        MomWid(n, Ln - NoofPtloadsSpanAdjust) = MomWidth(n, Ln)
+                                        ShearWid(n, Ln - NoofPtloadsSpanAdjust) = ShearWidth(n, Ln)
+                                    Else
+                                        XDist1(n, Ln - NoofPtloadsSpanAdjust) = NO
+                                        XDist2(n, Ln - NoofPtloadsSpanAdjust) = NO
+                                        MomWid(n, Ln - NoofPtloadsSpanAdjust) = 0
+                                        ShearWid(n, Ln - NoofPtloadsSpanAdjust) = 0
+                                        PtLoadVal(n, Ln - NoofPtloadsSpanAdjust) = 0
+                                        NoofPtloadsSpanAdjust = NoofPtloadsSpanAdjust + 1
+                                    End If
+                                Next
+                                If NoofPtloadonSpan(n) - NoofPtloadsSpanAdjust > maxptloadsonspan Then maxptloadsonspan = NoofPtloadonSpan(n) - NoofPtloadsSpanAdjust
+                            Next
+                            AuditFileUnderline = True
+                            msg = "Wheel load position no " & (w + 1 + MovLdAnalPos(u) + 1)
+                            AuditFileWrite(e, msg)
+                            AuditFileUnderline = False
+                            If AuditFilePageFull(sender, e) Then Exit Sub
+                            For k = 1 To maxptloadsonspan
+                                AuditFileWrite(e, "Effective slab width - moment design (mm)")
+                                For n = 1 To NoofSpans
+                                    msg = Int(CSng(MomWid(n, k)) + 0.5)
+                                    If XDist1(n, k) = NO Then msg = "-"
+                                    AuditFileX = 42.5 + (n - 1) * 5 - AuditFileTextWidth(e, msg) / 2
+                                    AuditFileWrite(e, msg)
+                                Next
+                                AuditFilePrint(e)
+                                If AuditFilePageFull(sender, e) Then Exit Sub
+                                AuditFileWrite(e, "Load value per metre width - moment design (kN/m)")
+                                For n = 1 To NoofSpans
+                                    msg = Int(CSng(XDist1(n, k)) * 100 + 0.5) / 100
+                                    If CDbl(msg) = 0 Then msg = "-"
+                                    AuditFileX = 42.5 + (n - 1) * 5 - AuditFileTextWidth(e, msg) / 2
+                                    AuditFileWrite(e, msg)
+                                Next
+                                AuditFilePrint(e)
+                                If AuditFilePageFull(sender, e) Then Exit Sub
+                                AuditFileWrite(e, "Effective slab width - shear design (mm)")
+                                For n = 1 To NoofSpans
+                                    msg = Int(CSng(ShearWid(n, k)) + 0.5)
+                                    If XDist1(n, k) = NO Then msg = "-"
+                                    AuditFileX = 42.5 + (n - 1) * 5 - AuditFileTextWidth(e, msg) / 2
+                                    AuditFileWrite(e, msg)
+                                Next
+                                AuditFilePrint(e)
+                                If AuditFilePageFull(sender, e) Then Exit Sub
+                                AuditFileWrite(e, "Load value per metre width - shear design (kN/m)")
+                                For n = 1 To NoofSpans
+                                    If XDist1(n, k) <> NO And ShearWid(n, k) > 0 Then
+                                        msg = Int(XDist1(n, k) * MomWid(n, k) / ShearWid(n, k) * 100 + 0.5) / 100
+                                    Else
+                                        msg = 0
+                                    End If
+                                    If CDbl(msg) = 0 Then msg = "-"
+                                    AuditFileX = 42.5 + (n - 1) * 5 - AuditFileTextWidth(e, msg) / 2
+                                    AuditFileWrite(e, msg)
+                                Next
+                                AuditFilePrint(e)
+                                If AuditFilePageFull(sender, e) Then Exit Sub
+                                AuditFileWrite(e, "Load position (m)")
+                                For n = 1 To NoofSpans
+                                    msg = Int(CSng(XDist2(n, k)) + 0.5)
+                                    If XDist1(n, k) = NO Then msg = "-"
+                                    AuditFileX = 42.5 + (n - 1) * 5 - AuditFileTextWidth(e, msg) / 2
+                                    AuditFileWrite(e, msg)
+                                Next
+                                AuditFilePrint(e)
+                                If AuditFilePageFull(sender, e) Then Exit Sub
+                            Next
+                            AuditFilePrint(e)
+                            If AuditFilePageFull(sender, e) Then Exit Sub
+                        Next  'w
+                    End If
+                End If
+            Next
+            TryBendingShear = orgbndshear
+        End If
+        AuditFilePrint(e)
+        AuditFilePrint(e)
+        If AuditFilePageFull(sender, e) Then Exit Sub
+        System.Windows.Forms.Application.DoEvents()
+        If ThisCancel = True Then Exit Sub
+        MessageformForm.lblSubMessage.Text = "Generating deflection data...."
+        MessageformForm.lblSubMessage2.Text = "Step " & thisstep & " of " & MaxSteps
+        MessageformForm.Refresh()
+        If AuditFileLine >= AuditFileResume Then thisstep += 1
+        AuditFileBold = True
+        AuditFileWrite(e, "Deflection criteria")
+        AuditFileBold = False
+        AuditFilePrint(e)
+        If AuditFilePageFull(sender, e) Then Exit Sub
+        If DesignStandard = "AS" Then
+            AuditFileWrite(e, "Total/Incremental limit")
+            For n = 1 To NoofSpans
+                msg = SlabDefCriterion(n)
+                If SlabDefCriterion(n) = "Incremental" Then msg = "Incrm"
+                AuditFileX = 42.5 + (n - 1) * 5 - AuditFileTextWidth(e, msg) / 2
+                AuditFileWrite(e, msg)
+            Next
+            AuditFilePrint(e)
+            If AuditFilePageFull(sender, e) Then Exit Sub
+            AuditFileWrite(e, "Deflection limit = Span/?")
+            For n = 1 To NoofSpans
+                msg = Int(SlabDefLimit(n))
+                AuditFileX = 42.5 + (n - 1) * 5 - AuditFileTextWidth(e, msg) / 2
+                AuditFileWrite(e, msg)
+            Next
+
+        Else
+            AuditFileWrite(e, "Imposed load deflection limit = Span/?")
+            For n = 1 To NoofSpans
+                msg = ImpLoadDefLimit(n)
+                AuditFileX = 42.5 + (n - 1) * 5 - AuditFileTextWidth(e, msg) / 2
+                AuditFileWrite(e, msg)
+            Next
+            AuditFilePrint(e)
+            If AuditFilePageFull(sender, e) Then Exit Sub
+            AuditFileWrite(e, "Max imposed load deflection limit (mm)")
+            For n = 1 To NoofSpans
+                msg = ImpLdDefLimit2(n)
+                AuditFileX = 42.5 + (n - 1) * 5 - AuditFileTextWidth(e, msg) / 2
+                AuditFileWrite(e, msg)
+            Next
+            AuditFilePrint(e)
+            If AuditFilePageFull(sender, e) Then Exit Sub
+            AuditFileWrite(e, "Total deflection limit = Span/?")
+            For n = 1 To NoofSpans
+                msg = Int(SlabDefLimit(n))
+                AuditFileX = 42.5 + (n - 1) * 5 - AuditFileTextWidth(e, msg) / 2
+                AuditFileWrite(e, msg)
+            Next
+
+        End If
+
+        AuditFilePrint(e)
+        AuditFilePrint(e)
+        If AuditFilePageFull(sender, e) Then Exit Sub
+        System.Windows.Forms.Application.DoEvents()
+        If ThisCancel = True Then Exit Sub
+        AuditFileBold = True
+        MessageformForm.lblSubMessage.Text = "Generating load factors...."
+        MessageformForm.lblSubMessage2.Text = "Step " & thisstep & " of " & MaxSteps
+        MessageformForm.Refresh()
+        If AuditFileLine >= AuditFileResume Then thisstep += 1
+        AuditFileWrite(e, "Load factors")
+        AuditFileBold = False
+        AuditFilePrint(e)
+        If AuditFilePageFull(sender, e) Then Exit Sub
+        AuditFileWrite(e, "Dead load factor (max)")
+        For n = 1 To NoofSpans
+            msg = Int(CSng(DeadLoadFacMax) * 100 + 0.5) / 100
+            AuditFileX = 42.5 + (n - 1) * 5 - AuditFileTextWidth(e, msg) / 2
+            AuditFileWrite(e, msg)
+        Next
+        AuditFilePrint(e)
+        If AuditFilePageFull(sender, e) Then Exit Sub
+        AuditFileWrite(e, "Dead load factor (min)")
+        For n = 1 To NoofSpans
+            msg = Int(CSng(DeadLoadFacMin) * 100 + 0.5) / 100
+            AuditFileX = 42.5 + (n - 1) * 5 - AuditFileTextWidth(e, msg) / 2
+            AuditFileWrite(e, msg)
+        Next
+        AuditFilePrint(e)
+        If AuditFilePageFull(sender, e) Then Exit Sub
+        AuditFileWrite(e, "Imposed (live) load factor")
+        For n = 1 To NoofSpans
+            msg = Int(CSng(LiveLoadFac) * 100 + 0.5) / 100
+            AuditFileX = 42.5 + (n - 1) * 5 - AuditFileTextWidth(e, msg) / 2
+            AuditFileWrite(e, msg)
+        Next
+        AuditFilePrint(e)
+        If AuditFilePageFull(sender, e) Then Exit Sub
+
+        If DesignStandard = "AS" Then
+            AuditFileWrite(e, "Short term live load factor (def)")
+            For n = 1 To NoofSpans
+                msg = Int(CSng(ShortTermFac(n)) * 100 + 0.5) / 100
+                AuditFileX = 42.5 + (n - 1) * 5 - AuditFileTextWidth(e, msg) / 2
+                AuditFileWrite(e, msg)
+            Next
+            AuditFilePrint(e)
+            If AuditFilePageFull(sender, e) Then Exit Sub
+            AuditFileWrite(e, "Long term live load factor (def)")
+            For n = 1 To NoofSpans
+                msg = Int(CSng(LongTermFac(n)) * 100 + 0.5) / 100
+                AuditFileX = 42.5 + (n - 1) * 5 - AuditFileTextWidth(e, msg) / 2
+                AuditFileWrite(e, msg)
+            Next
+            AuditFilePrint(e)
+            If AuditFilePageFull(sender, e) Then Exit Sub
+            AuditFileWrite(e, "Factor for creep and shrinkage kcs (def)")
+            For n = 1 To NoofSpans
+                msg = Int(CDbl(kcs(n)) * 100 + 0.5) / 100
+                AuditFileX = 42.5 + (n - 1) * 5 - AuditFileTextWidth(e, msg) / 2
+                AuditFileWrite(e, msg)
+            Next
+            AuditFilePrint(e)
+            If AuditFilePageFull(sender, e) Then Exit Sub
+            AuditFileWrite(e, "Combination live load factor (fire)")
+            For n = 1 To NoofSpans
+                msg = Int(CSng(CombFac(n)) * 100 + 0.5) / 100
+                AuditFileX = 42.5 + (n - 1) * 5 - AuditFileTextWidth(e, msg) / 2
+                AuditFileWrite(e, msg)
+            Next
+            AuditFilePrint(e)
+            If AuditFilePageFull(sender, e) Then Exit Sub
+        Else
+            AuditFileWrite(e, "Proportion of imposed load which is permanent")
+            For n = 1 To NoofSpans
+                msg = "1/3"
+                If Usage = "Storage" Then msg = "1"
+                AuditFileX = 42.5 + (n - 1) * 5 - AuditFileTextWidth(e, msg) / 2
+                AuditFileWrite(e, msg)
+            Next
+            AuditFilePrint(e)
+            If AuditFilePageFull(sender, e) Then Exit Sub
+            AuditFileWrite(e, "Modular ratio for short term loading")
+            For n = 1 To NoofSpans
+                msg = "6"
+                AuditFileX = 42.5 + (n - 1) * 5 - AuditFileTextWidth(e, msg) / 2
+                AuditFileWrite(e, msg)
+            Next
+            AuditFilePrint(e)
+            If AuditFilePageFull(sender, e) Then Exit Sub
+            AuditFileWrite(e, "Modular ratio for long term loading")
+            For n = 1 To NoofSpans
+                msg = "18"
+                AuditFileX = 42.5 + (n - 1) * 5 - AuditFileTextWidth(e, msg) / 2
+                AuditFileWrite(e, msg)
+            Next
+            AuditFilePrint(e)
+            If AuditFilePageFull(sender, e) Then Exit Sub
+            AuditFileWrite(e, "Method of calculating deflection - ")
+            If FlexCrackControl = 3 Then
+                msg = "Using an average I value and patterned imposed loading"
+            Else
+                msg = "Using an accurate method given in BS8110:2 including curvatures due to shrinkage"
+            End If
+            AuditFileWrite(e, msg)
+            AuditFilePrint(e)
+            If AuditFilePageFull(sender, e) Then Exit Sub
+            If FlexCrackControl = 4 Then
+                AuditFileWrite(e, "Creep coefficient")
+                For n = 1 To NoofSpans
+                    msg = Int(PhiCreep(n) * 100 + 0.5) / 100
+                    AuditFileX = 42.5 + (n - 1) * 5 - AuditFileTextWidth(e, msg) / 2
+                    AuditFileWrite(e, msg)
+                Next
+                AuditFilePrint(e)
+                If AuditFilePageFull(sender, e) Then Exit Sub
+                AuditFileWrite(e, "Shrinkage strain (x10^-6)")
+                For n = 1 To NoofSpans
+                    msg = Int(ShrinkStrain(n) * 1000000 * 10 + 0.5) / 10
+                    AuditFileX = 42.5 + (n - 1) * 5 - AuditFileTextWidth(e, msg) / 2
+                    AuditFileWrite(e, msg)
+                Next
+                AuditFilePrint(e)
+                If AuditFilePageFull(sender, e) Then Exit Sub
+            End If
+            If FireResPeriod > 0 Then
+                AuditFileWrite(e, "Imposed load factor for fire conditions")
+                For n = 1 To NoofSpans
+                    msg = Int(CSng(CombFac(n)) * 100 + 0.5) / 100
+                    AuditFileX = 42.5 + (n - 1) * 5 - AuditFileTextWidth(e, msg) / 2
+                    AuditFileWrite(e, msg)
+                Next
+                AuditFilePrint(e)
+                If AuditFilePageFull(sender, e) Then Exit Sub
+            End If
+        End If
+        AuditFilePrint(e)
+        If AuditFilePageFull(sender, e) Then Exit Sub
+
+        HPPlus = 0
+        For n = 1 To NoofSpans
+            If FERStrength(n) > 0 Then HPPlus = 1
+            If PosReoStrength(n) > 0 Then HPPlus = 1
+            If n > 1 Then
+                If NegReoStrength(n) > 0 Then HPPlus = 1
+            End If
+        Next
+        If HPPlus = 1 Then
+            If PrintLineFile < 11240 Then
+                PrintReoDetailsfile(sender, e)
+                If AuditFileSectionDone(11240) Then Exit Sub
+            End If
+        End If
+        For TRY_Renamed = 1 To 185
+            AuditFileWrite(e, "*")
+        Next
+
+        AuditFilePrint(e)
+        System.Windows.Forms.Application.DoEvents()
+        If ThisCancel = True Then Exit Sub
+        MessageformForm.lblSubMessage.Text = "Generating analysis results ...."
+        MessageformForm.lblSubMessage2.Text = "Step " & thisstep & " of " & MaxSteps
+        MessageformForm.Refresh()
+        If AuditFileLine >= AuditFileResume Then thisstep += 1
+        If AuditFilePageFull(sender, e) Then Exit Sub
+        AuditFileBold = True
+        AuditFileWrite(e, "ANALYSIS RESULTS")
+        AuditFilePrint(e)
+        AuditFilePrint(e)
+        System.Windows.Forms.Application.DoEvents()
+        If ThisCancel = True Then Exit Sub
+        MessageformForm.lblSubMessage.Text = "Generating effect from udl on span ...."
+        MessageformForm.lblSubMessage2.Text = "Step " & thisstep & " of " & MaxSteps
+        MessageformForm.Refresh()
+        If AuditFileLine >= AuditFileResume Then thisstep += 1
+        AuditFileX = 7.5
+        AuditFileWrite(e, "Effect of 1kPa load on each span in turn")
+        AuditFileBold = False
+        For TRY_Renamed = 1 To NoofSpans
+            AuditFilePrint(e)
+            AuditFilePrint(e)
+            If AuditFilePageFull(sender, e) Then Exit Sub
+            AuditFileWrite(e, "Load on span (kPa)")
+            For n = 1 To NoofSpans
+                If n = TRY_Renamed Then
+                    msg = NO + 1
+                Else
+                    msg = NO
+                End If
+                AuditFileX = 42.5 + (n - 1) * 5 - AuditFileTextWidth(e, msg) / 2
+                AuditFileWrite(e, msg)
+            Next
+            AuditFilePrint(e)
+            If AuditFilePageFull(sender, e) Then Exit Sub
+            AuditFileWrite(e, "Neg moment at support (kNm/m)")
+            For n = 1 To NoofSpans + 1
+                If n <= NoofSpans Then
+                    disx = -NegativeMomentLiveLoadLHS(TRY_Renamed, n)
+                Else
+                    disx = NegativeMomentLiveLoadRHS(TRY_Renamed, n - 1)
+                End If
+                msg = Int(CSng(disx) * 100 + 0.5) / 100
+                AuditFileX = 40 + (n - 1) * 5 - AuditFileTextWidth(e, msg) / 2
+                AuditFileWrite(e, msg)
+            Next
+            AuditFilePrint(e)
+            If AuditFilePageFull(sender, e) Then Exit Sub
+            AuditFileWrite(e, "Shear force LHS support (kN/m)")
+            For n = 1 To NoofSpans
+                msg = Int(ShearForceLiveLoadLHS(TRY_Renamed, n) * 100 + 0.5) / 100
+                AuditFileX = 40 + (n - 1) * 5 - AuditFileTextWidth(e, msg) / 2
+                AuditFileWrite(e, msg)
+            Next
+            AuditFilePrint(e)
+            If AuditFilePageFull(sender, e) Then Exit Sub
+            AuditFileWrite(e, "Shear force RHS support (kN/m)")
+            For n = 1 To NoofSpans
+                msg = Int(ShearForceLiveLoadRHS(TRY_Renamed, n) * 100 + 0.5) / 100
+                AuditFileX = 45 + (n - 1) * 5 - AuditFileTextWidth(e, msg) / 2
+                AuditFileWrite(e, msg)
+            Next
+
+        Next
+        AuditFilePrint(e)
+        AuditFilePrint(e)
+        If AuditFilePageFull(sender, e) Then Exit Sub
+        If DesignStandard = "AS" And NoofPointloads > 0 Then
+            System.Windows.Forms.Application.DoEvents()
+            If ThisCancel = True Then Exit Sub
+            MessageformForm.lblSubMessage.Text = "Generating effect of point load on span ...."
+            MessageformForm.lblSubMessage2.Text = "Step " & thisstep & " of " & MaxSteps
+            MessageformForm.Refresh()
+            If AuditFileLine >= AuditFileResume Then thisstep += 1
+            AuditFileBold = True
+
+            TotalLiveLoads = 0
+
+            For Ln = 1 To NoofPointloads
+                If LoadClass(Ln) = "Live" Then TotalLiveLoads = TotalLiveLoads + 1
+            Next
+            If TotalLiveLoads > 0 Then
+                AuditFileX = 7.5
+                AuditFileWrite(e, "Effect of each point load on all spans")
+                AuditFileBold = False
+                NoofDeadLoads = 0
+                For Ln = 1 To NoofPointloads
+                    If MovingLoad(Ln) = True Then
+                        StartMoving = True
+                        EndMoving = False
+                        If Wheel(Ln) = True Then
+                            ThisWheelSpacing = WheelWidth(Ln)
+                            ThisWheelLength = WheelLength(Ln)
+                        Else
+                            ThisWheelSpacing = 0
+                            ThisWheelLength = 0
+                        End If
+                        PA(Ln) = StartPoint(Ln)
+                    Else
+                        PA(Ln) = xcoordinate(Ln)
+                    End If
+                Next
+                TryBendingShear = 2
+                PTLocation()
+                TryBendingShear = 1
+                PTLocation()
+
+                For u = 1 To NoofPointloads
+                    If LoadClass(u) = "Dead" Then NoofDeadLoads = NoofDeadLoads + 1
+                    If LoadClass(u) = "Live" Then
+                        w = 0
+                        AuditFilePrint(e)
+                        AuditFilePrint(e)
+                        If AuditFilePageFull(sender, e) Then Exit Sub
+                        IncrementMovLoad = True
+                        LoadMoved = True
+                        Do While IncrementMovLoad = True
+                            Do While LoadMoved = True
+                                AuditFileWrite(e, "Load - moment design(kN/m)")
+                                For n = 1 To NoofSpans
+                                    For k1 = 1 To NoofPtloadonSpan(n)
+                                        If PtLdNo(n, k1) = u Then
+                                            msg = Int(CSng(PTLOnSpan(n, k1)) * 100 + 0.5) / 100
+                                            AuditFileX = 42.5 + (n - 1) * 5 - AuditFileTextWidth(e, msg) / 2
+                                            AuditFileWrite(e, msg)
+                                        End If
+                                    Next
+                                Next
+                                AuditFilePrint(e)
+                                If AuditFilePageFull(sender, e) Then Exit Sub
+                                AuditFileWrite(e, "Load - shear design(kN/m)")
+                                For n = 1 To NoofSpans
+                                    For k1 = 1 To NoofPtloadonSpan(n)
+                                        If PtLdNo(n, k1) = u Then
+                                            If PTLOnSpan(n, k1) <> NO And ShearWidth(n, k1) > 0 Then
+                                                msg = Int(CSng(PTLOnSpan(n, k1) * MomWidth(n, k1) / ShearWidth(n, k1)) * 100 + 0.5) / 100
+                                            Else
+                                                msg = "-"
+                                            End If
+                                            AuditFileX = 42.5 + (n - 1) * 5 - AuditFileTextWidth(e, msg) / 2
+                                            AuditFileWrite(e, msg)
+                                        End If
+                                    Next
+                                Next
+                                AuditFilePrint(e)
+                                If AuditFilePageFull(sender, e) Then Exit Sub
+                                AuditFileWrite(e, "Position of load (mm)")
+                                For n = 1 To NoofSpans
+                                    For k1 = 1 To NoofPtloadonSpan(n)
+                                        If PtLdNo(n, k1) = u Then
+                                            msg = Int(CSng(PtLPosOnSpan(n, k1)) * 100 + 0.5) / 100
+                                            AuditFileX = 42.5 + (n - 1) * 5 - AuditFileTextWidth(e, msg) / 2
+                                            AuditFileWrite(e, msg)
+                                        End If
+                                    Next
+                                Next
+                                AuditFilePrint(e)
+                                If AuditFilePageFull(sender, e) Then Exit Sub
+
+                                AuditFileWrite(e, "Neg moment at support-mom design(kNm/m)")
+                                For n = 1 To NoofSpans + 1
+                                    If n <= NoofSpans Then
+                                        disx = -SaveNegMomLivePtLHS(u, n, 1)
+                                        If MovingLoad(u) = True And Wheel(u) = False And LinkedLoad(2) <> u Then
+                                            disx = -SaveNegMomPtMovLHS(w + 1, n, 1)
+                                        End If
+                                        If Wheel(u) = True Then
+                                            If ThisWheelSpacing = WheelWidth(u) Then
+                                                disx = -SaveNegMomPtMovLHS(w * 2 + 1, n, 1)
+                                            ElseIf ThisWheelSpacing = WheelLength(u) Then
+                                                disx = -SaveNegMomPtMovLHS(w * 2 + (MovLdAnalPos(u) + 1) * 2 + 1, n, 1)
+                                            End If
+
+                                        ElseIf LinkedLoad(2) = u Then
+                                            If ThisWheelSpacing = WheelWidth(LinkedLoad(1)) Then
+                                                disx = -SaveNegMomPtMovLHS(w * 2 + 2, n, 1)
+                                            ElseIf ThisWheelSpacing = WheelLength(LinkedLoad(1)) Then
+                                                disx = -SaveNegMomPtMovLHS(w * 2 + (MovLdAnalPos(LinkedLoad(1)) + 1) * 2 + 2, n, 1)
+                                            End If
+                                        End If
+                                    Else
+                                        disx = SaveNegMomLivePtRHS(u, n - 1, 1)
+                                        If MovingLoad(u) = True And Wheel(u) = False And LinkedLoad(2) <> u Then
+                                            disx = SaveNegMomPtMovRHS(w + 1, n - 1, 1)
+                                        End If
+                                        If Wheel(u) = True Then
+                                            If ThisWheelSpacing = WheelWidth(u) Then
+                                                disx = SaveNegMomPtMovRHS(w * 2 + 1, n - 1, 1)
+                                            ElseIf ThisWheelSpacing = WheelLength(u) Then
+                                                disx = SaveNegMomPtMovRHS(w * 2 + (MovLdAnalPos(u) + 1) * 2 + 1, n - 1, 1)
+                                            End If
+                                        ElseIf LinkedLoad(2) = u Then
+                                            If ThisWheelSpacing = WheelWidth(LinkedLoad(1)) Then
+                                                disx = SaveNegMomPtMovRHS(w * 2 + 2, n - 1, 1)
+                                            ElseIf ThisWheelSpacing = WheelLength(LinkedLoad(1)) Then
+                                                disx = SaveNegMomPtMovRHS(w * 2 + (MovLdAnalPos(LinkedLoad(1)) + 1) * 2 + 2, n - 1, 1)
+                                            End If
+                                        End If
+
+                                    End If
+                                    msg = Int(disx * 100 + 0.5) / 100
+                                    AuditFileX = 40 + (n - 1) * 5 - AuditFileTextWidth(e, msg) / 2
+                                    AuditFileWrite(e, msg)
+                                Next
+                                AuditFilePrint(e)
+                                If AuditFilePageFull(sender, e) Then Exit Sub
+                                AuditFileWrite(e, "Shear force LHS support-mom design (kN/m)")
+                                For n = 1 To NoofSpans
+                                    msg = Int(SaveShearLivePtLHS(u, n, 1) * 100 + 0.5) / 100
+                                    If MovingLoad(u) = True And Wheel(u) = False And LinkedLoad(2) <> u Then
+                                        msg = Int(SaveShearPtMovLHS(w + 1, n, 1) * 100 + 0.5) / 100
+                                    End If
+                                    If Wheel(u) = True Then
+                                        If ThisWheelSpacing = WheelWidth(u) Then
+                                            disx = SaveShearPtMovLHS(w * 2 + 1, n, 1)
+                                        ElseIf ThisWheelSpacing = WheelLength(u) Then
+                                            disx = SaveShearPtMovLHS(w * 2 + (MovLdAnalPos(u) + 1) * 2 + 1, n, 1)
+                                        End If
+                                        msg = Int(disx * 100 + 0.5) / 100
+                                    ElseIf LinkedLoad(2) = u Then
+                                        If ThisWheelSpacing = WheelWidth(LinkedLoad(1)) Then
+                                            disx = SaveShearPtMovLHS(w * 2 + 2, n, 1)
+                                        ElseIf ThisWheelSpacing = WheelLength(LinkedLoad(1)) Then
+                                            disx = SaveShearPtMovLHS(w * 2 + (MovLdAnalPos(LinkedLoad(1)) + 1) * 2 + 2, n, 1)
+                                        End If
+                                        msg = Int(disx * 100 + 0.5) / 100
+                                    End If
+                                    AuditFileX = 40 + (n - 1) * 5 - AuditFileTextWidth(e, msg) / 2
+                                    AuditFileWrite(e, msg)
+                                Next
+                                AuditFilePrint(e)
+                                If AuditFilePageFull(sender, e) Then Exit Sub
+                                AuditFileWrite(e, "Shear force RHS support-mom design (kN/m)")
+                                For n = 1 To NoofSpans
+                                    msg = Int(SaveShearLivePtRHS(u, n, 1) * 100 + 0.5) / 100
+                                    If MovingLoad(u) = True And Wheel(u) = False And LinkedLoad(2) <> u Then
+                                        msg = Int(SaveShearPtMovRHS(w + 1, n, 1) * 100 + 0.5) / 100
+                                    End If
+                                    If Wheel(u) = True Then
+                                        If ThisWheelSpacing = WheelWidth(u) Then
+                                            disx = SaveShearPtMovRHS(w * 2 + 1, n, 1)
+                                        ElseIf ThisWheelSpacing = WheelLength(u) Then
+                                            disx = SaveShearPtMovRHS(w * 2 + (MovLdAnalPos(u) + 1) * 2 + 1, n, 1)
+                                        End If
+                                        msg = Int(disx * 100 + 0.5) / 100
+                                    ElseIf LinkedLoad(2) = u Then
+                                        If ThisWheelSpacing = WheelWidth(LinkedLoad(1)) Then
+                                            disx = SaveShearPtMovRHS(w * 2 + 2, n, 1)
+                                        ElseIf ThisWheelSpacing = WheelLength(LinkedLoad(1)) Then
+                                            disx = SaveShearPtMovRHS(w * 2 + (MovLdAnalPos(LinkedLoad(1)) + 1) * 2 + 2, n, 1)
+                                        End If
+                                        msg = Int(disx * 100 + 0.5) / 100
+                                    End If
+                                    AuditFileX = 45 + (n - 1) * 5 - AuditFileTextWidth(e, msg) / 2
+                                    AuditFileWrite(e, msg)
+                                Next
+                                AuditFilePrint(e)
+                                If AuditFilePageFull(sender, e) Then Exit Sub
+                                AuditFileWrite(e, "Neg moment at support-shear design(kNm/m)")
+                                For n = 1 To NoofSpans + 1
+                                    If n <= NoofSpans Then
+                                        disx = -SaveNegMomLivePtLHS(u, n, 2)
+                                        If MovingLoad(u) = True And Wheel(u) = False And LinkedLoad(2) <> u Then
+                                            disx = -SaveNegMomPtMovLHS(w + 1, n, 2)
+                                        End If
+                                        If Wheel(u) = True Then
+                                            If ThisWheelSpacing = WheelWidth(u) Then
+                                                disx = -SaveNegMomPtMovLHS(w * 2 + 1, n, 2)
+                                            ElseIf ThisWheelSpacing = WheelLength(u) Then
+                                                disx = -SaveNegMomPtMovLHS(w * 2 + (MovLdAnalPos(u) + 1) * 2 + 1, n, 2)
+                                            End If
+                                        ElseIf LinkedLoad(2) = u Then
+                                            If ThisWheelSpacing = WheelWidth(LinkedLoad(1)) Then
+                                                disx = -SaveNegMomPtMovLHS(w * 2 + 2, n, 2)
+                                            ElseIf ThisWheelSpacing = WheelLength(LinkedLoad(1)) Then
+                                                disx = -SaveNegMomPtMovLHS(w * 2 + (MovLdAnalPos(LinkedLoad(1)) + 1) * 2 + 2, n, 2)
+                                            End If
+                                        End If
+                                    Else
+                                        disx = SaveNegMomLivePtRHS(u, n - 1, 2)
+                                        If MovingLoad(u) = True And Wheel(u) = False And LinkedLoad(2) <> u Then
+                                            disx = SaveNegMomPtMovRHS(w + 1, n - 1, 2)
+                                        End If
+                                        If Wheel(u) = True Then
+                                            If ThisWheelSpacing = WheelWidth(u) Then
+                                                disx = SaveNegMomPtMovRHS(w * 2 + 1, n - 1, 2)
+                                            ElseIf ThisWheelSpacing = WheelLength(u) Then
+                                                disx = SaveNegMomPtMovRHS(w * 2 + (MovLdAnalPos(u) + 1) * 2 + 1, n - 1, 2)
+                                            End If
+                                        ElseIf LinkedLoad(2) = u Then
+                                            If ThisWheelSpacing = WheelWidth(LinkedLoad(1)) Then
+                                                disx = SaveNegMomPtMovRHS(w * 2 + 2, n - 1, 2)
+                                            ElseIf ThisWheelSpacing = WheelLength(LinkedLoad(1)) Then
+                                                disx = SaveNegMomPtMovRHS(w * 2 + (MovLdAnalPos(LinkedLoad(1)) + 1) * 2 + 2, n - 1, 2)
+                                            End If
+                                        End If
+                                    End If
+                                    msg = Int(disx * 100 + 0.5) / 100
+                                    AuditFileX = 40 + (n - 1) * 5 - AuditFileTextWidth(e, msg) / 2
+                                    AuditFileWrite(e, msg)
+                                Next
+                                AuditFilePrint(e)
+                                If AuditFilePageFull(sender, e) Then Exit Sub
+                                AuditFileWrite(e, "Shear force LHS support-shear design (kN/m)")
+                                For n = 1 To NoofSpans
+                                    msg = Int(SaveShearLivePtLHS(u, n, 2) * 100 + 0.5) / 100
+                                    If MovingLoad(u) = True And Wheel(u) = False And LinkedLoad(2) <> u Then
+                                        msg = Int(SaveShearPtMovLHS(w + 1, n, 2) * 100 + 0.5) / 100
+                                    End If
+                                    If Wheel(u) = True Then
+                                        If ThisWheelSpacing = WheelWidth(u) Then
+                                            disx = SaveShearPtMovLHS(w * 2 + 1, n, 2)
+                                        ElseIf ThisWheelSpacing = WheelLength(u) Then
+                                            disx = SaveShearPtMovLHS(w * 2 + (MovLdAnalPos(u) + 1) * 2 + 1, n, 2)
+                                        End If
+                                        msg = Int(disx * 100 + 0.5) / 100
+                                    ElseIf LinkedLoad(2) = u Then
+                                        If ThisWheelSpacing = WheelWidth(LinkedLoad(1)) Then
+                                            disx = SaveShearPtMovLHS(w * 2 + 2, n, 2)
+                                        ElseIf ThisWheelSpacing = WheelLength(LinkedLoad(1)) Then
+                                            disx = SaveShearPtMovLHS(w * 2 + (MovLdAnalPos(LinkedLoad(1)) + 1) * 2 + 2, n, 2)
+                                        End If
+                                        msg = Int(disx * 100 + 0.5) / 100
+                                    End If
+                                    AuditFileX = 40 + (n - 1) * 5 - AuditFileTextWidth(e, msg) / 2
+                                    AuditFileWrite(e, msg)
+                                Next
+                                AuditFilePrint(e)
+                                If AuditFilePageFull(sender, e) Then Exit Sub
+                                AuditFileWrite(e, "Shear force RHS support-shear design (kN/m)")
+                                For n = 1 To NoofSpans
+                                    msg = Int(SaveShearLivePtRHS(u, n, 2) * 100 + 0.5) / 100
+                                    If MovingLoad(u) = True And Wheel(u) = False And LinkedLoad(2) <> u Then
+                                        msg = Int(SaveShearPtMovRHS(w + 1, n, 2) * 100 + 0.5) / 100
+                                    End If
+                                    If Wheel(u) = True Then
+                                        If ThisWheelSpacing = WheelWidth(u) Then
+                                            disx = SaveShearPtMovRHS(w * 2 + 1, n, 2)
+                                        ElseIf ThisWheelSpacing = WheelLength(u) Then
+                                            disx = SaveShearPtMovRHS(w * 2 + (MovLdAnalPos(u) + 1) * 2 + 1, n, 2)
+                                        End If
+                                        msg = Int(disx * 100 + 0.5) / 100
+                                    ElseIf LinkedLoad(2) = u Then
+                                        If ThisWheelSpacing = WheelWidth(LinkedLoad(1)) Then
+                                            disx = SaveShearPtMovRHS(w * 2 + 2, n, 2)
+                                        ElseIf ThisWheelSpacing = WheelLength(LinkedLoad(1)) Then
+                                            disx = SaveShearPtMovRHS(w * 2 + (MovLdAnalPos(LinkedLoad(1)) + 1) * 2 + 2, n, 2)
+                                        End If
+                                        msg = Int(disx * 100 + 0.5) / 100
+                                    End If
+                                    AuditFileX = 45 + (n - 1) * 5 - AuditFileTextWidth(e, msg) / 2
+                                    AuditFileWrite(e, msg)
+                                Next
+                                AuditFilePrint(e)
+                                If AuditFilePageFull(sender, e) Then Exit Sub
+                                If Wheel(u) = False Then
+                                    LoadMoved = False
+                                    If LinkedLoad(2) = u Then u = LinkedLoad(1)
+                                Else
+                                    If u <= NoofPointloads Then
+                                        LoadMoved = True
+                                        u = LinkedLoad(2)
+                                    Else
+                                        LoadMoved = False
+                                        u = LinkedLoad(1)
+                                    End If
+                                End If
+                            Loop
+                            If MovingLoad(u) = False Then
+                                IncrementMovLoad = False
+                            Else
+                                If w = MovLdAnalPos(u) Then
+                                    If Wheel(u) = True And ThisWheelSpacing = WheelLength(u) Then
+                                        EndMoving = True
+                                        StartMoving = False
+                                        IncrementMovLoad = False
+                                        LoadMoved = False
+                                    ElseIf Wheel(u) = True And ThisWheelSpacing = WheelWidth(u) Then
+                                        ThisWheelSpacing = WheelLength(u)
+                                        ThisWheelLength = WheelWidth(u)
+                                        PA(u) = StartPoint(u)
+                                        TryBendingShear = 2
+                                        PTLocation()
+                                        TryBendingShear = 1
+                                        PTLocation()
+                                        w = 0
+                                        LoadMoved = True
+                                    ElseIf Wheel(u) = False Then
+                                        IncrementMovLoad = False
+                                        EndMoving = True
+                                        StartMoving = False
+                                    End If
+                                Else
+                                    w = w + 1
+                                    PA(u) = StartPoint(u) + (EndPoint(u) - StartPoint(u) - ThisWheelSpacing) / MovLdAnalPos(u) * w
+                                    TryBendingShear = 2
+                                    PTLocation()
+                                    TryBendingShear = 1
+                                    PTLocation()
+                                    LoadMoved = True
+                                End If
+                            End If
+                        Loop
+
+                    End If
+                Next
+            End If
+        End If
+        AuditFilePrint(e)
+        AuditFilePrint(e)
+        If AuditFilePageFull(sender, e) Then Exit Sub
+        AuditFileBold = True
+        AuditFileWrite(e, "Moments and shears due to uniformly distributed dead load")
+        AuditFileBold = False
+        AuditFilePrint(e)
+        AuditFilePrint(e)
+        If AuditFilePageFull(sender, e) Then Exit Sub
+        System.Windows.Forms.Application.DoEvents()
+        If ThisCancel = True Then Exit Sub
+        MessageformForm.lblSubMessage.Text = "Generating moments and shears due to dead loads ...."
+        MessageformForm.lblSubMessage2.Text = "Step " & thisstep & " of " & MaxSteps
+        MessageformForm.Refresh()
+        If AuditFileLine >= AuditFileResume Then thisstep += 1
+        msg = "Slab dead loads (kPa)"
+        AuditFileWrite(e, msg)
+        For n = 1 To NoofSpans
+            msg = Int(SlabDeadLoad2(n) * 100 + 0.5) / 100
+            AuditFileX = 42.5 + (n - 1) * 5 - AuditFileTextWidth(e, msg) / 2
+            AuditFileWrite(e, msg)
+        Next
+        AuditFilePrint(e)
+        If AuditFilePageFull(sender, e) Then Exit Sub
+        If BandBeam = YES Then
+            msg = "Band beam dead loads (kPa)"
+            AuditFileWrite(e, msg)
+            For n = 1 To NoofSpans + 1
+                If n <= NoofSpans Then
+                    msg = Int(SlabDeadLoad1(n) * 100 + 0.5) / 100
+                Else
+                    msg = Int(SlabDeadLoad3(n - 1) * 100 + 0.5) / 100
+                End If
+                AuditFileX = 40 + (n - 1) * 5 - AuditFileTextWidth(e, msg) / 2
+                AuditFileWrite(e, msg)
+            Next
+            AuditFilePrint(e)
+            If AuditFilePageFull(sender, e) Then Exit Sub
+        End If
+        AuditFileWrite(e, "Neg moment at support (kNm/m)")
+        For n = 1 To NoofSpans + 1
+            NegMomSlabGerman(n) = 0
+            If n <= NoofSpans Then
+                MAXLIVELOADSHEARSLABLHS(n) = 0
+                MAXLIVELOADSHEARSLABRHS(n) = 0
+            End If
+        Next
+        For TRY_Renamed = 1 To NoofSpans
+            For n = 1 To NoofSpans
+                NegMomSlabGerman(n) = NegMomSlabGerman(n) - NegativeMomentDeadLoadLHS(TRY_Renamed, n)
+                MAXLIVELOADSHEARSLABLHS(n) = MAXLIVELOADSHEARSLABLHS(n) + ShearForceDeadLoadLHS(TRY_Renamed, n)
+                MAXLIVELOADSHEARSLABRHS(n) = MAXLIVELOADSHEARSLABRHS(n) + ShearForceDeadLoadRHS(TRY_Renamed, n)
+            Next
+            NegMomSlabGerman(NoofSpans + 1) = NegMomSlabGerman(NoofSpans + 1) + NegativeMomentDeadLoadRHS(TRY_Renamed, NoofSpans)
+        Next
+        For n = 1 To NoofSpans + 1
+            disx = NegMomSlabGerman(n)
+            msg = Int(disx * 100 + 0.5) / 100
+            AuditFileX = 40 + (n - 1) * 5 - AuditFileTextWidth(e, msg) / 2
+            AuditFileWrite(e, msg)
+        Next
+        AuditFilePrint(e)
+        If AuditFilePageFull(sender, e) Then Exit Sub
+        AuditFileWrite(e, "Shear force LHS support (kN/m)")
+        For n = 1 To NoofSpans
+            msg = Int(MAXLIVELOADSHEARSLABLHS(n) * 100 + 0.5) / 100
+            AuditFileX = 40 + (n - 1) * 5 - AuditFileTextWidth(e, msg) / 2
+            AuditFileWrite(e, msg)
+        Next
+        AuditFilePrint(e)
+        If AuditFilePageFull(sender, e) Then Exit Sub
+        AuditFileWrite(e, "Shear force RHS support (kN/m)")
+        For n = 1 To NoofSpans
+
+            msg = Int(MAXLIVELOADSHEARSLABRHS(n) * 100 + 0.5) / 100
+            AuditFileX = 45 + (n - 1) * 5 - AuditFileTextWidth(e, msg) / 2
+            AuditFileWrite(e, msg)
+        Next
+        AuditFilePrint(e)
+        AuditFilePrint(e)
+        If AuditFilePageFull(sender, e) Then Exit Sub
+        If DesignStandard = "AS" And NoofPointloads > 0 And NoofPointloads > TotalLiveLoads Then
+            NoofDeadLoads = 0
+            For Ln = 1 To NoofPointloads
+                If MovingLoad(Ln) = True Then
+                    PA(Ln) = StartPoint(Ln)
+                Else
+                    PA(Ln) = xcoordinate(Ln)
+                End If
+                If LoadClass(Ln) = "Dead" Then NoofDeadLoads = NoofDeadLoads + 1
+            Next
+            TryBendingShear = 2
+            PTLocation()
+            TryBendingShear = 1
+            PTLocation()
+            If NoofDeadLoads > 0 Then
+                For n = 1 To NoofSpans
+                    For k = 1 To 10
+                        XDist1(n, k) = 0
+                        XDist2(n, k) = 0
+                    Next
+                Next
+                NoofDeadLoads = 1
+                For n = 1 To NoofSpans
+                    Dim NoofPtloadsSpanAdjust As Short
+                    NoofPtloadsSpanAdjust = 0
+                    For k1 = 1 To NoofPtloadonSpan(n)
+                        If LoadClass(PtLdNo(n, k1)) = "Dead" Then
+                            NoofPtloadsSpanAdjust = NoofPtloadsSpanAdjust + 1
+                            XDist1(n, NoofPtloadsSpanAdjust) = PTLOnSpan(n, k1)
+                            XDist2(n, NoofPtloadsSpanAdjust) = PtLPosOnSpan(n, k1)
+                            PtLoadVal(n, NoofPtloadsSpanAdjust) = PointLoadValue(PtLdNo(n, k1))
+                            MomWid(n, NoofPtloadsSpanAdjust) = MomWidth(n, k1)
+                            ShearWid(n, NoofPtloadsSpanAdjust) = ShearWidth(n, k1)
+                        End If
+                    Next
+                    If NoofPtloadsSpanAdjust > NoofDeadLoads Then
+                        NoofDeadLoads = NoofPtloadsSpanAdjust
+                    End If
+                Next
+                AuditFileBold = True
+                AuditFileWrite(e, "Moments and shears due to point dead load")
+                AuditFileBold = False
+
+                For k = 1 To NoofDeadLoads
+                    AuditFilePrint(e)
+                    AuditFilePrint(e)
+                    If AuditFilePageFull(sender, e) Then Exit Sub
+                    AuditFileWrite(e, "Load - mom design (kN/m)")
+                    For n = 1 To NoofSpans
+                        If XDist1(n, k) > 0 Then
+                            msg = Int(CSng(XDist1(n, k)) * 100 + 0.5) / 100
+                        Else
+                            msg = "-"
+                        End If
+                        AuditFileX = 42.5 + (n - 1) * 5 - AuditFileTextWidth(e, msg) / 2
+                        AuditFileWrite(e, msg)
+                    Next
+                    AuditFilePrint(e)
+                    If AuditFilePageFull(sender, e) Then Exit Sub
+                    AuditFileWrite(e, "Load - shear design (kN/m)")
+                    For n = 1 To NoofSpans
+                        If XDist1(n, k) > 0 Then
+                            If ShearWid(n, k) > 0 Then
+                                msg = Int(CSng(XDist1(n, k) * MomWid(n, k) / ShearWid(n, k)) * 100 + 0.5) / 100
+                            Else
+                                msg = "-"
+                            End If
+                        Else
+                            msg = "-"
+                        End If
+                        AuditFileX = 42.5 + (n - 1) * 5 - AuditFileTextWidth(e, msg) / 2
+                        AuditFileWrite(e, msg)
+                    Next
+                    AuditFilePrint(e)
+                    If AuditFilePageFull(sender, e) Then Exit Sub
+                    AuditFileWrite(e, "Position of load (mm)")
+                    For n = 1 To NoofSpans
+                        If XDist1(n, k) > 0 Then
+                            msg = Int(CSng(XDist2(n, k)) * 100 + 0.5) / 100
+                        Else
+                            msg = "-"
+                        End If
+                        AuditFileX = 42.5 + (n - 1) * 5 - AuditFileTextWidth(e, msg) / 2
+                        AuditFileWrite(e, msg)
+                    Next
+                Next
+                AuditFilePrint(e)
+                If AuditFilePageFull(sender, e) Then Exit Sub
+                AuditFileWrite(e, "Neg moment at support - mom design(kNm/m)")
+                For n = 1 To NoofSpans + 1
+                    If n <= NoofSpans Then
+                        disx = -SaveNegMomLivePtLHS(0, n, 1)
+                    Else
+                        disx = SaveNegMomLivePtRHS(0, n - 1, 1)
+                    End If
+                    msg = Int(disx * 100 + 0.5) / 100
+                    AuditFileX = 40 + (n - 1) * 5 - AuditFileTextWidth(e, msg) / 2
+                    AuditFileWrite(e, msg)
+                Next
+                AuditFilePrint(e)
+                If AuditFilePageFull(sender, e) Then Exit Sub
+                AuditFileWrite(e, "Shear force LHS support - mom design (kN/m)")
+                For n = 1 To NoofSpans
+                    msg = Int(SaveShearLivePtLHS(0, n, 1) * 100 + 0.5) / 100
+                    AuditFileX = 40 + (n - 1) * 5 - AuditFileTextWidth(e, msg) / 2
+                    AuditFileWrite(e, msg)
+                Next
+                AuditFilePrint(e)
+                If AuditFilePageFull(sender, e) Then Exit Sub
+                AuditFileWrite(e, "Shear force RHS support -  mom design (kN/m)")
+                For n = 1 To NoofSpans
+                    msg = Int(SaveShearLivePtRHS(0, n, 1) * 100 + 0.5) / 100
+                    AuditFileX = 45 + (n - 1) * 5 - AuditFileTextWidth(e, msg) / 2
+                    AuditFileWrite(e, msg)
+                Next
+                AuditFilePrint(e)
+                If AuditFilePageFull(sender, e) Then Exit Sub
+                AuditFileWrite(e, "Neg moment at support - shear design(kNm/m)")
+                For n = 1 To NoofSpans + 1
+                    If n <= NoofSpans Then
+                        disx = -SaveNegMomLivePtLHS(0, n, 2)
+                    Else
+                        disx = SaveNegMomLivePtRHS(0, n - 1, 2)
+                    End If
+                    msg = Int(disx * 100 + 0.5) / 100
+                    AuditFileX = 40 + (n - 1) * 5 - AuditFileTextWidth(e, msg) / 2
+                    AuditFileWrite(e, msg)
+                Next
+                AuditFilePrint(e)
+                If AuditFilePageFull(sender, e) Then Exit Sub
+                AuditFileWrite(e, "Shear force LHS support - shear design (kN/m)")
+                For n = 1 To NoofSpans
+                    msg = Int(SaveShearLivePtLHS(0, n, 2) * 100 + 0.5) / 100
+                    AuditFileX = 40 + (n - 1) * 5 - AuditFileTextWidth(e, msg) / 2
+                    AuditFileWrite(e, msg)
+                Next
+                AuditFilePrint(e)
+                If AuditFilePageFull(sender, e) Then Exit Sub
+                AuditFileWrite(e, "Shear force RHS support -  shear design (kN/m)")
+                For n = 1 To NoofSpans
+                    msg = Int(SaveShearLivePtRHS(0, n, 2) * 100 + 0.5) / 100
+                    AuditFileX = 45 + (n - 1) * 5 - AuditFileTextWidth(e, msg) / 2
+                    AuditFileWrite(e, msg)
+                Next
+                AuditFilePrint(e)
+                If AuditFilePageFull(sender, e) Then Exit Sub
+            End If
+        End If
+        AuditFilePrint(e)
+        AuditFilePrint(e)
+        If AuditFilePageFull(sender, e) Then Exit Sub
+
+        System.Windows.Forms.Application.DoEvents()
+        If ThisCancel = True Then Exit Sub
+        MessageformForm.lblSubMessage.Text = "Generating effects due to patterned live loads...."
+        MessageformForm.lblSubMessage2.Text = "Step " & thisstep & " of " & MaxSteps
+        MessageformForm.Refresh()
+        If AuditFileLine >= AuditFileResume Then thisstep += 1
+
+        If PrintLineFile < 12340 Then
+            PrintingPatternLoadCombosFile(sender, e)
+            If AuditFileSectionDone(12340) Then Exit Sub
+        End If
+        AuditFileBold = True
+        If DesignStandard = "AS" Then
+            System.Windows.Forms.Application.DoEvents()
+            If ThisCancel = True Then Exit Sub
+            msg = "Maximum moments and shears due to short term loads"
+            MessageformForm.lblSubMessage.Text = "Generating effects due to short term loads...."
+            MessageformForm.lblSubMessage2.Text = "Step " & thisstep & " of " & MaxSteps
+            MessageformForm.Refresh()
+            If AuditFileLine >= AuditFileResume Then thisstep += 1
+        Else
+            msg = "Maximum moments and shears due unfactored total loads"
+        End If
+        AuditFileWrite(e, msg)
+        AuditFileBold = False
+        AuditFilePrint(e)
+        AuditFilePrint(e)
+        If AuditFilePageFull(sender, e) Then Exit Sub
+        AuditFileUnderline = True
+        If DesignStandard = "AS" Then
+            AuditFileWrite(e, "Short term live load")
+        Else
+            AuditFileWrite(e, "Total load on all spans")
+        End If
+        AuditFileUnderline = False
+        AuditFilePrint(e)
+        If AuditFilePageFull(sender, e) Then Exit Sub
+        If DesignStandard = "AS" Then
+            AuditFileWrite(e, "Short term udl on span (kPa)")
+        Else
+            AuditFileWrite(e, "Total load on span (kPa)")
+        End If
+        For n = 1 To NoofSpans
+            If DesignStandard = "AS" Then
+                msg = SlabDeadLoad2(n) + ShortTermFac(n) * ImposedLoad(n)
+            Else
+                msg = SlabDeadLoad2(n) + ImposedLoad(n)
+            End If
+            msg = Int(CDbl(msg) * 100 + 0.5) / 100
+            AuditFileX = 42.5 + (n - 1) * 5 - AuditFileTextWidth(e, msg) / 2
+            AuditFileWrite(e, msg)
+        Next
+        If BandBeam = YES Then
+            AuditFilePrint(e)
+            If AuditFilePageFull(sender, e) Then Exit Sub
+            AuditFileWrite(e, "Short term udl on band beam (kPa)")
+            For n = 1 To NoofSpans + 1
+                If n <= NoofSpans Then
+                    msg = SlabDeadLoad1(n) + ShortTermFac(n) * ImposedLoad(n)
+                End If
+                If n = NoofSpans + 1 Then
+                    msg = SlabDeadLoad3(n - 1) + ShortTermFac(n - 1) * ImposedLoad(n - 1)
+                End If
+                If n > 1 And n < NoofSpans + 1 Then
+                    If SlabDeadLoad3(n - 1) + ShortTermFac(n - 1) * ImposedLoad(n - 1) > CDbl(msg) Then
+                        msg = SlabDeadLoad3(n - 1) + ShortTermFac(n - 1) * ImposedLoad(n - 1)
+                    End If
+                End If
+                msg = Int(CDbl(msg) * 100 + 0.5) / 100
+                AuditFileX = 40 + (n - 1) * 5 - AuditFileTextWidth(e, msg) / 2
+                AuditFileWrite(e, msg)
+            Next
+        End If
+        If DesignStandard = "AS" And NoofPointloads > 0 Then
+            For k1 = 1 To NoofPointloads
+                PA(k1) = xcoordinate(k1)
+                If MovingLoad(k1) = True Then PA(k1) = StartPoint(k1)
+                If Wheel(k1) = True Then
+                    ThisWheelSpacing = WheelWidth(k1)
+                    ThisWheelLength = WheelLength(k1)
+                End If
+            Next
+            PTLocation()
+            AuditFilePrint(e)
+            If AuditFilePageFull(sender, e) Then Exit Sub
+            AuditFileWrite(e, "Short term point loads (kN/m)")
+            NoofPtloads = 1
+            For n = 1 To NoofSpans
+                If NoofPtloadonSpan(n) > NoofPtloads Then
+                    NoofPtloads = NoofPtloadonSpan(n)
+                End If
+            Next
+            For k1 = 1 To NoofPtloads
+                For n = 1 To NoofSpans
+                    If PtLdNo(n, k1) > 0 Then
+                        If LoadClass(PtLdNo(n, k1)) = "Dead" Then
+                            msg = Int(CSng(PTLOnSpan(n, k1) * 1) * 100 + 0.5) / 100
+                        ElseIf LoadClass(PtLdNo(n, k1)) = "Live" Or PtLdNo(n, k1) = LinkedLoad(2) Then
+                            msg = Int(CSng(PTLOnSpan(n, k1) * ShortTermFac(n)) * 100 + 0.5) / 100
+                        End If
+                    Else
+                        msg = "-"
+                    End If
+                    AuditFileX = 40 + (n - 1) * 5 - AuditFileTextWidth(e, msg) / 2
+                    AuditFileWrite(e, msg)
+                Next
+                AuditFilePrint(e)
+                If AuditFilePageFull(sender, e) Then Exit Sub
+            Next
+        Else
+            AuditFilePrint(e)
+            If AuditFilePageFull(sender, e) Then Exit Sub
+        End If
+        If DesignStandard = "AS" Then
+            AuditFileWrite(e, "Max neg moment at support (kNm/m)")
+        Else
+            AuditFileWrite(e, "Neg moment at support (kNm/m)")
+        End If
+        For n = 1 To NoofSpans + 1
+            If n <= NoofSpans Then
+                If DesignStandard = "AS" Then
+                    disx = MaxSlabNegMomShortTermLHS(n)
+                Else
+                    disx = NegMomSlabLHS(3 + NoofSpans, n)
+                End If
+            End If
+            If n = NoofSpans + 1 Then
+                If DesignStandard = "AS" Then
+                    disx = -MaxSlabNegMomShortTermRHS(n - 1)
+                Else
+                    disx = -NegMomSlabRHS(3 + NoofSpans, n - 1)
+                End If
+            End If
+            msg = Int(CSng(disx) * 100 + 0.5) / 100
+            AuditFileX = 40 + (n - 1) * 5 - AuditFileTextWidth(e, msg) / 2
+            AuditFileWrite(e, msg)
+        Next
+        AuditFilePrint(e)
+        If AuditFilePageFull(sender, e) Then Exit Sub
+        msg = "Shear force LHS support (kN/m)"
+        AuditFileWrite(e, msg)
+        For n = 1 To NoofSpans
+            If DesignStandard = "AS" Then
+                msg = Int(CSng(MaxSlabShearShortTermLHS(n)) * 100 + 0.5) / 100
+            Else
+                msg = Int(ShearSlabLHS(3 + NoofSpans, n) * 100 + 0.5) / 100
+            End If
+            AuditFileX = 40 + (n - 1) * 5 - AuditFileTextWidth(e, msg) / 2
+            AuditFileWrite(e, msg)
+        Next
+        AuditFilePrint(e)
+        If AuditFilePageFull(sender, e) Then Exit Sub
+        msg = "Shear force RHS support (kN/m)"
+        AuditFileWrite(e, msg)
+        For n = 1 To NoofSpans
+            If DesignStandard = "AS" Then
+                msg = Int(CSng(MaxSlabShearShortTermRHS(n)) * 100 + 0.5) / 100
+            Else
+                msg = Int(ShearSlabRHS(3 + NoofSpans, n) * 100 + 0.5) / 100
+            End If
+            AuditFileX = 45 + (n - 1) * 5 - AuditFileTextWidth(e, msg) / 2
+            AuditFileWrite(e, msg)
+        Next
+        If DesignStandard = "AS" Then
+            AuditFilePrint(e)
+            If AuditFilePageFull(sender, e) Then Exit Sub
+            AuditFileWrite(e, "Max positive moment in span (kNm/m)")
+            For n = 1 To NoofSpans
+                If DesignStandard = "AS" Then
+                    msg = MaxSlabPosMomShortTerm(n)
+                Else
+                    msg = PosMomSlab(3 + NoofSpans, n)
+                End If
+                msg = Int(CDbl(msg) * 100 + 0.5) / 100
+                AuditFileX = 42.5 + (n - 1) * 5 - AuditFileTextWidth(e, msg) / 2
+                AuditFileWrite(e, msg)
+            Next
+            AuditFilePrint(e)
+            If AuditFilePageFull(sender, e) Then Exit Sub
+            AuditFileWrite(e, "Position of max pos mom from LHS support(m)")
+            For n = 1 To NoofSpans
+                msg = PosMomPostn(n)
+                msg = Int(CDbl(msg) * 100 + 0.5) / 100
+                AuditFileX = 42.5 + (n - 1) * 5 - AuditFileTextWidth(e, msg) / 2
+                AuditFileWrite(e, msg)
+            Next
+        End If
+        If DesignStandard = "AS" And Standard = "Amended" And FlexCrackControl = 1 Then
+            AuditFilePrint(e)
+            AuditFilePrint(e)
+            If AuditFilePageFull(sender, e) Then Exit Sub
+            AuditFileUnderline = True
+            AuditFileWrite(e, "Full unfactored live load")
+            AuditFileUnderline = False
+            AuditFilePrint(e)
+            If AuditFilePageFull(sender, e) Then Exit Sub
+            AuditFileWrite(e, "Unfactored udl on span (kPa)")
+            For n = 1 To NoofSpans
+                msg = SlabDeadLoad2(n) + 1 * ImposedLoad(n)
+                msg = Int(CDbl(msg) * 100 + 0.5) / 100
+                AuditFileX = 42.5 + (n - 1) * 5 - AuditFileTextWidth(e, msg) / 2
+                AuditFileWrite(e, msg)
+            Next
+            If BandBeam = YES Then
+                AuditFilePrint(e)
+                If AuditFilePageFull(sender, e) Then Exit Sub
+                AuditFileWrite(e, "Unfactored udl on band beam (kPa)")
+                For n = 1 To NoofSpans + 1
+                    If n <= NoofSpans Then
+                        msg = SlabDeadLoad1(n) + 1 * ImposedLoad(n)
+                    End If
+                    If n = NoofSpans + 1 Then
+                        msg = SlabDeadLoad3(n - 1) + 1 * ImposedLoad(n - 1)
+                    End If
+                    If n > 1 And n < NoofSpans + 1 Then
+                        If SlabDeadLoad3(n - 1) + ShortTermFac(n - 1) * ImposedLoad(n - 1) > CDbl(msg) Then
+                            msg = SlabDeadLoad3(n - 1) + 1 * ImposedLoad(n - 1)
+                        End If
+                    End If
+                    msg = Int(CDbl(msg) * 100 + 0.5) / 100
+                    AuditFileX = 40 + (n - 1) * 5 - AuditFileTextWidth(e, msg) / 2
+                    AuditFileWrite(e, msg)
+                Next
+            End If
+            AuditFilePrint(e)
+            If AuditFilePageFull(sender, e) Then Exit Sub
+            If DesignStandard = "AS" And NoofPointloads > 0 Then
+                For k1 = 1 To NoofPointloads
+                    PA(k1) = xcoordinate(k1)
+                    If MovingLoad(k1) = True Then PA(k1) = StartPoint(k1)
+                    If Wheel(k1) = True Then
+                        ThisWheelSpacing = WheelWidth(k1)
+                        ThisWheelLength = WheelLength(k1)
+                    End If
+                Next
+                PTLocation()
+                AuditFileWrite(e, "Unfactored point loads (kN/m)")
+                NoofPtloads = 1
+                For n = 1 To NoofSpans
+                    If NoofPtloadonSpan(n) > NoofPtloads Then
+                        NoofPtloads = NoofPtloadonSpan(n)
+                    End If
+                Next
+                For k1 = 1 To NoofPtloads
+                    For n = 1 To NoofSpans
+                        If PtLdNo(n, k1) > 0 Then
+                            If LoadClass(PtLdNo(n, k1)) = "Dead" Then
+                                msg = Int(CSng(PTLOnSpan(n, k1) * 1) * 100 + 0.5) / 100
+                            ElseIf LoadClass(PtLdNo(n, k1)) = "Live" Or PtLdNo(n, k1) = LinkedLoad(2) Then
+                                msg = Int(CSng(PTLOnSpan(n, k1) * 1) * 100 + 0.5) / 100
+                            End If
+                        Else
+                            msg = "-"
+                        End If
+                        AuditFileX = 40 + (n - 1) * 5 - AuditFileTextWidth(e, msg) / 2
+                        AuditFileWrite(e, msg)
+                    Next
+                    AuditFilePrint(e)
+                    If AuditFilePageFull(sender, e) Then Exit Sub
+                Next
+            End If
+            AuditFileWrite(e, "Max neg moment at support (kNm/m)")
+            For n = 1 To NoofSpans + 1
+                If n <= NoofSpans Then
+                    disx = MaxSlabNegMomShortTerm1LHS(n)
+                End If
+                If n = NoofSpans + 1 Then
+                    disx = -MaxSlabNegMomShortTerm1RHS(n - 1)
+                End If
+                msg = Int(CSng(disx) * 100 + 0.5) / 100
+                AuditFileX = 40 + (n - 1) * 5 - AuditFileTextWidth(e, msg) / 2
+                AuditFileWrite(e, msg)
+            Next
+            AuditFilePrint(e)
+            If AuditFilePageFull(sender, e) Then Exit Sub
+            msg = "Shear force LHS support (kN/m)"
+            AuditFileWrite(e, msg)
+            For n = 1 To NoofSpans
+                msg = Int(CSng(MaxSlabShearShortTerm1LHS(n)) * 100 + 0.5) / 100
+                AuditFileX = 40 + (n - 1) * 5 - AuditFileTextWidth(e, msg) / 2
+                AuditFileWrite(e, msg)
+            Next
+            AuditFilePrint(e)
+            If AuditFilePageFull(sender, e) Then Exit Sub
+            msg = "Shear force RHS support (kN/m)"
+            AuditFileWrite(e, msg)
+            For n = 1 To NoofSpans
+                msg = Int(CSng(MaxSlabShearShortTerm1RHS(n)) * 100 + 0.5) / 100
+                AuditFileX = 45 + (n - 1) * 5 - AuditFileTextWidth(e, msg) / 2
+                AuditFileWrite(e, msg)
+            Next
+            AuditFilePrint(e)
+            If AuditFilePageFull(sender, e) Then Exit Sub
+            AuditFileWrite(e, "Max positive moment in span (kNm/m)")
+            For n = 1 To NoofSpans
+                msg = MaxSlabPosMomShortTerm1(n)
+                msg = Int(CDbl(msg) * 100 + 0.5) / 100
+                AuditFileX = 42.5 + (n - 1) * 5 - AuditFileTextWidth(e, msg) / 2
+                AuditFileWrite(e, msg)
+            Next
+            AuditFilePrint(e)
+            If AuditFilePageFull(sender, e) Then Exit Sub
+        End If
+        AuditFilePrint(e)
+        AuditFilePrint(e)
+        If AuditFilePageFull(sender, e) Then Exit Sub
+
+        If DesignStandard = "AS" Then
+            AuditFileBold = True
+            System.Windows.Forms.Application.DoEvents()
+            If ThisCancel = True Then Exit Sub
+            MessageformForm.lblSubMessage.Text = "Generating effects due to long term deflection loads"
+            MessageformForm.lblSubMessage2.Text = "Step " & thisstep & " of " & MaxSteps
+            MessageformForm.Refresh()
+            If AuditFileLine >= AuditFileResume Then thisstep += 1
+            msg = "Moments, shears and deflections due to long term deflection loads"
+            AuditFileWrite(e, msg)
+            AuditFileBold = False
+            AuditFilePrint(e)
+            AuditFilePrint(e)
+            If AuditFilePageFull(sender, e) Then Exit Sub
+            AuditFileUnderline = True
+            AuditFileWrite(e, "Long term loads on all spans")
+            AuditFilePrint(e)
+            AuditFileUnderline = False
+            If AuditFilePageFull(sender, e) Then Exit Sub
+            AuditFileWrite(e, "Long term udl on span (kPa)")
+            For n = 1 To NoofSpans
+                msg = FdefSlab2(n)
+                msg = Int(CDbl(msg) * 100 + 0.5) / 100
+                AuditFileX = 42.5 + (n - 1) * 5 - AuditFileTextWidth(e, msg) / 2
+                AuditFileWrite(e, msg)
+            Next
+            AuditFilePrint(e)
+            If AuditFilePageFull(sender, e) Then Exit Sub
+            If BandBeam = YES Then
+                AuditFileWrite(e, "Long term udl on band beam (kPa)")
+                For n = 1 To NoofSpans + 1
+                    If n <= NoofSpans Then
+                        msg = FdefSlab1(n)
+                    End If
+                    If n = NoofSpans + 1 Then
+                        msg = FdefSlab3(n - 1)
+                    End If
+                    If n > 1 And n <= NoofSpans Then
+                        If FdefSlab3(n - 1) > CDbl(msg) Then
+                            msg = FdefSlab3(n - 1)
+                        End If
+                    End If
+                    msg = Int(CDbl(msg) * 100 + 0.5) / 100
+                    AuditFileX = 40 + (n - 1) * 5 - AuditFileTextWidth(e, msg) / 2
+                    AuditFileWrite(e, msg)
+                Next
+                AuditFilePrint(e)
+                If AuditFilePageFull(sender, e) Then Exit Sub
+            End If
+            If DesignStandard = "AS" And NoofPointloads > 0 Then
+                For k1 = 1 To NoofPointloads
+                    PA(k1) = xcoordinate(k1)
+                    If MovingLoad(k1) = True Then PA(k1) = StartPoint(k1)
+                    If Wheel(k1) = True Then
+                        ThisWheelSpacing = WheelWidth(k1)
+                        ThisWheelLength = WheelLength(k1)
+                    End If
+                Next
+                PTLocation()
+                AuditFileWrite(e, "Long term point loads (kN/m)")
+                NoofPtloads = 1
+                For n = 1 To NoofSpans
+                    If NoofPtloadonSpan(n) > NoofPtloads Then
+                        NoofPtloads = NoofPtloadonSpan(n)
+                    End If
+                Next
+                For k1 = 1 To NoofPtloads
+                    For n = 1 To NoofSpans
+                        If PtLdNo(n, k1) > 0 Then
+                            If LoadClass(PtLdNo(n, k1)) = "Dead" Then
+                                If SlabDefCriterion(n) = "Total" Then
+                                    msg = Int(PTLOnSpan(n, k1) * (1 + kcs(n)) * 100 + 0.5) / 100
+                                Else
+                                    msg = Int(PTLOnSpan(n, k1) * kcs(n) * 100 + 0.5) / 100
+                                End If
+                            ElseIf LoadClass(PtLdNo(n, k1)) = "Live" Or PtLdNo(n, k1) = LinkedLoad(2) Then
+                                msg = Int(PTLOnSpan(n, k1) * (ShortTermFac(n) + kcs(n) * LongTermFac(n)) * 100 + 0.5) / 100
+                            End If
+                        Else
+                            msg = "-"
+                        End If
+                        AuditFileX = 40 + (n - 1) * 5 - AuditFileTextWidth(e, msg) / 2
+                        AuditFileWrite(e, msg)
+                    Next
+                    AuditFilePrint(e)
+                    If AuditFilePageFull(sender, e) Then Exit Sub
+                Next
+            End If
+            AuditFileWrite(e, "Effective I value of slab (10^8 mm4/m)")
+            For n = 1 To NoofSpans
+                msg = ISlab2(n) / 100000000
+                msg = Int(CDbl(msg) * 100 + 0.5) / 100
+                AuditFileX = 42.5 + (n - 1) * 5 - AuditFileTextWidth(e, msg) / 2
+                AuditFileWrite(e, msg)
+            Next
+            If BandBeam = YES Then
+                AuditFilePrint(e)
+                If AuditFilePageFull(sender, e) Then Exit Sub
+                AuditFileWrite(e, "I value of band beams (10^8 mm4/m)")
+                For n = 1 To NoofSpans + 1
+                    If n <= NoofSpans Then
+                        msg = ISlab1(n) / 100000000
+                    Else
+                        msg = ISlab3(n - 1) / 100000000
+                    End If
+                    msg = Int(CDbl(msg) * 100 + 0.5) / 100
+                    AuditFileX = 40 + (n - 1) * 5 - AuditFileTextWidth(e, msg) / 2
+                    AuditFileWrite(e, msg)
+                Next
+            End If
+            AuditFilePrint(e)
+            If AuditFilePageFull(sender, e) Then Exit Sub
+            AuditFileWrite(e, "Neg moment at support (kNm/m)")
+            For n = 1 To NoofSpans + 1
+                If n <= NoofSpans Then
+                    disx = NegMomSlabLHS(3 + NoofSpans, n)
+                End If
+                If n = NoofSpans + 1 Then
+                    disx = -NegMomSlabRHS(3 + NoofSpans, n - 1)
+                End If
+                msg = Int(CSng(disx) * 100 + 0.5) / 100
+                AuditFileX = 40 + (n - 1) * 5 - AuditFileTextWidth(e, msg) / 2
+                AuditFileWrite(e, msg)
+            Next
+            AuditFilePrint(e)
+            If AuditFilePageFull(sender, e) Then Exit Sub
+            msg = "Shear force LHS support (kN/m)"
+            AuditFileWrite(e, msg)
+            For n = 1 To NoofSpans
+                msg = Int(ShearSlabLHS(3 + NoofSpans, n) * 100 + 0.5) / 100
+                AuditFileX = 40 + (n - 1) * 5 - AuditFileTextWidth(e, msg) / 2
+                AuditFileWrite(e, msg)
+            Next
+            AuditFilePrint(e)
+            If AuditFilePageFull(sender, e) Then Exit Sub
+            msg = "Shear force RHS support (kN/m)"
+            AuditFileWrite(e, msg)
+            For n = 1 To NoofSpans
+                msg = Int(ShearSlabRHS(3 + NoofSpans, n) * 100 + 0.5) / 100
+                AuditFileX = 45 + (n - 1) * 5 - AuditFileTextWidth(e, msg) / 2
+                AuditFileWrite(e, msg)
+            Next
+            AuditFilePrint(e)
+            If AuditFilePageFull(sender, e) Then Exit Sub
+            AuditFileWrite(e, "Max deflection in span (mm)")
+            For n = 1 To NoofSpans
+                msg = MaxSlabDef(n)
+                msg = Int(CDbl(msg) * 100 + 0.5) / 100
+                AuditFileX = 42.5 + (n - 1) * 5 - AuditFileTextWidth(e, msg) / 2
+                AuditFileWrite(e, msg)
+            Next
+            AuditFilePrint(e)
+            If AuditFilePageFull(sender, e) Then Exit Sub
+            AuditFileWrite(e, "Min deflection in span (mm)")
+            For n = 1 To NoofSpans
+                msg = MinSlabDef(n)
+                msg = Int(CDbl(msg) * 100 + 0.5) / 100
+                AuditFileX = 42.5 + (n - 1) * 5 - AuditFileTextWidth(e, msg) / 2
+                AuditFileWrite(e, msg)
+            Next
+            AuditFilePrint(e)
+            AuditFilePrint(e)
+            If AuditFilePageFull(sender, e) Then Exit Sub
+        End If
+        For n = 1 To 185
+            AuditFileWrite(e, "*")
+        Next
+        AuditFilePrint(e)
+
+        If AuditFilePageFull(sender, e) Then Exit Sub
+        AuditFileBold = True
+        System.Windows.Forms.Application.DoEvents()
+        If ThisCancel = True Then Exit Sub
+        AuditFileWrite(e, "DESIGN RESULTS")
+        MessageformForm.lblSubMessage.Text = "Generating design results...."
+        MessageformForm.lblSubMessage2.Text = "Step " & thisstep & " of " & MaxSteps
+        MessageformForm.Refresh()
+        If AuditFileLine >= AuditFileResume Then thisstep += 1
+        AuditFilePrint(e)
+        AuditFilePrint(e)
+        If AuditFilePageFull(sender, e) Then Exit Sub
+        AuditFileBold = True
+        AuditFileUnderline = True
+        If DesignStandard = "AS" Then
+            msg = "Design for Strength Limit State"
+        Else
+            msg = "Design for Ultimate Limit State"
+        End If
+        AuditFileWrite(e, msg)
+        AuditFileUnderline = False
+        AuditFilePrint(e)
+        AuditFilePrint(e)
+        System.Windows.Forms.Application.DoEvents()
+        If ThisCancel = True Then Exit Sub
+        MessageformForm.lblSubMessage.Text = "Generating positive moment design results ...."
+        MessageformForm.lblSubMessage2.Text = "Step " & thisstep & " of " & MaxSteps
+        MessageformForm.Refresh()
+        If AuditFileLine >= AuditFileResume Then thisstep += 1
+        If AuditFilePageFull(sender, e) Then Exit Sub
+        If DesignStandard = "AS" Then
+            msg = "Design for Positive Moment Capacity using Partial Shear Connection Theory"
+        Else
+            msg = "Design for Max Positive Moment Capacity assuming Full Shear Connection"
+        End If
+        AuditFileWrite(e, msg)
+        AuditFilePrint(e)
+        AuditFileBold = False
+        If AuditFilePageFull(sender, e) Then Exit Sub
+        AuditFileBold = True
+        AuditFileWrite(e, "NOTE: Checks carried out within slab sections where decking present only.")
+        AuditFilePrint(e)
+        AuditFilePrint(e)
+        AuditFileBold = False
+        If AuditFilePageFull(sender, e) Then Exit Sub
+        AuditFileBold = True
+        AuditFileWrite(e, "     Positive reo must be provided at all other sections where required.")
+        AuditFilePrint(e)
+        AuditFileBold = False
+        AuditFilePrint(e)
+        AuditFilePrint(e)
+        If AuditFilePageFull(sender, e) Then Exit Sub
+        AuditFileWrite(e, "Total decking area (mm2/m)")
+        For n = 1 To NoofSpans
+            msg = Int(1620 * BMT * 10 + 0.5) / 10
+            AuditFileX = 42.5 + (n - 1) * 5 - AuditFileTextWidth(e, msg) / 2
+            AuditFileWrite(e, msg)
+        Next
+        AuditFilePrint(e)
+        If AuditFilePageFull(sender, e) Then Exit Sub
+        AuditFileWrite(e, "Yield strength of decking (MPa)")
+        For n = 1 To NoofSpans
+            msg = 550
+            AuditFileX = 42.5 + (n - 1) * 5 - AuditFileTextWidth(e, msg) / 2
+            AuditFileWrite(e, msg)
+        Next
+        AuditFilePrint(e)
+        If AuditFilePageFull(sender, e) Then Exit Sub
+
+        If DesignStandard = "AS" Then
+            If PrintLineFile < 13400 Then
+                PrintingSlabPosMomResultsASfile(sender, e)
+                If AuditFileSectionDone(13400) Then Exit Sub
+            End If
+        Else
+            ' no page-by-page form of PrintingSlabPosMomResultsBS
+        End If
+
+        System.Windows.Forms.Application.DoEvents()
+        If ThisCancel = True Then Exit Sub
+        MessageformForm.lblSubMessage.Text = "Generating negative moment design results...."
+        MessageformForm.lblSubMessage2.Text = "Step " & thisstep & " of " & MaxSteps
+        MessageformForm.Refresh()
+        If AuditFileLine >= AuditFileResume Then thisstep += 1
+
+        If PrintLineFile < 13900 Then
+            PrintingSlabNegMomResultsFile(sender, e)
+            If AuditFileSectionDone(13900) Then Exit Sub
+        End If
+
+        If DesignStandard = "AS" And Standard = "Amended" And FlexCrackControl = 1 Then
+            System.Windows.Forms.Application.DoEvents()
+            If ThisCancel = True Then Exit Sub
+            MessageformForm.lblSubMessage.Text = "Generating flexural crack control results...."
+            MessageformForm.lblSubMessage2.Text = "Step " & thisstep & " of " & MaxSteps
+            MessageformForm.Refresh()
+            If AuditFileLine >= AuditFileResume Then thisstep += 1
+
+            If PrintLineFile < 14300 Then
+                PrintingSlabFlexCrackControlResultsFile(sender, e)
+                If AuditFileSectionDone(14300) Then Exit Sub
+            End If
+        End If
+        System.Windows.Forms.Application.DoEvents()
+        If ThisCancel = True Then Exit Sub
+        MessageformForm.lblSubMessage.Text = "Generating shear design results...."
+        MessageformForm.lblSubMessage2.Text = "Step " & thisstep & " of " & MaxSteps
+        MessageformForm.Refresh()
+        If AuditFileLine >= AuditFileResume Then thisstep += 1
+
+        If PrintLineFile < 14800 Then
+            PrintingSlabShearResultsFile(sender, e)
+            If AuditFileSectionDone(14800) Then Exit Sub
+        End If
+        If DesignStandard = "AS" Then
+            System.Windows.Forms.Application.DoEvents()
+            If ThisCancel = True Then Exit Sub
+            MessageformForm.lblSubMessage.Text = "Generating deflection results...."
+            MessageformForm.lblSubMessage2.Text = "Step " & thisstep & " of " & MaxSteps
+            MessageformForm.Refresh()
+            If AuditFileLine >= AuditFileResume Then thisstep += 1
+
+            If PrintLineFile < 15200 Then
+                PrintSlabDefASFile(sender, e)
+                If AuditFileSectionDone(15200) Then Exit Sub
+            End If
+        Else
+            ' no page-by-page form of PrintSlabDefBS
+        End If
+        If PrintLineFile < 15300 Then
+            PrintingShrinkageMeshFile(sender, e)
+            If AuditFileSectionDone(15300) Then Exit Sub
+        End If
+        If FireResPeriod > 0 Then
+            System.Windows.Forms.Application.DoEvents()
+            If ThisCancel = True Then Exit Sub
+            MessageformForm.lblSubMessage.Text = "Generating fire design results...."
+            MessageformForm.lblSubMessage2.Text = "Step " & thisstep & " of " & MaxSteps
+            MessageformForm.Refresh()
+            If AuditFileLine >= AuditFileResume Then thisstep += 1
+        End If
+        If PrintLineFile < 15460 Then
+            PrintFireAuditFile(sender, e)
+            If AuditFileSectionDone(15460) Then Exit Sub
+        End If
+        AuditFilePrint(e)
+        If AuditFilePageFull(sender, e) Then Exit Sub
+        AuditFileBold = True
+        For n = 1 To 60
+            AuditFileWrite(e, "*")
+        Next
+        AuditFileWrite(e, "  END OF COMPOSITE SLAB DESIGN AUDIT TRAIL  ")
+        For n = 1 To 60
+            AuditFileWrite(e, "*")
+        Next
+        AuditFilePrint(e)
+        PrintingFooterPageNoFile(sender, e)
+        Exit Sub
+
+Err1:
+        If ErrorToString(Err.Number) = "Cancel was selected." Then
+            Exit Sub
+        End If
+        MsgBox(ErrorToString(Err.Number))
+        MsgBox("Please contact Obsatra Building Products for advice. The project data will now be saved.")
+        Call SaveProject()
+
+        Exit Sub
+
+    End Sub
 
 End Module

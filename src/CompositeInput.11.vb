@@ -37,9 +37,9 @@ Partial Public Class CompositeInput
         End If
         CheckPointLoads()
         If DesignStandard = "AS" Then
-            PictFileName = My.Application.Info.DirectoryPath & "\logoas.bmp"
+            PictFileName = IO.Path.Combine(My.Application.Info.DirectoryPath, "logoas.bmp")
         Else
-            PictFileName = My.Application.Info.DirectoryPath & "\logobs.bmp"
+            PictFileName = IO.Path.Combine(My.Application.Info.DirectoryPath, "logobs.bmp")
         End If
         ' Image.FromFile throws if the bitmap is not in the application folder, which sends the
         ' load to L0.

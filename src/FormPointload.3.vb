@@ -399,7 +399,7 @@ ErrorHandler:
     Private Sub FormPointload_Resize(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles Me.Resize
         ' Until the form is initialised, the baseline size may be unset, so no scaling takes
         ' place.
-        If Not InitializeFormPointload Then Exit Sub
+        If Not InitializeFormPointload Or formHeight = 0 Then Exit Sub
         ' Ratios are relative to the last size. For example, a width going from 807 to 1210.5
         ' scales controls by 1.5. The baseline is then updated so the next resize does not
         ' compound.

@@ -31,9 +31,9 @@ Partial Public Class FormworkAnalOutput
 
             'Company logo
             If SpanInputCheck.DesignStandard = "AS" Then
-                Me.PictLogo.Image = Bitmap.FromFile(My.Application.Info.DirectoryPath & "\logoas.bmp")
+                Me.PictLogo.Image = Bitmap.FromFile(IO.Path.Combine(My.Application.Info.DirectoryPath, "logoas.bmp"))
             Else
-                Me.PictLogo.Image = Bitmap.FromFile(My.Application.Info.DirectoryPath & "\logobs.bmp")
+                Me.PictLogo.Image = Bitmap.FromFile(IO.Path.Combine(My.Application.Info.DirectoryPath, "logobs.bmp"))
             End If
 
             'up date the status bar in case there has been a license key upgrade

@@ -2701,4 +2701,2484 @@ ErrorHandler:
 
     End Sub
 
+
+    ''' <summary>
+    ''' Page-by-page (PrintPage) form of PrintingFmwkAuditForms for block XCount, called once a page by
+    ''' ChoosingFmwkAuditFormsFile. PrintLineFile 2100 starts the document (message form and header
+    ''' here), 2000 a later block, 2200 the block's own rows (resumed at AuditFileResume),
+    ''' 4100-4690 FmwkAnalysisResultsFile, 4800-5250 PrintFmwkDesActionsFile and 5300 the design rows.
+    ''' Leaves with ThisNewPage when the page is full, else with the block done and PrintLineFile 2000.
+    ''' The closing banner and footer are the caller's.
+    ''' </summary>
+    Public Sub PrintingFmwkAuditFormsFile(ByVal sender As Object, ByVal e As System.Drawing.Printing.PrintPageEventArgs)
+        Dim PosMomCapStage1, NegMomCapStage1, ShearCapStage1, ReacCapEndStage1, ReacCapIntStage1, IntActStage1 As Single
+        Dim PosMomCapStage2, NegMomCapStage2, ShearCapStage2, ReacCapEndStage2, ReacCapIntStage2 As Single
+        Dim RThis, LiveLoad As Single
+        Dim XPos(10) As Short
+        Dim RHSIst1 As String = ""
+        Dim RHSst1 As String = ""
+        Dim RHSst2 As String = ""
+        Dim RHSst3 As String = ""
+        Dim RHSst4 As String = ""
+        Dim RHSbbb As String = ""
+        Dim RHSbbbb As String = ""
+        Dim RHSc As String = ""
+        Dim RHScc As String = ""
+        Dim RHSst5 As String = ""
+        Dim TRaMso As Single
+        Dim XPosIncr, XPosThis As Short
+        Dim PhiPosMomStage2, IntActStage2, IntActShear As Single
+        Dim NegMomAcc(11), ReacAllow(11), MomRAllow(11), Vallow(11), MomVAllow(11) As Single
+        Dim AuditFileHeader As Boolean = (PrintLineFile = 2100)
+
+        On Error GoTo ErrorHandler
+        If DesignStandard = "AS" Then
+
+            If BMT = 0.6 Then
+                PosMomCapStage1 = 2.2804878
+                NegMomCapStage1 = 3.293
+                ShearCapStage1 = 31.144
+                ReacCapEndStage1 = 14
+                ReacCapIntStage1 = 28
+                IntActStage1 = 1.2
+                PosMomCapStage2 = 2.2804878
+                NegMomCapStage2 = 3.293
+                ShearCapStage2 = 38.93
+                ShearCapStage2 = 31.144
+                ReacCapEndStage2 = 0.14
+                ReacCapIntStage2 = 28
+                If StackdMatPos = 0 Or StackdMatPos = 1 Then
+                    PosMomCapStage1 = PosMomCapStage2
+                    NegMomCapStage1 = NegMomCapStage2
+                    ShearCapStage1 = ShearCapStage2
+                    ReacCapEndStage1 = ReacCapEndStage2
+                    ReacCapIntStage1 = ReacCapIntStage2
+                End If
+                If WetConcRes = 1 Then
+                    PosMomCapStage2 = 2.496
+                    NegMomCapStage2 = -83.8969 * BMT ^ 2 + 165.781 * BMT - 74.0942
+                End If
+
+            ElseIf BMT = 0.75 Then
+                PosMomCapStage1 = 2.85
+                NegMomCapStage1 = 3
+                ShearCapStage1 = 38.93
+                ReacCapEndStage1 = 17.5
+                ReacCapIntStage1 = 35
+                IntActStage1 = 1.2
+                PosMomCapStage2 = 3.96
+                NegMomCapStage2 = 5.75
+                ShearCapStage2 = 38.93
+                ReacCapEndStage2 = 17.5
+                ReacCapIntStage2 = 35
+                If StackdMatPos = 0 Or StackdMatPos = 1 Then
+                    PosMomCapStage1 = PosMomCapStage2
+                    NegMomCapStage1 = NegMomCapStage2
+                    ShearCapStage1 = ShearCapStage2
+                    ReacCapEndStage1 = ReacCapEndStage2
+                    ReacCapIntStage1 = ReacCapIntStage2
+                End If
+                If WetConcRes = 1 Then
+                    PosMomCapStage2 = 3.9
+                    NegMomCapStage2 = -83.8969 * BMT ^ 2 + 165.781 * BMT - 74.0942
+                End If
+            ElseIf BMT = 0.9 Then
+                PosMomCapStage1 = 4.11
+                NegMomCapStage1 = 4.25
+                ShearCapStage1 = 65.98
+                ReacCapEndStage1 = 23.3
+                ReacCapIntStage1 = 46.6
+                IntActStage1 = 1.2
+                PosMomCapStage2 = 5.71
+                NegMomCapStage2 = 7.08
+                ShearCapStage2 = 65.98
+                ReacCapEndStage2 = 23.3
+                ReacCapIntStage2 = 46.6
+                If StackdMatPos = 0 Or StackdMatPos = 1 Then
+                    PosMomCapStage1 = PosMomCapStage2
+                    NegMomCapStage1 = NegMomCapStage2
+                    ShearCapStage1 = ShearCapStage2
+                    ReacCapEndStage1 = ReacCapEndStage2
+                    ReacCapIntStage1 = ReacCapIntStage2
+                End If
+                If WetConcRes = 1 Then
+                    PosMomCapStage2 = 5.17
+                    NegMomCapStage2 = -83.8969 * BMT ^ 2 + 165.781 * BMT - 74.0942
+                End If
+
+            ElseIf BMT = 1 Then
+                PosMomCapStage1 = 5.2
+                NegMomCapStage1 = 5.75
+                ShearCapStage1 = 81.78
+                ReacCapEndStage1 = 28.085
+                ReacCapIntStage1 = 56.17
+                IntActStage1 = 1.2
+                PosMomCapStage2 = 6.72
+                NegMomCapStage2 = 7.98
+                ShearCapStage2 = 81.78
+                ReacCapEndStage2 = 28.085
+                ReacCapIntStage2 = 56.17
+                If StackdMatPos = 0 Or StackdMatPos = 1 Then
+                    PosMomCapStage1 = PosMomCapStage2
+                    NegMomCapStage1 = NegMomCapStage2
+                    ShearCapStage1 = ShearCapStage2
+                    ReacCapEndStage1 = ReacCapEndStage2
+                    ReacCapIntStage1 = ReacCapIntStage2
+                End If
+                If WetConcRes = 1 Then
+                    PosMomCapStage2 = 6.3
+                    NegMomCapStage2 = -83.8969 * BMT ^ 2 + 165.781 * BMT - 74.0942
+                End If
+            End If
+
+            If RibAttach = 1 And HPPlusEnds = 0 Or RibAttach = 1 And HPPlusEnds = 1 And HPPlusAllSpans(XCount) = 1 Then
+                PosMomCapStage1 = PosMomCapStage1 + MPosAcc
+                NegMomCapStage1 = NegMomCapStage1 + MNegAcc
+                ShearCapStage1 = ShearCapStage1
+                ReacCapEndStage1 = ReacCapEndStage1 + REndAcc
+                ReacCapIntStage1 = ReacCapIntStage1 + RIntAcc
+
+                PosMomCapStage2 = PosMomCapStage2 + MPosAcc
+                NegMomCapStage2 = NegMomCapStage2 + MNegAcc
+                ShearCapStage2 = ShearCapStage2
+                ReacCapEndStage2 = ReacCapEndStage2 + REndAcc
+                ReacCapIntStage2 = ReacCapIntStage2 + RIntAcc
+            End If
+
+            If WetConcRes = 1 Then
+                PhiPosMomStage2 = 1
+            Else
+                PhiPosMomStage2 = 0.82
+            End If
+            PhiPosCapStackdMat = 0.82
+            If WetConcRes = 1 Then
+                IntActStage2 = 1.39
+                FactorReac = 1.07
+            Else
+                IntActStage2 = 1.2
+                FactorReac = 1.2
+            End If
+            IntActShear = 1
+        Else
+
+            If BMT = 0.75 Then
+                If Standard = "Other" Then
+                    PosMomCapStage2 = 4.83
+                    NegMomCapStage2 = 4.99
+                    ShearCapStage2 = 50.51
+                    ReacCapEndStage2 = 25.56
+                    ReacCapIntStage2 = 51.12
+                ElseIf Standard = "Beams" Then
+                    PosMomCapStage2 = 3.84
+                    NegMomCapStage2 = 3.28
+                    ShearCapStage2 = 50.51
+                    ReacCapEndStage2 = 25.56
+                    ReacCapIntStage2 = 51.12
+                End If
+                PosMomCapStage1 = 2.85
+                NegMomCapStage1 = 3
+                ShearCapStage1 = 38.93
+                ReacCapEndStage1 = 17.5
+                ReacCapIntStage1 = 35
+                IntActStage1 = 1.2
+            ElseIf BMT = 0.9 Then
+                If Standard = "Other" Then
+                    PosMomCapStage2 = 6.17
+                    NegMomCapStage2 = 5.91
+                    ShearCapStage2 = 72.73
+                    ReacCapEndStage2 = 36.805
+                    ReacCapIntStage2 = 73.61
+                ElseIf Standard = "Beams" Then
+                    PosMomCapStage2 = 5.23
+                    NegMomCapStage2 = 6.32
+                    ShearCapStage2 = 72.73
+                    ReacCapEndStage2 = 36.805
+                    ReacCapIntStage2 = 73.61
+                End If
+                PosMomCapStage1 = 4.11
+                NegMomCapStage1 = 4.25
+                ShearCapStage1 = 65.98
+                ReacCapEndStage1 = 23.3
+                ReacCapIntStage1 = 46.6
+                IntActStage1 = 1.2
+            End If
+            If BMT = 1 Then
+                If Standard = "Other" Then
+                    PosMomCapStage2 = 6.97
+                    NegMomCapStage2 = 6.52
+                    ShearCapStage2 = 89.79
+                    ReacCapEndStage2 = 45.44
+                    ReacCapIntStage2 = 90.88
+                ElseIf Standard = "Beams" Then
+                    PosMomCapStage2 = 7.26
+                    NegMomCapStage2 = 8.78
+                    ShearCapStage2 = 89.79
+                    ReacCapEndStage2 = 45.44
+                    ReacCapIntStage2 = 90.88
+                End If
+                PosMomCapStage1 = 5.2
+                NegMomCapStage1 = 5.75
+                ShearCapStage1 = 81.78
+                ReacCapEndStage1 = 28.085
+                ReacCapIntStage1 = 56.17
+                IntActStage1 = 1.2
+            End If
+            PhiPosMomStage2 = 1
+            IntActStage2 = 1.25
+            IntActShear = 1
+
+            If StackdMatPos = 0 Or StackdMatPos = 1 Then
+                PosMomCapStage1 = PosMomCapStage2
+                NegMomCapStage1 = NegMomCapStage2
+                ShearCapStage1 = ShearCapStage2
+                ReacCapEndStage1 = ReacCapEndStage2
+                ReacCapIntStage1 = ReacCapIntStage2
+                IntActStage1 = IntActStage2
+            End If
+
+            If RibAttach = 1 And (HPPlusEnds = 0 Or HPPlusEnds = 1 And HPPlusAllSpans(XCount) = 1) Then
+                PosMomCapStage1 = PosMomCapStage1 + MPosAcc
+                NegMomCapStage1 = NegMomCapStage1 + MNegAcc
+                ShearCapStage1 = ShearCapStage1
+                ReacCapEndStage1 = ReacCapEndStage1 + REndAcc
+                ReacCapIntStage1 = ReacCapIntStage1 + RIntAcc
+                PosMomCapStage2 = PosMomCapStage2 + MPosAcc
+                NegMomCapStage2 = NegMomCapStage2 + MNegAcc
+                ShearCapStage2 = ShearCapStage2
+                ReacCapEndStage2 = ReacCapEndStage2 + REndAcc
+                ReacCapIntStage2 = ReacCapIntStage2 + RIntAcc
+            End If
+        End If
+        If AuditFileHeader Then
+            InitializeMessageForm = False
+            If Not MessageformForm Is Nothing Then
+                MessageformForm = Nothing
+            End If
+            MessageformForm = New MessageForm()
+            MessageformForm.Height = MessageformForm.Panel1.Height
+            MessageformForm.lblSubMessage2.Visible = True
+            MessageformForm.BtnCancel.Visible = True
+            MessageformForm.Width = MessageformForm.Panel1.Width
+            Dim forminqusetion As New Object
+            If CompDesignForm Is Nothing = False Then
+                If CompDesignForm.Visible = True Then
+                    forminqusetion = CompDesignForm
+                End If
+            End If
+            If FormworkAnalOutputForm Is Nothing = False Then
+                If FormworkAnalOutputForm.Visible = True Then
+                    forminqusetion = FormworkAnalOutputForm
+                End If
+                FormworkAnalOutputForm.Cursor = Cursors.WaitCursor
+                MessageformForm.Cursor = Cursors.WaitCursor
+
+            End If
+            If FormworkDesignForm Is Nothing = False Then
+                If FormworkDesignForm.Visible = True Then
+                    forminqusetion = FormworkDesignForm
+                End If
+            End If
+
+            MessageformForm.Location = New System.Drawing.Point((forminqusetion.Location.X + (forminqusetion.Width / 2)) - (MessageformForm.Width / 2), (forminqusetion.Location.Y + (forminqusetion.Height / 2)) - (MessageformForm.Height / 2))
+            MessageformForm.lblMessage.Text = "Please wait while audit report is prepared ...."
+            MessageformForm.Show()
+            MessageformForm.Cursor = Cursors.WaitCursor
+            MessageformForm.Refresh()
+            MessageformForm.lblMessage.Visible = True
+        End If
+        If PrintLineFile = 2000 Or PrintLineFile = 2100 Then
+            PrintLineFile = 2200
+            AuditFileResume = 0
+        End If
+        AuditFileStart()
+
+        MsgStatus = "FORMWORK ANALYSIS AND DESIGN RESULTS (CONTINUED)"
+        If NoofBlocks > 1 Then MsgStatus = "FORMWORK ANALYSIS AND DESIGN RESULTS - Block " & XCount & " of " & NoofBlocks & " (CONTINUED)"
+        If AuditFileHeader Then PrintingHeaderwithSupportsFile(sender, e)
+
+        AuditFilePrint(e)
+
+        If AuditFilePageFull(sender, e) Then Exit Sub
+        AuditFilePrint(e)
+        AuditFileBold = True
+        AuditFileSize = 12
+        AuditFileX = 7.5
+        Dim BlockHeading As String = "FORMWORK ANALYSIS AND DESIGN RESULTS"
+        If NoofBlocks > 1 Then BlockHeading = "FORMWORK ANALYSIS AND DESIGN RESULTS - Block " & XCount & " of " & NoofBlocks
+        AuditFileWrite(e, BlockHeading)
+        AuditFilePrint(e)
+        AuditFileBold = False
+        AuditFilePrint(e)
+        AuditFileX = 7.5
+        AuditFileSize = 10
+        AuditFileWrite(e, "Design per metre width of decking unless stated otherwise")
+        AuditFilePrint(e)
+        AuditFileX = 7.5
+        If DesignStandard = "AS" Then
+            msg = "Design according to Australian Standards"
+        End If
+        If DesignStandard = "BS" Then
+            msg = "Design according to British Standards"
+        End If
+        AuditFileWrite(e, msg)
+        AuditFilePrint(e)
+        AuditFileX = 7.5
+        If FrameType = "Steel" Then
+            msg = "Steel framed construction"
+        End If
+        If FrameType = "Concrete" Then
+            msg = "Concrete framed construction"
+        End If
+        If FrameType = "Other" Then
+            msg = "Framing material - other"
+        End If
+        AuditFileWrite(e, msg)
+        AuditFilePrint(e)
+        If FrameType = "Steel" And WetConcRes = 1 Then
+            AuditFileX = 7.5
+            msg = "Design capacities based on results of wet concrete tests"
+            AuditFileWrite(e, msg)
+            AuditFilePrint(e)
+        End If
+
+        AuditFileX = 7.5
+        AuditFileWrite(e, "Total number of formwork blocks (end to end of decking) analysed = " & NoofBlocks)
+        AuditFilePrint(e)
+        AuditFilePrint(e)
+
+        AuditFileX = 7.5
+        AuditFileBold = True
+        AuditFileWrite(e, "Formwork Analysis and Design Results for Block Number " & XCount)
+        AuditFilePrint(e)
+        AuditFileX = 7.5
+        If NoofBlocks > 1 Then
+            MessageformForm.lblMessage.Text = "Generating report for block of spans " & XCount
+        End If
+        MessageformForm.lblSubMessage.Visible = True
+        MessageformForm.lblSubMessage.Text = "Generating span information...."
+        MessageformForm.lblSubMessage2.Text = "Step " & thisstep & " of " & MaxSteps
+        If AuditFileLine >= AuditFileResume Then thisstep += 1
+        MessageformForm.Refresh()
+
+        AuditFilePrint(e)
+
+        If AuditFilePageFull(sender, e) Then Exit Sub
+        AuditFileBold = False
+        AuditFileWrite(e, "Number of spans in block = " & SpansInBlock(XCount))
+        AuditFilePrint(e)
+        AuditFilePrint(e)
+        AuditFileX = 7.5
+        If AuditFilePageFull(sender, e) Then Exit Sub
+        AuditFileBold = True
+        AuditFileWrite(e, "Original span number")
+
+        For n = 1 To SpansInBlock(XCount)
+            msg = OriginalSpanNo(XCount, n)
+            AuditFileX = 42.5 + (n - 1) * 5 - AuditFileTextWidth(e, msg) / 2
+            For Num = n + 1 To SpansInBlock(XCount)
+                If OriginalSpanNo(XCount, Num) = OriginalSpanNo(XCount, n) Then
+                    AuditFileX = AuditFileX + 2.5
+                    If Num = SpansInBlock(XCount) Then n = SpansInBlock(XCount)
+                Else
+                    n = Num - 1
+                    Exit For
+                End If
+            Next Num
+            AuditFileWrite(e, msg)
+        Next n
+        AuditFilePrint(e)
+
+        If AuditFilePageFull(sender, e) Then Exit Sub
+        AuditFileBold = True
+        AuditFileWrite(e, "Original span length (mm)")
+
+        For n = 1 To SpansInBlock(XCount)
+            msg = SpanLength(OriginalSpanNo(XCount, n))
+            AuditFileX = 42.5 + (n - 1) * 5 - AuditFileTextWidth(e, msg) / 2
+            For Num = n + 1 To SpansInBlock(XCount)
+                If OriginalSpanNo(XCount, Num) = OriginalSpanNo(XCount, n) Then
+                    AuditFileX = AuditFileX + 2.5
+                    If Num = SpansInBlock(XCount) Then n = SpansInBlock(XCount)
+                Else
+                    n = Num - 1
+                    Exit For
+                End If
+            Next Num
+            AuditFileWrite(e, msg)
+        Next n
+        AuditFilePrint(e)
+
+        If AuditFilePageFull(sender, e) Then Exit Sub
+        AuditFileBold = True
+        AuditFileWrite(e, "Original slab depth (mm)")
+
+        For n = 1 To SpansInBlock(XCount)
+            msg = SlabDepth(OriginalSpanNo(XCount, n))
+            AuditFileX = 42.5 + (n - 1) * 5 - AuditFileTextWidth(e, msg) / 2
+            For Num = n + 1 To SpansInBlock(XCount)
+                If OriginalSpanNo(XCount, Num) = OriginalSpanNo(XCount, n) Then
+                    AuditFileX = AuditFileX + 2.5
+                    If Num = SpansInBlock(XCount) Then n = SpansInBlock(XCount)
+                Else
+                    n = Num - 1
+                    Exit For
+                End If
+            Next Num
+            AuditFileWrite(e, msg)
+        Next n
+        AuditFilePrint(e)
+        If AuditFilePageFull(sender, e) Then Exit Sub
+        AuditFileBold = True
+
+        AuditFileWrite(e, "Obsatra JalroLia® Deck Thickness (mm)")
+
+        For n = 1 To SpansInBlock(XCount)
+            msg = BMT
+            AuditFileX = 42.5 + (n - 1) * 5 - AuditFileTextWidth(e, msg) / 2
+            For Num = n + 1 To SpansInBlock(XCount)
+                If OriginalSpanNo(XCount, Num) = OriginalSpanNo(XCount, n) Then
+                    AuditFileX = AuditFileX + 2.5
+                    If Num = SpansInBlock(XCount) Then n = SpansInBlock(XCount)
+                Else
+                    n = Num - 1
+                    Exit For
+                End If
+            Next Num
+            AuditFileWrite(e, msg)
+        Next n
+        AuditFileBold = True
+
+        AuditFilePrint(e)
+        AuditFilePrint(e)
+        If AuditFilePageFull(sender, e) Then Exit Sub
+        AuditFileWrite(e, "Support number")
+        For n = 1 To SpansInBlock(XCount) + 1
+            msg = n
+            AuditFileX = 40 + (n - 1) * 5 - AuditFileTextWidth(e, msg) / 2
+            AuditFileWrite(e, msg)
+        Next n
+
+        AuditFilePrint(e)
+        If AuditFilePageFull(sender, e) Then Exit Sub
+        AuditFileWrite(e, "Span number")
+        For n = 1 To SpansInBlock(XCount)
+            msg = n
+            AuditFileX = 42.5 + (n - 1) * 5 - AuditFileTextWidth(e, msg) / 2
+            AuditFileWrite(e, msg)
+        Next n
+        AuditFilePrint(e)
+
+        If AuditFilePageFull(sender, e) Then Exit Sub
+        AuditFileWrite(e, "Effective span length (mm)")
+
+        For n = 1 To SpansInBlock(XCount)
+            msg = Int(BlockSpan(XCount, n) * 100 + 0.5) / 100
+            AuditFileX = 42.5 + (n - 1) * 5 - AuditFileTextWidth(e, msg) / 2
+            AuditFileWrite(e, msg)
+        Next n
+        AuditFileBold = False
+        AuditFilePrint(e)
+        If AuditFilePageFull(sender, e) Then Exit Sub
+        AuditFileWrite(e, "Includes Obsatra JalroLia Plus™ in span?")
+
+        XPosIncr = 2
+
+        For n = 1 To SpansInBlock(XCount)
+
+            If RibAttach = 0 Then
+                XPos(n) = 0
+            Else
+                If HPPlusEnds = 0 Or HPPlusEnds = 1 And HPPlusAllSpans(XCount) = 1 Or IAdd(XCount, n) = "123" Then
+                    XPos(n) = 123
+                Else
+                    If n = 1 Or n = SpansInBlock(XCount) Or IAdd(XCount, n) = "123" Then
+                        XPos(n) = 123
+                    Else
+                        If n = 2 Or n = SpansInBlock(XCount) - 1 Then
+                            If BlockSupportWidth(XCount, n - 1) = 0 Or BlockSupportWidth(XCount, n + 2) = 0 Or IAdd(XCount, n) = "123" Then
+                                XPos(n) = 123
+                            ElseIf n = 2 And n = SpansInBlock(XCount) - 1 Or IAdd(XCount, n) = "13" Then
+                                XPos(n) = 13
+                                XPosIncr = 6
+                            ElseIf n = 2 Or IAdd(XCount, n) = "1" Then
+                                XPos(n) = 1
+                                If XPosIncr = 2 Then
+                                    XPosIncr = 4
+                                End If
+                            ElseIf n = SpansInBlock(XCount) - 1 Or IAdd(XCount, n) = "3" Then
+                                XPos(n) = 3
+                                If XPosIncr = 2 Then
+                                    XPosIncr = 4
+                                End If
+                            End If
+                        Else
+                            If BlockSupportWidth(XCount, n - 2) = 0 And BlockSupportWidth(XCount, n + 3) = 0 Or IAdd(XCount, n) = "13" Then
+                                XPos(n) = 13
+                                XPosIncr = 6
+                            ElseIf BlockSupportWidth(XCount, n - 2) = 0 Or IAdd(XCount, n) = "1" Then
+                                XPos(n) = 1
+                                If XPosIncr = 2 Then
+                                    XPosIncr = 4
+                                End If
+                            ElseIf BlockSupportWidth(XCount, n + 3) = 0 Or IAdd(XCount, n) = "3" Then
+                                XPos(n) = 3
+                                If XPosIncr = 2 Then
+                                    XPosIncr = 4
+                                End If
+                            Else : XPos(n) = 0
+                            End If
+
+                        End If
+                    End If
+                End If
+            End If
+        Next n
+
+        For n = 1 To SpansInBlock(XCount)
+
+            If XPos(n) = 0 Then
+                msg = "No"
+            Else
+                If XPos(n) = 123 Then
+                    msg = "Yes"
+                ElseIf XPos(n) = 1 Or XPos(n) = 3 Or XPos(n) = 13 Then
+                    msg = "Part"
+                End If
+            End If
+            AuditFileX = 42.5 + (n - 1) * 5 - AuditFileTextWidth(e, msg) / 2
+            AuditFileWrite(e, msg)
+        Next n
+        If FrameType = "Steel" And HPPlusExtra = 1 And IntEndContinuity = 1 Then
+            AuditFilePrint(e)
+            If AuditFilePageFull(sender, e) Then Exit Sub
+            AuditFileWrite(e, "Semi-continuity using Obsatra JalroLia Plus™?")
+            For n = 1 To SpansInBlock(XCount) + 1
+                msg = "-"
+                If BlockSupIntEndCont(XCount, n) = 1 Then msg = "Yes"
+                AuditFileX = 40 + (n - 1) * 5 - AuditFileTextWidth(e, msg) / 2
+                AuditFileWrite(e, msg)
+            Next n
+        End If
+
+        If DesignStandard = "BS" Then
+
+            XPosIncr = 2
+            For n = 1 To SpansInBlock(XCount)
+                Num = 2
+                If IBS(n, 2) <> IBS(n, 1) Then
+                    Num = Num + 2
+                End If
+                If IBS(n, 3) <> IBS(n, 2) Then
+                    Num = Num + 2
+                End If
+                If IBS(n, 4) <> IBS(n, 3) Then
+                    Num = Num + 2
+                End If
+                If IBS(n, 5) <> IBS(n, 4) Then
+                    Num = Num + 2
+                End If
+                If XPosIncr < Num Then XPosIncr = Num
+            Next n
+        End If
+        AuditFileBold = False
+        AuditFilePrint(e)
+
+        If AuditFilePageFull(sender, e) Then Exit Sub
+
+        TRaMso = PrinterCurrentY
+        FindIValues()
+        AuditFileWrite(e, "I value (x 10^6 mm4)")
+        AuditFilePrint(e)
+        AuditFileX = 7.5
+        AuditFileWrite(e, "Dist from LHS support at I change (mm)")
+        If XPosIncr >= 4 Then
+            AuditFilePrint(e)
+            AuditFileX = 7.5
+            AuditFileWrite(e, "I value (x 10^6 mm4)")
+            AuditFilePrint(e)
+            AuditFileX = 7.5
+            AuditFileWrite(e, "Dist from LHS support at I change (mm)")
+        End If
+        If XPosIncr >= 6 Then
+            AuditFilePrint(e)
+            AuditFileX = 7.5
+            AuditFileWrite(e, "I value (x 10^6 mm4)")
+            AuditFilePrint(e)
+            AuditFileX = 7.5
+            AuditFileWrite(e, "Dist from LHS support at I change (mm)")
+        End If
+        If XPosIncr >= 8 Then
+            AuditFilePrint(e)
+            AuditFileX = 7.5
+            AuditFileWrite(e, "I value (x 10^6 mm4)")
+            AuditFilePrint(e)
+            AuditFileX = 7.5
+            AuditFileWrite(e, "Dist from LHS support at I change (mm)")
+        End If
+        If XPosIncr = 10 Then
+            AuditFilePrint(e)
+            AuditFileX = 7.5
+            AuditFileWrite(e, "I value (x 10^6 mm4)")
+            AuditFilePrint(e)
+            AuditFileX = 7.5
+            AuditFileWrite(e, "Dist from LHS support at I change (mm)")
+        End If
+
+        PrinterCurrentY = TRaMso
+        For n = 1 To SpansInBlock(XCount)
+            PrinterCurrentY = TRaMso
+            AuditFileX = 7.5
+
+            If DesignStandard = "AS" Then
+                If XPos(n) = 0 Then
+                    If SpansInBlock(XCount) = 1 Then
+                        RHSIst1 = Int(IdeckDef(XCount, n) / 1000000 * 1000 + 0.5) / 1000
+                    Else
+                        RHSIst1 = Int(IdeckDef(XCount, n) / 1000000 * 1000 + 0.5) / 1000
+                    End If
+
+                    RHSst1 = Int(BlockSpan(XCount, n) * 100 + 0.5) / 100
+                    RHSst2 = ""
+                    RHSst3 = ""
+                    RHSst4 = ""
+                    RHSbbb = ""
+                    RHSbbbb = ""
+                    RHSc = ""
+                    RHScc = ""
+                    RHSst5 = ""
+                ElseIf XPos(n) = 123 Then 'All fully continuous
+                    If SpansInBlock(XCount) = 1 Then
+                        RHSIst1 = Int(I1C(n) * 1000000 * 1000 + 0.5) / 1000
+                    Else
+                        RHSIst1 = Int(I1C(n) * 1000000 * 1000 + 0.5) / 1000
+                    End If
+
+                    RHSst1 = Int(BlockSpan(XCount, n) * 100 + 0.5) / 100
+                    RHSst2 = ""
+                    RHSst3 = ""
+                    RHSst4 = ""
+                    RHSbbb = ""
+                    RHSbbbb = ""
+                    RHSc = ""
+                    RHScc = ""
+                    RHSst5 = ""
+                ElseIf XPos(n) = 1 Or XPos(n) = 13 Then 'JalroLia Plus at LHS
+                    If SpansInBlock(XCount) = 1 Then
+                        RHSIst1 = Int(I1C(n) * 1000000 * 1000 + 0.5) / 1000
+                    Else
+                        RHSIst1 = Int(I1C(n) * 1000000 * 1000 + 0.5) / 1000
+                    End If
+                    RHSst1 = Int(BlockSpan(XCount, n) / 10 * 100 + 0.5) / 100 'have to divide by 10 because JalroLia Plus not continous at LHS
+                    If BlockSpan(XCount, n) / 10 < 300 Then
+                        RHSst1 = 300
+                    End If
+                    If SpansInBlock(XCount) = 1 Then
+                        RHSst2 = Int(I2C(n) * 1000000 * 1000 + 0.5) / 1000
+                    Else
+                        RHSst2 = Int(I2C(n) * 1000000 * 1000 + 0.5) / 1000
+                    End If
+                    If XPos(n) = 1 Then
+                        RHSst3 = Int(BlockSpan(XCount, n) * 100 + 0.5) / 100
+                        RHSst4 = ""
+                        RHSbbb = ""
+                        RHSbbbb = ""
+                        RHSc = ""
+                        RHScc = ""
+                        RHSst5 = ""
+                    End If
+                    If XPos(n) = 13 Then
+                        RHSst3 = Int(BlockSpan(XCount, n) * 100 + 0.5) / 100 - RHSst1
+                        If SpansInBlock(XCount) = 1 Then
+                            RHSst4 = Int(I3C(n) * 1000000 * 1000 + 0.5) / 1000
+                        Else
+                            RHSst4 = Int(I3C(n) * 1000000 * 1000 + 0.5) / 1000
+                        End If
+                        RHSbbb = Int(BlockSpan(XCount, n) * 100 + 0.5) / 100
+                        RHSbbbb = ""
+                        RHSc = ""
+                        RHScc = ""
+                        RHSst5 = ""
+                    End If
+                ElseIf XPos(n) = 3 Then 'JalroLia Plus at RHS
+                    If SpansInBlock(XCount) = 1 Then
+                        RHSIst1 = Int(I1C(n) * 1000000 * 1000 + 0.5) / 1000
+                    Else
+                        RHSIst1 = Int(I1C(n) * 1000000 * 1000 + 0.5) / 1000
+                    End If
+                    RHSst1 = Int(BlockSpan(XCount, n) * 100 + 0.5) / 100 - Int(BlockSpan(XCount, n) / 10 * 100 + 0.5) / 100
+                    If BlockSpan(XCount, n) / 10 < 300 Then
+                        RHSst1 = Int(BlockSpan(XCount, n) * 100 + 0.5) / 100 - 300
+                    End If
+                    If SpansInBlock(XCount) = 1 Then
+                        RHSst2 = Int(I3C(n) * 1000000 * 1000 + 0.5) / 1000
+                    Else
+                        RHSst2 = Int(I3C(n) * 1000000 * 1000 + 0.5) / 1000
+                    End If
+
+                    RHSst3 = Int(BlockSpan(XCount, n) * 100 + 0.5) / 100
+                    RHSst4 = ""
+                    RHSbbb = ""
+                    RHSbbbb = ""
+                    RHSc = ""
+                    RHScc = ""
+                    RHSst5 = ""
+                End If
+
+            Else
+                RHSIst1 = Int(IBS(n, 1) * 1000000 * 1000 + 0.5) / 1000
+                RHSst1 = Int(xBS(n, 1) * 1000 + 0.5)
+                If IBS(n, 2) = IBS(n, 1) Then
+                    RHSst1 = Int(xBS(n, 2) * 1000 + 0.5)
+                    If IBS(n, 3) = IBS(n, 2) Then
+                        RHSst1 = Int(xBS(n, 3) * 1000 + 0.5)
+                        If IBS(n, 4) = IBS(n, 3) Then
+                            RHSst1 = Int(xBS(n, 4) * 1000 + 0.5)
+                            If IBS(n, 5) = IBS(n, 4) Then
+                                RHSst1 = Int(BlockSpan(XCount, n) / 1000 * 1000 + 0.5)
+                                RHSst2 = ""
+                                RHSst3 = ""
+                                RHSst4 = ""
+                                RHSbbb = ""
+                                RHSbbbb = ""
+                                RHSc = ""
+                                RHScc = ""
+                                RHSst5 = ""
+                            Else
+                                If IBS(n, 5) <> IBS(n, 4) Then
+                                    RHSst2 = Int(IBS(n, 5) * 1000000 * 1000 + 0.5) / 1000
+                                    RHSst3 = Int(BlockSpan(XCount, n) / 1000 * 1000 + 0.5)
+                                    RHSst4 = ""
+                                    RHSbbb = ""
+                                    RHSbbbb = ""
+                                    RHSc = ""
+                                    RHScc = ""
+                                    RHSst5 = ""
+                                End If
+                            End If
+                        Else
+                            If IBS(n, 4) <> IBS(n, 3) Then
+                                RHSst2 = Int(IBS(n, 4) * 1000000 * 1000 + 0.5) / 1000
+                                RHSst3 = Int(xBS(n, 4) * 1000 + 0.5)
+                                If IBS(n, 5) = IBS(n, 4) Then
+                                    RHSst3 = Int(BlockSpan(XCount, n) / 1000 * 1000 + 0.5)
+                                    RHSst4 = ""
+                                    RHSbbb = ""
+                                    RHSbbbb = ""
+                                    RHSc = ""
+                                    RHScc = ""
+                                    RHSst5 = ""
+                                Else
+                                    If IBS(n, 5) <> IBS(n, 4) Then
+                                        RHSst4 = Int(IBS(n, 5) * 1000000 * 1000 + 0.5) / 1000
+                                        RHSbbb = Int(BlockSpan(XCount, n) / 1000 * 1000 + 0.5)
+                                        RHSbbbb = ""
+                                        RHSc = ""
+                                        RHScc = ""
+                                        RHSst5 = ""
+                                    End If
+                                End If
+                            End If
+                        End If
+                    Else
+                        If IBS(n, 3) <> IBS(n, 2) Then
+                            RHSst2 = Int(IBS(n, 3) * 1000000 * 1000 + 0.5) / 1000
+                            RHSst3 = Int(xBS(n, 3) * 1000 + 0.5)
+                            If IBS(n, 4) = IBS(n, 3) Then
+                                RHSst3 = Int(xBS(n, 4) * 1000 + 0.5)
+                                If IBS(n, 5) = IBS(n, 4) Then
+                                    RHSst3 = Int(BlockSpan(XCount, n) / 1000 * 1000 + 0.5)
+                                    RHSst4 = ""
+                                    RHSbbb = ""
+                                    RHSbbbb = ""
+                                    RHSc = ""
+                                    RHScc = ""
+                                    RHSst5 = ""
+                                Else
+                                    If IBS(n, 5) <> IBS(n, 4) Then
+                                        RHSst4 = Int(IBS(n, 5) * 1000000 * 1000 + 0.5) / 1000
+                                        RHSbbb = Int(BlockSpan(XCount, n) / 1000 * 1000 + 0.5)
+                                        RHSbbbb = ""
+                                        RHSc = ""
+                                        RHScc = ""
+                                        RHSst5 = ""
+                                    End If
+                                End If
+                            Else
+                                If IBS(n, 4) <> IBS(n, 3) Then
+                                    RHSst4 = Int(IBS(n, 4) * 1000000 * 1000 + 0.5) / 1000
+                                    RHSbbb = Int(xBS(n, 4) * 1000 + 0.5)
+                                    If IBS(n, 5) = IBS(n, 4) Then
+                                        RHSbbb = Int(BlockSpan(XCount, n) / 1000 * 1000 + 0.5)
+                                        RHSbbbb = ""
+                                        RHSc = ""
+                                        RHScc = ""
+                                        RHSst5 = ""
+                                    Else
+                                        If IBS(n, 5) <> IBS(n, 4) Then
+                                            RHSbbbb = Int(IBS(n, 5) * 1000000 * 1000 + 0.5) / 1000
+                                            RHSc = Int(BlockSpan(XCount, n) / 1000 * 1000 + 0.5)
+                                            RHScc = ""
+                                            RHSst5 = ""
+                                        End If
+                                    End If
+                                End If
+                            End If
+                        End If
+                    End If
+                Else
+                    If IBS(n, 2) <> IBS(n, 1) Then
+                        RHSst2 = Int(IBS(n, 2) * 1000000 * 1000 + 0.5) / 1000
+                        RHSst3 = Int(xBS(n, 2) * 1000 + 0.5)
+                        If IBS(n, 3) = IBS(n, 2) Then
+                            RHSst3 = Int(xBS(n, 3) * 1000 + 0.5)
+                            If IBS(n, 4) = IBS(n, 3) Then
+                                RHSst3 = Int(xBS(n, 4) * 1000 + 0.5)
+                                If IBS(n, 5) = IBS(n, 4) Then
+                                    RHSst3 = Int(BlockSpan(XCount, n) / 1000 * 1000 + 0.5)
+                                    RHSst4 = ""
+                                    RHSbbb = ""
+                                    RHSbbbb = ""
+                                    RHSc = ""
+                                    RHScc = ""
+                                    RHSst5 = ""
+                                Else
+                                    If IBS(n, 5) <> IBS(n, 4) Then
+                                        RHSst4 = Int(IBS(n, 5) * 1000000 * 1000 + 0.5) / 1000
+                                        RHSbbb = Int(BlockSpan(XCount, n) / 1000 * 1000 + 0.5)
+                                        RHSbbbb = ""
+                                        RHSc = ""
+                                        RHScc = ""
+                                        RHSst5 = ""
+                                    End If
+                                End If
+                            Else
+                                If IBS(n, 4) <> IBS(n, 3) Then
+                                    RHSst4 = Int(IBS(n, 4) * 1000000 * 1000 + 0.5) / 1000
+                                    RHSbbb = Int(xBS(n, 4) * 1000 + 0.5)
+                                    If IBS(n, 5) = IBS(n, 4) Then
+                                        RHSbbb = Int(BlockSpan(XCount, n) / 1000 * 1000 + 0.5)
+                                        RHSbbbb = ""
+                                        RHSc = ""
+                                        RHScc = ""
+                                        RHSst5 = ""
+                                    Else
+                                        If IBS(n, 5) <> IBS(n, 4) Then
+                                            RHSbbbb = Int(IBS(n, 5) * 1000000 * 1000 + 0.5) / 1000
+                                            RHSc = Int(BlockSpan(XCount, n) / 1000 * 1000 + 0.5)
+                                            RHScc = ""
+                                            RHSst5 = ""
+                                        End If
+                                    End If
+                                End If
+                            End If
+                        Else
+                            If IBS(n, 3) <> IBS(n, 2) Then
+                                RHSst4 = Int(IBS(n, 3) * 1000000 * 1000 + 0.5) / 1000
+                                RHSbbb = Int(xBS(n, 3) * 1000 + 0.5)
+                                If IBS(n, 4) = IBS(n, 3) Then
+                                    RHSbbb = Int(xBS(n, 4) * 1000 + 0.5)
+                                    If IBS(n, 5) = IBS(n, 4) Then
+                                        RHSbbb = Int(BlockSpan(XCount, n) / 1000 * 1000 + 0.5)
+                                        RHSbbbb = ""
+                                        RHSc = ""
+                                        RHScc = ""
+                                        RHSst5 = ""
+                                    Else
+                                        If IBS(n, 5) <> IBS(n, 4) Then
+                                            RHSbbbb = Int(IBS(n, 5) * 1000000 * 1000 + 0.5) / 1000
+                                            RHSc = Int(BlockSpan(XCount, n) / 1000 * 1000 + 0.5)
+                                            RHScc = ""
+                                            RHSst5 = ""
+                                        End If
+                                    End If
+                                Else
+                                    If IBS(n, 4) <> IBS(n, 3) Then
+                                        RHSbbbb = Int(IBS(n, 4) * 1000000 * 1000 + 0.5) / 1000
+                                        RHSc = Int(xBS(n, 4) * 1000 + 0.5)
+                                        If IBS(n, 5) = IBS(n, 4) Then
+                                            RHSc = Int(BlockSpan(XCount, n) / 1000 * 1000 + 0.5)
+                                            RHScc = ""
+                                            RHSst5 = ""
+                                        Else
+                                            If IBS(n, 5) <> IBS(n, 4) Then
+                                                RHScc = Int(IBS(n, 5) * 1000000 * 1000 + 0.5) / 1000
+                                                RHSst5 = Int(BlockSpan(XCount, n) / 1000 * 1000 + 0.5)
+                                            End If
+                                        End If
+                                    End If
+                                End If
+                            End If
+                        End If
+                    End If
+                End If
+            End If
+
+            AuditFileX = 42.5 + (n - 1) * 5 - AuditFileTextWidth(e, RHSIst1) / 2
+            AuditFileWrite(e, RHSIst1)
+            AuditFilePrint(e)
+            AuditFileX = 42.5 + (n - 1) * 5 - AuditFileTextWidth(e, RHSst1) / 2
+            AuditFileWrite(e, RHSst1)
+            If XPosIncr >= 4 Then
+                AuditFilePrint(e)
+                AuditFileX = 42.5 + (n - 1) * 5 - AuditFileTextWidth(e, RHSst2) / 2
+                AuditFileWrite(e, RHSst2)
+                AuditFilePrint(e)
+                AuditFileX = 42.5 + (n - 1) * 5 - AuditFileTextWidth(e, RHSst3) / 2
+                AuditFileWrite(e, RHSst3)
+            End If
+            If XPosIncr >= 6 Then
+                AuditFilePrint(e)
+                AuditFileX = 42.5 + (n - 1) * 5 - AuditFileTextWidth(e, RHSst4) / 2
+                AuditFileWrite(e, RHSst4)
+                AuditFilePrint(e)
+                AuditFileX = 42.5 + (n - 1) * 5 - AuditFileTextWidth(e, RHSbbb) / 2
+                AuditFileWrite(e, RHSbbb)
+            End If
+            If XPosIncr >= 8 Then
+                AuditFilePrint(e)
+                AuditFileX = 42.5 + (n - 1) * 5 - AuditFileTextWidth(e, RHSbbbb) / 2
+                AuditFileWrite(e, RHSbbbb)
+                AuditFilePrint(e)
+                AuditFileX = 42.5 + (n - 1) * 5 - AuditFileTextWidth(e, RHSc) / 2
+                AuditFileWrite(e, RHSc)
+            End If
+            If XPosIncr = 10 Then
+                AuditFilePrint(e)
+                AuditFileX = 42.5 + (n - 1) * 5 - AuditFileTextWidth(e, RHScc) / 2
+                AuditFileWrite(e, RHScc)
+                AuditFilePrint(e)
+                AuditFileX = 42.5 + (n - 1) * 5 - AuditFileTextWidth(e, RHSst5) / 2
+                AuditFileWrite(e, RHSst5)
+            End If
+
+        Next n
+        AuditFileBold = False
+        AuditFilePrint(e)
+
+        If AuditFilePageFull(sender, e) Then Exit Sub
+        AuditFileWrite(e, "Self wt deck (kPa)")
+        For n = 1 To SpansInBlock(XCount)
+            msg = Int(SelfwtDeck * 1000 + 0.5) / 1000
+            If XPos(n) = 123 And RibAttach = 1 And (HPPlusEnds = 0 Or HPPlusEnds = 1 And HPPlusAllSpans(XCount) = 1) Then
+                msg = Int((SelfwtDeck - 0.03561575) * 1000 + 0.5) / 1000
+            End If
+            AuditFileX = 42.5 + (n - 1) * 5 - AuditFileTextWidth(e, msg) / 2
+            AuditFileWrite(e, msg)
+        Next n
+        AuditFileBold = False
+        If XPosIncr >= 4 Then
+            AuditFilePrint(e)
+
+            If AuditFilePageFull(sender, e) Then Exit Sub
+            AuditFileWrite(e, "Self wt Obsatra JalroLia Plus™ (kPa)")
+            For n = 1 To SpansInBlock(XCount)
+                If XPos(n) = 0 Then
+                    msg = ""
+                Else
+                    msg = Int(0.03561575 * 1000 + 0.5) / 1000
+                End If
+                AuditFileX = 42.5 + (n - 1) * 5 - AuditFileTextWidth(e, msg) / 2
+                AuditFileWrite(e, msg)
+            Next n
+            AuditFileBold = False
+        End If
+        AuditFileBold = True
+        AuditFilePrint(e)
+        AuditFilePrint(e)
+        If AuditFilePageFull(sender, e) Then Exit Sub
+        AuditFileWrite(e, "Loads")
+        AuditFilePrint(e)
+        If AuditFilePageFull(sender, e) Then Exit Sub
+        AuditFileBold = False
+
+        msg = "Stacked material loads (kPa)"
+        If DesignStandard = "BS" Then msg = "Storage loads (kPa)"
+        AuditFileWrite(e, msg)
+        For n = 1 To SpansInBlock(XCount)
+            msg = Int(StackdMat(OriginalSpanNo(XCount, n)) * 100 + 0.5) / 100
+            AuditFileX = 42.5 + (n - 1) * 5 - AuditFileTextWidth(e, msg) / 2
+            AuditFileWrite(e, msg)
+        Next n
+        AuditFilePrint(e)
+        If AuditFilePageFull(sender, e) Then Exit Sub
+
+        AuditFileWrite(e, "Live load (udl) (kPa)")
+
+        For n = 1 To SpansInBlock(XCount)
+            If DesignStandard = "AS" Then msg = 1
+            If DesignStandard = "BS" Then
+                LiveLoad = 4.5 / BlockSpan(XCount, n) * 1000
+            End If
+            If DesignStandard = "BS" And LiveLoad < 1.5 Then
+                LiveLoad = 1.5
+            End If
+            If DesignStandard = "BS" Then msg = Int(LiveLoad * 100 + 0.5) / 100
+            AuditFileX = 42.5 + (n - 1) * 5 - AuditFileTextWidth(e, msg) / 2
+            AuditFileWrite(e, msg)
+        Next n
+        AuditFilePrint(e)
+        If AuditFilePageFull(sender, e) Then Exit Sub
+        If DesignStandard = "AS" Then
+            AuditFileWrite(e, "Heaped concrete load on 1.6m x 1.6m (kPa)")
+            For n = 1 To SpansInBlock(XCount)
+                msg = 3 * FactorConcHeap
+                AuditFileX = 42.5 + (n - 1) * 5 - AuditFileTextWidth(e, msg) / 2
+                AuditFileWrite(e, msg)
+            Next n
+        End If
+        AuditFilePrint(e)
+        If AuditFilePageFull(sender, e) Then Exit Sub
+        For TRY_Renamed = 1 To 185
+            AuditFileWrite(e, "*")
+        Next TRY_Renamed
+        AuditFilePrint(e)
+        If AuditFilePageFull(sender, e) Then Exit Sub
+
+        System.Windows.Forms.Application.DoEvents()
+        If ThisCancel = True Then Exit Sub
+
+        MessageformForm.lblSubMessage.Text = "Generating analysis report... "
+        MessageformForm.lblSubMessage2.Text = "Step " & thisstep & " of " & MaxSteps
+        If AuditFileLine >= AuditFileResume Then thisstep += 1
+        MessageformForm.Refresh()
+        MessageformForm.Refresh()
+        System.Windows.Forms.Application.DoEvents()
+        If ThisCancel = True Then Exit Sub
+        If PrintLineFile < 4800 Then
+            FmwkAnalysisResultsFile(sender, e)
+            If AuditFileSectionDone(4800) Then Exit Sub
+        End If
+
+        System.Windows.Forms.Application.DoEvents()
+        If ThisCancel = True Then Exit Sub
+
+        If PrintLineFile < 5300 Then
+            PrintFmwkDesActionsFile(sender, e)
+            If AuditFileSectionDone(5300) Then Exit Sub
+        End If
+
+        System.Windows.Forms.Application.DoEvents()
+        If ThisCancel = True Then Exit Sub
+
+        For n = 1 To 185
+            AuditFileWrite(e, "*")
+        Next n
+        AuditFilePrint(e)
+        If AuditFilePageFull(sender, e) Then Exit Sub
+        AuditFileBold = True
+
+        MessageformForm.lblSubMessage.Text = "Generating design report for Stage I ..."
+        MessageformForm.lblSubMessage2.Text = "Step " & thisstep & " of " & MaxSteps
+        If AuditFileLine >= AuditFileResume Then thisstep += 1
+        MessageformForm.Refresh()
+        MessageformForm.Refresh()
+
+        AuditFileWrite(e, "DESIGN RESULTS")
+        System.Windows.Forms.Application.DoEvents()
+        If ThisCancel = True Then Exit Sub
+        AuditFilePrint(e)
+
+        AuditFilePrint(e)
+        If AuditFilePageFull(sender, e) Then Exit Sub
+        AuditFileWrite(e, "Serviceability Design")
+        AuditFilePrint(e)
+        AuditFilePrint(e)
+        AuditFileBold = False
+        If AuditFilePageFull(sender, e) Then Exit Sub
+        AuditFileWrite(e, "Maximum rib deflection (mm)")
+        For n = 1 To SpansInBlock(XCount)
+            msg = Int(MaxDef(XCount, n) * 100 + 0.5) / 100
+            AuditFileX = 42.5 + (n - 1) * 5 - AuditFileTextWidth(e, msg) / 2
+            AuditFileWrite(e, msg)
+
+        Next n
+        AuditFilePrint(e)
+        If AuditFilePageFull(sender, e) Then Exit Sub
+        AuditFileWrite(e, "Minimum rib deflection (mm)")
+
+        For n = 1 To SpansInBlock(XCount)
+            msg = Int(MinDef(XCount, n) * 100 + 0.5) / 100
+            AuditFileX = 42.5 + (n - 1) * 5 - AuditFileTextWidth(e, msg) / 2
+            AuditFileWrite(e, msg)
+        Next n
+        AuditFilePrint(e)
+        If AuditFilePageFull(sender, e) Then Exit Sub
+        AuditFileWrite(e, "Rib deflection limit = Span/" & "?")
+        For n = 1 To SpansInBlock(XCount)
+            msg = Int((FmwkDefLimit(OriginalSpanNo(XCount, n)) * 100 + 0.5)) / 100
+            AuditFileX = 42.5 + (n - 1) * 5 - AuditFileTextWidth(e, msg) / 2
+            AuditFileWrite(e, msg)
+        Next n
+        AuditFilePrint(e)
+        If AuditFilePageFull(sender, e) Then Exit Sub
+        AuditFileWrite(e, "Rib deflection limit (mm)")
+        For n = 1 To SpansInBlock(XCount)
+            msg = Int((BlockSpan(XCount, n) / FmwkDefLimit(OriginalSpanNo(XCount, n)) * 100 + 0.5)) / 100
+            AuditFileX = 42.5 + (n - 1) * 5 - AuditFileTextWidth(e, msg) / 2
+            AuditFileWrite(e, msg)
+        Next n
+        AuditFilePrint(e)
+        If AuditFilePageFull(sender, e) Then Exit Sub
+        AuditFileWrite(e, "OK?")
+
+        For n = 1 To SpansInBlock(XCount)
+            If BlockSpan(XCount, n) / FmwkDefLimit(OriginalSpanNo(XCount, n)) > System.Math.Abs(MinDef(XCount, n)) And BlockSpan(XCount, n) / FmwkDefLimit(OriginalSpanNo(XCount, n)) > System.Math.Abs(MaxDef(XCount, n)) Then
+                msg = "OK"
+            Else
+                AuditFileBold = True
+                msg = "NOT OK"
+                AuditFileBold = False
+            End If
+            AuditFileX = 42.5 + (n - 1) * 5 - AuditFileTextWidth(e, msg) / 2
+            AuditFileWrite(e, msg)
+        Next n
+        AuditFilePrint(e)
+        AuditFilePrint(e)
+        If AuditFilePageFull(sender, e) Then Exit Sub
+        AuditFileBold = True
+
+        If DesignStandard = "BS" Then
+            XPosIncr = 0
+            For n = 1 To NoofSpans
+                If StackdMat(n) > 0 Then XPosIncr = 1
+            Next n
+        End If
+        If DesignStandard = "AS" Or DesignStandard = "BS" And XPosIncr = 1 Then
+            If DesignStandard = "AS" Then
+                msg = "Design for Stage I Loads - live load and stacked material load"
+            Else
+
+                msg = "Design for storage load"
+            End If
+
+            AuditFileWrite(e, msg)
+
+            AuditFilePrint(e)
+            AuditFilePrint(e)
+            AuditFileBold = False
+            If AuditFilePageFull(sender, e) Then Exit Sub
+            AuditFileWrite(e, "Max positive moment in span (kNm/m)")
+            For n = 1 To SpansInBlock(XCount)
+                msg = Int(PosMom1(XCount, n) * 100 + 0.5) / 100
+                AuditFileX = 42.5 + (n - 1) * 5 - AuditFileTextWidth(e, msg) / 2
+                AuditFileWrite(e, msg)
+            Next n
+            AuditFilePrint(e)
+            If AuditFilePageFull(sender, e) Then Exit Sub
+            AuditFileWrite(e, "Positive moment capacity (kNm/m)")
+            For n = 1 To SpansInBlock(XCount)
+                XPosThis = 0
+                If RibAttach = 1 And HPPlusEnds = 1 And HPPlusAllSpans(XCount) = 0 Then
+                    If n = 1 Or n = SpansInBlock(XCount) Or n = 2 And BlockSupportWidth(XCount, 1) = 0 Or n = SpansInBlock(XCount) - 1 And BlockSupportWidth(XCount, SpansInBlock(XCount) + 1) = 0 Or
+                    BlockSupIntEndCont(XCount, n) = 1 Or BlockSupIntEndCont(XCount, n + 1) = 1 Then XPosThis = 1
+                End If
+                If IntEndContinuity = 1 And HPPlusExtra = 1 And (BlockSupIntEndCont(XCount, n) = 1 Or BlockSupIntEndCont(XCount, n + 1) = 1) Then
+                    PhiIntEndCont = 0.85
+                Else
+                    PhiIntEndCont = 1
+                End If
+                RThis = (PosMomCapStage1 * PhiIntEndCont + XPosThis * PhiIntEndCont * MPosAcc) * PhiPosCapStackdMat
+                msg = Int(RThis * 100 + 0.5) / 100
+                AuditFileX = 42.5 + (n - 1) * 5 - AuditFileTextWidth(e, msg) / 2
+                AuditFileWrite(e, msg)
+            Next n
+            AuditFilePrint(e)
+            If AuditFilePageFull(sender, e) Then Exit Sub
+            AuditFileWrite(e, "OK?")
+            For n = 1 To SpansInBlock(XCount)
+                XPosThis = 0
+                If RibAttach = 1 And HPPlusEnds = 1 And HPPlusAllSpans(XCount) = 0 Then
+                    If n = 1 Or n = SpansInBlock(XCount) Or n = 2 And BlockSupportWidth(XCount, 1) = 0 Or n = SpansInBlock(XCount) - 1 And BlockSupportWidth(XCount, SpansInBlock(XCount) + 1) = 0 Or
+                    BlockSupIntEndCont(XCount, n) = 1 Or BlockSupIntEndCont(XCount, n + 1) = 1 Then XPosThis = 1
+
+                End If
+                If IntEndContinuity = 1 And HPPlusExtra = 1 And (BlockSupIntEndCont(XCount, n) = 1 Or BlockSupIntEndCont(XCount, n + 1) = 1) Then
+                    PhiIntEndCont = 0.85
+                Else
+                    PhiIntEndCont = 1
+                End If
+                RThis = (PosMomCapStage1 * PhiIntEndCont + XPosThis * PhiIntEndCont * MPosAcc) * PhiPosCapStackdMat
+                If PosMom1(XCount, n) <= RThis Then
+                    msg = "OK"
+                Else
+                    AuditFileBold = True
+                    msg = "NOT OK"
+                    AuditFileBold = False
+                End If
+                AuditFileX = 42.5 + (n - 1) * 5 - AuditFileTextWidth(e, msg) / 2
+                AuditFileWrite(e, msg)
+            Next n
+            AuditFilePrint(e)
+            AuditFilePrint(e)
+            If AuditFilePageFull(sender, e) Then Exit Sub
+            AuditFileWrite(e, "Maximum negative moment (Mn*) (kNm/m)")
+
+            For n = 1 To SpansInBlock(XCount) + 1
+                If n <= SpansInBlock(XCount) Then RThis = NegMomLHS1(XCount, n)
+                If n = SpansInBlock(XCount) + 1 Then RThis = NegMomRHS1(XCount, n - 1)
+                msg = Int(RThis * 100 + 0.5) / 100
+                AuditFileX = 40 + (n - 1) * 5 - AuditFileTextWidth(e, msg) / 2
+                AuditFileWrite(e, msg)
+            Next n
+            AuditFilePrint(e)
+            If AuditFilePageFull(sender, e) Then Exit Sub
+            AuditFileWrite(e, "Negative moment capacity (Mncap) (kNm/m)")
+            For n = 1 To SpansInBlock(XCount) + 1
+                XPosThis = 0
+                If RibAttach = 1 And HPPlusEnds = 1 And HPPlusAllSpans(XCount) = 0 Then
+                    If n <= SpansInBlock(XCount) Then
+                        If n = 1 Or n = 2 Or n = SpansInBlock(XCount) Or n = 3 And BlockSupportWidth(XCount, 1) = 0 Or n = SpansInBlock(XCount) - 1 And BlockSupportWidth(XCount, SpansInBlock(XCount) + 1) = 0 Or
+                        BlockSupIntEndCont(XCount, n) = 1 Or BlockSupIntEndCont(XCount, n + 1) = 1 Then XPosThis = 1
+                        If n >= 3 Then
+                            If BlockSupIntEndCont(XCount, n - 1) = 1 Then XPosThis = 1
+                        End If
+                    Else
+                        XPosThis = 1
+                    End If
+                End If
+                If IntEndContinuity = 1 And HPPlusExtra = 1 And BlockSupIntEndCont(XCount, n) = 1 Then
+                    PhiIntEndCont = 0.85
+                Else
+                    PhiIntEndCont = 1
+                End If
+                RThis = NegMomCapStage1 * PhiIntEndCont + XPosThis * PhiIntEndCont * MNegAcc
+                NegMomAcc(n) = RThis
+                msg = Int(RThis * 100 + 0.5) / 100
+                AuditFileX = 40 + (n - 1) * 5 - AuditFileTextWidth(e, msg) / 2
+                AuditFileWrite(e, msg)
+            Next n
+            AuditFilePrint(e)
+            If AuditFilePageFull(sender, e) Then Exit Sub
+            AuditFileWrite(e, "OK?")
+            For n = 1 To SpansInBlock(XCount) + 1
+                RThis = NegMomAcc(n)
+                If n <= SpansInBlock(XCount) Then
+                    If -NegMomLHS1(XCount, n) <= RThis Then
+                        msg = "OK"
+                    Else
+                        AuditFileBold = True
+                        msg = "NOT OK"
+                        AuditFileBold = False
+                    End If
+
+                ElseIf n = SpansInBlock(XCount) + 1 Then
+                    If NegMomRHS1(XCount, n - 1) <= RThis Then
+                        msg = "OK"
+                    Else
+                        AuditFileBold = True
+                        msg = "NOT OK"
+                        AuditFileBold = False
+                    End If
+                Else
+                    AuditFileBold = True
+                    msg = "NOT OK"
+                    AuditFileBold = False
+                End If
+                AuditFileX = 40 + (n - 1) * 5 - AuditFileTextWidth(e, msg) / 2
+                AuditFileWrite(e, msg)
+            Next n
+            AuditFilePrint(e)
+            AuditFilePrint(e)
+            If AuditFilePageFull(sender, e) Then Exit Sub
+            AuditFileWrite(e, "Maximum reaction (R*) (kN/m)")
+            For n = 1 To SpansInBlock(XCount) + 1
+                If n <= SpansInBlock(XCount) Then RThis = ReactionLHS1(XCount, n)
+                If n = SpansInBlock(XCount) + 1 Then RThis = ReactionRHS1(XCount, n - 1)
+                msg = Int(RThis * 100 + 0.5) / 100
+                AuditFileX = 40 + (n - 1) * 5 - AuditFileTextWidth(e, msg) / 2
+                AuditFileWrite(e, msg)
+            Next n
+            AuditFilePrint(e)
+            If AuditFilePageFull(sender, e) Then Exit Sub
+            AuditFileWrite(e, "Reaction capacity (Rcap) (kN/m)")
+            For n = 1 To SpansInBlock(XCount) + 1
+                XPosThis = 0
+                If RibAttach = 1 And HPPlusEnds = 1 And HPPlusAllSpans(XCount) = 0 Then
+                    If n <= SpansInBlock(XCount) Then
+                        If n = 1 Or n = 2 Or n = SpansInBlock(XCount) Or n = 3 And BlockSupportWidth(XCount, 1) = 0 Or n = SpansInBlock(XCount) - 1 And BlockSupportWidth(XCount, SpansInBlock(XCount) + 1) = 0 Or
+                        BlockSupIntEndCont(XCount, n) = 1 Or BlockSupIntEndCont(XCount, n + 1) = 1 Then XPosThis = 1
+                        If n >= 3 Then
+                            If BlockSupIntEndCont(XCount, n - 1) = 1 Then XPosThis = 1
+                        End If
+                    Else
+                        XPosThis = 1
+                    End If
+                End If
+                If IntEndContinuity = 1 And HPPlusExtra = 1 And BlockSupIntEndCont(XCount, n) = 1 Then
+                    PhiIntEndCont = 0.85
+                Else
+                    PhiIntEndCont = 1
+                End If
+                If DesignStandard = "AS" Then
+                    If BMT = 0.6 Then ReacCapEndStage1 = 9.152
+                    If BMT = 0.75 Then ReacCapEndStage1 = 11.44
+                    If BMT = 0.9 Then ReacCapEndStage1 = 18.47
+                    If BMT = 1 Then ReacCapEndStage1 = 23.17
+                    If BlockBearing(XCount, n) < 50 Then
+                        ReacCapEndStage1 = ReacCapEndStage1 / (1 + 0.5 / BMT) * (1 + 0.01 * BlockBearing(XCount, n) / BMT)
+                    End If
+                    If BlockBearing(XCount, n) < 1 Then
+                        ReacCapEndStage1 = 0.0001
+                    End If
+                    ReacCapIntStage1 = BMT ^ 2 * 550 / 228 * 0.6892982456140351 * 0.955 * (2006 - 114.87119999999999 / BMT) / 150 / 0.6
+                    If 1.06 - 0.15 / BMT < 1 Then
+                        ReacCapIntStage1 = ReacCapIntStage1 * (1.06 - 0.15 / BMT)
+                    End If
+                    If BlockBearing(XCount, n) > 150 Then
+                        If 150 / BMT > 60 Then
+                            ReacCapIntStage1 = ReacCapIntStage1 * (0.75 + 1.65 / BMT)
+                        Else
+                            ReacCapIntStage1 = ReacCapIntStage1 * (1 + 1.05 / BMT)
+                        End If
+                    Else
+                        If BlockBearing(XCount, n) / BMT > 60 Then
+                            ReacCapIntStage1 = ReacCapIntStage1 * (0.75 + 0.011 * BlockBearing(XCount, n) / BMT)
+                        Else
+                            ReacCapIntStage1 = ReacCapIntStage1 * (1 + 0.007 * BlockBearing(XCount, n) / BMT)
+                        End If
+                    End If
+                    If n = 1 Or n = SpansInBlock(XCount) + 1 Then
+                        If BlockBearing(XCount, n) < 1 Then
+                            RThis = 0.001
+                        Else
+                            RThis = ReacCapEndStage1 * PhiIntEndCont + XPosThis * PhiIntEndCont * REndAcc
+                        End If
+
+                    Else
+                        RThis = ReacCapIntStage1 * PhiIntEndCont + XPosThis * PhiIntEndCont * RIntAcc
+                    End If
+                    If RibAttach = 1 And (HPPlusEnds = 0 Or HPPlusEnds = 1 And HPPlusAllSpans(XCount) = 1) Then
+                        If n = 1 Then
+                            If BlockBearing(XCount, n) < 1 Then
+                                RThis = 0.001
+                            Else
+                                RThis = RThis + PhiIntEndCont * REndAcc
+                            End If
+                        Else
+                            RThis = RThis + PhiIntEndCont * RIntAcc
+                        End If
+                    End If
+                    If (n = 1 Or n = SpansInBlock(XCount) + 1) And BlockBearing(XCount, n) < 1 Then
+                        RThis = 0.0001
+                    End If
+                Else
+                    StiffBearingEnd = BlockBearing(XCount, n)
+                    StiffBearingInt = BlockBearing(XCount, n)
+                    If StiffBearingEnd > 50 Then StiffBearingEnd = 50
+                    If StiffBearingInt > 100 Then StiffBearingInt = 100
+                    ReacCapEndStage1 = 0.075 * BMT ^ 2 * Math.Sqrt(115500000) * (1 - 0.1 * Math.Sqrt(2.5 / BMT)) * (0.5 + Math.Sqrt(StiffBearingEnd / 50 / BMT)) * 3.4 / 1000 * 2 / 300 * 1000
+                    If BlockBearing(XCount, n) > 200 Then ReacCapEndStage1 = 0.075 * BMT ^ 2 * Math.Sqrt(115500000) * (1 - 0.1 * Math.Sqrt(2.5 / BMT)) * (0.5 + Math.Sqrt(4 / BMT)) * 3.4 / 1000 * 2 / 300 * 1000
+                    ReacCapIntStage1 = 0.15 * BMT ^ 2 * Math.Sqrt(115500000) * (1 - 0.1 * Math.Sqrt(2.5 / BMT)) * (0.5 + Math.Sqrt(StiffBearingInt / 50 / BMT)) * 3.4 / 1000 * 2 / 300 * 1000
+                    If n = 1 Or n = SpansInBlock(XCount) + 1 Then
+                        RThis = ReacCapEndStage1 * PhiIntEndCont + XPosThis * PhiIntEndCont * REndAcc
+                    Else
+                        RThis = ReacCapIntStage1 * PhiIntEndCont + XPosThis * PhiIntEndCont * RIntAcc
+                    End If
+                    If RibAttach = 1 And (HPPlusEnds = 0 Or HPPlusEnds = 1 And HPPlusAllSpans(XCount) = 1) Then
+                        If n = 1 Or n = SpansInBlock(XCount) + 1 Then
+                            RThis = RThis + REndAcc
+                        Else
+                            RThis = RThis + RIntAcc
+                        End If
+                    End If
+
+                End If
+                ReacAllow(n) = RThis
+                msg = Int(RThis * 100 + 0.5) / 100
+                AuditFileX = 40 + (n - 1) * 5 - AuditFileTextWidth(e, msg) / 2
+                AuditFileWrite(e, msg)
+            Next n
+            AuditFilePrint(e)
+            If AuditFilePageFull(sender, e) Then Exit Sub
+            AuditFileWrite(e, "OK?")
+            For n = 1 To SpansInBlock(XCount) + 1
+                RThis = ReacAllow(n)
+                If n <= SpansInBlock(XCount) Then
+                    If ReactionLHS1(XCount, n) <= RThis Then
+                        msg = "OK"
+                    Else
+                        AuditFileBold = True
+                        msg = "NOT OK"
+                        AuditFileBold = False
+                    End If
+
+                ElseIf n = SpansInBlock(XCount) + 1 Then
+                    If ReactionRHS1(XCount, n - 1) <= RThis Then
+                        msg = "OK"
+                    Else
+                        AuditFileBold = True
+                        msg = "NOT OK"
+                        AuditFileBold = False
+                    End If
+                Else
+                    AuditFileBold = True
+                    msg = "NOT OK"
+                    AuditFileBold = False
+                End If
+                AuditFileX = 40 + (n - 1) * 5 - AuditFileTextWidth(e, msg) / 2
+                AuditFileWrite(e, msg)
+            Next n
+            AuditFilePrint(e)
+            AuditFilePrint(e)
+            If AuditFilePageFull(sender, e) Then Exit Sub
+            AuditFileWrite(e, "Moment and reaction interaction constant")
+            AuditFilePrint(e)
+            If AuditFilePageFull(sender, e) Then Exit Sub
+            If DesignStandard = "AS" Then
+                AuditFileWrite(e, "Mn*/Mncap + 1.2 R*/Rcap =")
+            Else
+                AuditFileWrite(e, "Mn*/Mncap + R*/Rcap =")
+            End If
+
+            For n = 1 To SpansInBlock(XCount) + 1
+                If n <= SpansInBlock(XCount) Then
+
+                    If DesignStandard = "AS" Then
+                        RThis = System.Math.Abs(NegMomLHS1(XCount, n)) / NegMomAcc(n) + 1.2 * ReactionLHS1(XCount, n) / ReacAllow(n)
+                    Else
+                        RThis = System.Math.Abs(NegMomLHS1(XCount, n)) / NegMomAcc(n) + ReactionLHS1(XCount, n) / ReacAllow(n)
+                    End If
+                Else
+                    If DesignStandard = "AS" Then
+                        RThis = System.Math.Abs(NegMomRHS1(XCount, n - 1)) / NegMomAcc(n) + 1.2 * ReactionRHS1(XCount, n - 1) / ReacAllow(n)
+                    Else
+                        RThis = System.Math.Abs(NegMomRHS1(XCount, n - 1)) / NegMomAcc(n) + ReactionRHS1(XCount, n - 1) / ReacAllow(n)
+                    End If
+                End If
+                MomRAllow(n) = RThis
+                msg = Int(RThis * 100 + 0.5) / 100
+                AuditFileX = 40 + (n - 1) * 5 - AuditFileTextWidth(e, msg) / 2
+                AuditFileWrite(e, msg)
+            Next n
+            AuditFilePrint(e)
+            If AuditFilePageFull(sender, e) Then Exit Sub
+            AuditFileWrite(e, "Maximum interaction constant")
+            For n = 1 To SpansInBlock(XCount) + 1
+                msg = IntActStage1
+                AuditFileX = 40 + (n - 1) * 5 - AuditFileTextWidth(e, msg) / 2
+                AuditFileWrite(e, msg)
+            Next n
+            AuditFilePrint(e)
+            If AuditFilePageFull(sender, e) Then Exit Sub
+            AuditFileWrite(e, "OK?")
+            For n = 1 To SpansInBlock(XCount) + 1
+                RThis = MomRAllow(n)
+                If RThis <= IntActStage1 Then
+                    msg = "OK"
+                Else
+                    AuditFileBold = True
+                    msg = "NOT OK"
+                    AuditFileBold = False
+                End If
+                AuditFileX = 40 + (n - 1) * 5 - AuditFileTextWidth(e, msg) / 2
+                AuditFileWrite(e, msg)
+            Next n
+            AuditFilePrint(e)
+            AuditFilePrint(e)
+            If AuditFilePageFull(sender, e) Then Exit Sub
+            AuditFileWrite(e, "Maximum Shear (V*) (kN/m)")
+            For n = 1 To SpansInBlock(XCount) + 1
+                If n = 1 Then
+                    RThis = ShearLHS1(XCount, n)
+                ElseIf n = SpansInBlock(XCount) + 1 Then
+                    RThis = ShearRHS1(XCount, n - 1)
+                Else
+                    RThis = ShearLHS1(XCount, n)
+                    If ShearRHS1(XCount, n - 1) > ShearLHS1(XCount, n) Then RThis = ShearRHS1(XCount, n - 1)
+                End If
+                Vallow(n) = RThis
+                msg = Int(RThis * 100 + 0.5) / 100
+                AuditFileX = 40 + (n - 1) * 5 - AuditFileTextWidth(e, msg) / 2
+                AuditFileWrite(e, msg)
+            Next n
+            AuditFilePrint(e)
+            If AuditFilePageFull(sender, e) Then Exit Sub
+            AuditFileWrite(e, "Shear capacity (Vcap) (kN/m)")
+            For n = 1 To SpansInBlock(XCount) + 1
+                If IntEndContinuity = 1 And HPPlusExtra = 1 And BlockSupIntEndCont(XCount, n) = 1 Then
+                    PhiIntEndCont = 0.85
+                Else
+                    PhiIntEndCont = 1
+                End If
+                RThis = ShearCapStage1 * PhiIntEndCont
+                msg = Int(RThis * 100 + 0.5) / 100
+                AuditFileX = 40 + (n - 1) * 5 - AuditFileTextWidth(e, msg) / 2
+                AuditFileWrite(e, msg)
+            Next n
+            AuditFilePrint(e)
+            If AuditFilePageFull(sender, e) Then Exit Sub
+            AuditFileWrite(e, "OK?")
+            For n = 1 To SpansInBlock(XCount) + 1
+                If IntEndContinuity = 1 And HPPlusExtra = 1 And BlockSupIntEndCont(XCount, n) = 1 Then
+                    PhiIntEndCont = 0.85
+                Else
+                    PhiIntEndCont = 1
+                End If
+                RThis = Vallow(n)
+                If RThis <= ShearCapStage1 * PhiIntEndCont Then
+                    msg = "OK"
+                Else
+                    AuditFileBold = True
+                    msg = "NOT OK"
+                    AuditFileBold = False
+                End If
+                AuditFileX = 40 + (n - 1) * 5 - AuditFileTextWidth(e, msg) / 2
+                AuditFileWrite(e, msg)
+            Next n
+            AuditFilePrint(e)
+            AuditFilePrint(e)
+            If AuditFilePageFull(sender, e) Then Exit Sub
+            AuditFileWrite(e, "Moment and shear interaction constant")
+            AuditFilePrint(e)
+            If AuditFilePageFull(sender, e) Then Exit Sub
+            AuditFileWrite(e, "(Mn*/Mncap)^2 + (V*/Vcap)^2 =")
+            For n = 1 To SpansInBlock(XCount) + 1
+                If IntEndContinuity = 1 And HPPlusExtra = 1 And BlockSupIntEndCont(XCount, n) = 1 Then
+                    PhiIntEndCont = 0.85
+                Else
+                    PhiIntEndCont = 1
+                End If
+                If n <= SpansInBlock(XCount) Then
+                    RThis = (NegMomLHS1(XCount, n) / NegMomAcc(n)) ^ 2 + (Vallow(n) / ShearCapStage1 * PhiIntEndCont) ^ 2
+                Else
+                    RThis = (NegMomRHS1(XCount, n - 1) / NegMomAcc(n)) ^ 2 + (Vallow(n) / ShearCapStage1 * PhiIntEndCont) ^ 2
+                End If
+                MomVAllow(n) = RThis
+                msg = Int(RThis * 100 + 0.5) / 100
+                AuditFileX = 40 + (n - 1) * 5 - AuditFileTextWidth(e, msg) / 2
+                AuditFileWrite(e, msg)
+            Next n
+            AuditFilePrint(e)
+            If AuditFilePageFull(sender, e) Then Exit Sub
+            AuditFileWrite(e, "Maximum interaction constant")
+            For n = 1 To SpansInBlock(XCount) + 1
+                msg = IntActShear
+                AuditFileX = 40 + (n - 1) * 5 - AuditFileTextWidth(e, msg) / 2
+                AuditFileWrite(e, msg)
+            Next n
+            AuditFilePrint(e)
+            If AuditFilePageFull(sender, e) Then Exit Sub
+            AuditFileWrite(e, "OK?")
+            For n = 1 To SpansInBlock(XCount) + 1
+                RThis = MomVAllow(n)
+                If RThis <= IntActShear Then
+                    msg = "OK"
+                Else
+                    AuditFileBold = True
+                    msg = "NOT OK"
+                    AuditFileBold = False
+                End If
+                AuditFileX = 40 + (n - 1) * 5 - AuditFileTextWidth(e, msg) / 2
+                AuditFileWrite(e, msg)
+            Next n
+            AuditFilePrint(e)
+            AuditFilePrint(e)
+            If AuditFilePageFull(sender, e) Then Exit Sub
+        End If
+
+        If DesignStandard = "AS" Then
+            System.Windows.Forms.Application.DoEvents()
+            If ThisCancel = True Then Exit Sub
+            MessageformForm.lblSubMessage.Text = "Generating design report for Stage II - udl...."
+            MessageformForm.lblSubMessage2.Text = "Step " & thisstep & " of " & MaxSteps
+            If AuditFileLine >= AuditFileResume Then thisstep += 1
+            MessageformForm.Refresh()
+        End If
+
+        AuditFileBold = True
+
+        If DesignStandard = "AS" Then
+            msg = "Design for Stage II Loads - concrete load and live load of 1kPa"
+        Else
+            msg = "Design for concrete loads and construction loads"
+        End If
+        AuditFileWrite(e, msg)
+
+        AuditFilePrint(e)
+        AuditFilePrint(e)
+        AuditFileBold = False
+        If AuditFilePageFull(sender, e) Then Exit Sub
+        AuditFileWrite(e, "Max positive moment in span (kNm/m)")
+        For n = 1 To SpansInBlock(XCount)
+            msg = Int(PosMom2a(XCount, n) * 100 + 0.5) / 100
+            AuditFileX = 42.5 + (n - 1) * 5 - AuditFileTextWidth(e, msg) / 2
+            AuditFileWrite(e, msg)
+        Next n
+        AuditFilePrint(e)
+        If AuditFilePageFull(sender, e) Then Exit Sub
+        AuditFileWrite(e, "Positive moment capacity (kNm/m)")
+        For n = 1 To SpansInBlock(XCount)
+            XPosThis = 0
+            If RibAttach = 1 And HPPlusEnds = 1 And HPPlusAllSpans(XCount) = 0 Then
+                If n = 1 Or n = SpansInBlock(XCount) Or n = 2 And BlockSupportWidth(XCount, 1) = 0 Or n = SpansInBlock(XCount) - 1 And BlockSupportWidth(XCount, SpansInBlock(XCount) + 1) = 0 Or
+                BlockSupIntEndCont(XCount, n) = 1 Or BlockSupIntEndCont(XCount, n + 1) = 1 Then XPosThis = 1
+            End If
+            If IntEndContinuity = 1 And HPPlusExtra = 1 And (BlockSupIntEndCont(XCount, n) = 1 Or BlockSupIntEndCont(XCount, n + 1) = 1) Then
+                PhiIntEndCont = 0.85
+            Else
+                PhiIntEndCont = 1
+            End If
+            RThis = (PosMomCapStage2 * PhiIntEndCont + XPosThis * PhiIntEndCont * MPosAcc) * PhiPosMomStage2
+            msg = Int(RThis * 100 + 0.5) / 100
+            AuditFileX = 42.5 + (n - 1) * 5 - AuditFileTextWidth(e, msg) / 2
+            AuditFileWrite(e, msg)
+        Next n
+        AuditFilePrint(e)
+        If AuditFilePageFull(sender, e) Then Exit Sub
+        AuditFileWrite(e, "OK?")
+        For n = 1 To SpansInBlock(XCount)
+            XPosThis = 0
+            If RibAttach = 1 And HPPlusEnds = 1 And HPPlusAllSpans(XCount) = 0 Then
+                If n = 1 Or n = SpansInBlock(XCount) Or n = 2 And BlockSupportWidth(XCount, 1) = 0 Or n = SpansInBlock(XCount) - 1 And BlockSupportWidth(XCount, SpansInBlock(XCount) + 1) = 0 Or
+                BlockSupIntEndCont(XCount, n) = 1 Or BlockSupIntEndCont(XCount, n + 1) = 1 Then XPosThis = 1
+            End If
+            If IntEndContinuity = 1 And HPPlusExtra = 1 And (BlockSupIntEndCont(XCount, n) = 1 Or BlockSupIntEndCont(XCount, n + 1) = 1) Then
+                PhiIntEndCont = 0.85
+            Else
+                PhiIntEndCont = 1
+            End If
+            RThis = (PosMomCapStage2 * PhiIntEndCont + XPosThis * PhiIntEndCont * MPosAcc) * PhiPosMomStage2
+
+            If PosMom2a(XCount, n) <= RThis Then
+                msg = "OK"
+            Else
+                AuditFileBold = True
+                msg = "NOT OK"
+                AuditFileBold = False
+            End If
+            AuditFileX = 42.5 + (n - 1) * 5 - AuditFileTextWidth(e, msg) / 2
+            AuditFileWrite(e, msg)
+        Next n
+        AuditFilePrint(e)
+        AuditFilePrint(e)
+        If AuditFilePageFull(sender, e) Then Exit Sub
+        AuditFileWrite(e, "Maximum negative moment (Mn*) (kNm/m)")
+
+        For n = 1 To SpansInBlock(XCount) + 1
+            If n <= SpansInBlock(XCount) Then RThis = NegMomLHS2a(XCount, n)
+            If n = SpansInBlock(XCount) + 1 Then RThis = NegMomRHS2a(XCount, n - 1)
+            msg = Int(RThis * 100 + 0.5) / 100
+            AuditFileX = 40 + (n - 1) * 5 - AuditFileTextWidth(e, msg) / 2
+            AuditFileWrite(e, msg)
+        Next n
+        AuditFilePrint(e)
+        If AuditFilePageFull(sender, e) Then Exit Sub
+        AuditFileWrite(e, "Negative moment capacity (Mncap) (kNm/m)")
+        For n = 1 To SpansInBlock(XCount) + 1
+            XPosThis = 0
+            If RibAttach = 1 And HPPlusEnds = 1 And HPPlusAllSpans(XCount) = 0 Then
+                If n <= SpansInBlock(XCount) Then
+                    If n = 1 Or n = 2 Or n = SpansInBlock(XCount) Or n = 3 And BlockSupportWidth(XCount, 1) = 0 Or n = SpansInBlock(XCount) - 1 And BlockSupportWidth(XCount, SpansInBlock(XCount) + 1) = 0 Or
+                    BlockSupIntEndCont(XCount, n) = 1 Or BlockSupIntEndCont(XCount, n + 1) = 1 Then XPosThis = 1
+                    If n >= 3 Then
+                        If BlockSupIntEndCont(XCount, n - 1) = 1 Then XPosThis = 1
+                    End If
+                Else
+                    XPosThis = 1
+                End If
+            End If
+            If IntEndContinuity = 1 And HPPlusExtra = 1 And BlockSupIntEndCont(XCount, n) = 1 Then
+                PhiIntEndCont = 0.85
+            Else
+                PhiIntEndCont = 1
+            End If
+            RThis = NegMomCapStage2 * PhiIntEndCont + XPosThis * PhiIntEndCont * MNegAcc
+            NegMomAcc(n) = RThis
+            msg = Int(RThis * 100 + 0.5) / 100
+            AuditFileX = 40 + (n - 1) * 5 - AuditFileTextWidth(e, msg) / 2
+            AuditFileWrite(e, msg)
+        Next n
+        AuditFilePrint(e)
+        If AuditFilePageFull(sender, e) Then Exit Sub
+        AuditFileWrite(e, "OK?")
+        For n = 1 To SpansInBlock(XCount) + 1
+            RThis = NegMomAcc(n)
+            If n <= SpansInBlock(XCount) Then
+                If -NegMomLHS2a(XCount, n) <= RThis Then
+                    msg = "OK"
+                Else
+                    AuditFileBold = True
+                    msg = "NOT OK"
+                    AuditFileBold = False
+                End If
+
+            ElseIf n = SpansInBlock(XCount) + 1 Then
+                If NegMomRHS2a(XCount, n - 1) <= RThis Then
+                    msg = "OK"
+                Else
+                    AuditFileBold = True
+                    msg = "NOT OK"
+                    AuditFileBold = False
+                End If
+            Else
+                AuditFileBold = True
+                msg = "NOT OK"
+                AuditFileBold = False
+            End If
+            AuditFileX = 40 + (n - 1) * 5 - AuditFileTextWidth(e, msg) / 2
+            AuditFileWrite(e, msg)
+        Next n
+        AuditFilePrint(e)
+        AuditFilePrint(e)
+        If AuditFilePageFull(sender, e) Then Exit Sub
+        AuditFileWrite(e, "Maximum reaction (R*) (kN/m)")
+        For n = 1 To SpansInBlock(XCount) + 1
+            If n <= SpansInBlock(XCount) Then RThis = ReactionLHS2a(XCount, n)
+            If n = SpansInBlock(XCount) + 1 Then RThis = ReactionRHS2a(XCount, n - 1)
+            msg = Int(RThis * 100 + 0.5) / 100
+            AuditFileX = 40 + (n - 1) * 5 - AuditFileTextWidth(e, msg) / 2
+            AuditFileWrite(e, msg)
+        Next n
+        AuditFilePrint(e)
+        If AuditFilePageFull(sender, e) Then Exit Sub
+        AuditFileWrite(e, "Reaction capacity (Rcap) (kN/m)")
+        For n = 1 To SpansInBlock(XCount) + 1
+            XPosThis = 0
+            If RibAttach = 1 And HPPlusEnds = 1 And HPPlusAllSpans(XCount) = 0 Then
+                If n <= SpansInBlock(XCount) Then
+                    If n = 1 Or n = 2 Or n = SpansInBlock(XCount) Or n = 3 And BlockSupportWidth(XCount, 1) = 0 Or n = SpansInBlock(XCount) - 1 And BlockSupportWidth(XCount, SpansInBlock(XCount) + 1) = 0 Or
+                    BlockSupIntEndCont(XCount, n) = 1 Or BlockSupIntEndCont(XCount, n + 1) = 1 Then XPosThis = 1
+                    If n >= 3 Then
+                        If BlockSupIntEndCont(XCount, n - 1) = 1 Then XPosThis = 1
+                    End If
+                Else
+                    XPosThis = 1
+                End If
+            End If
+            If IntEndContinuity = 1 And HPPlusExtra = 1 And BlockSupIntEndCont(XCount, n) = 1 Then
+                PhiIntEndCont = 0.85
+            Else
+                PhiIntEndCont = 1
+            End If
+            If DesignStandard = "AS" Then
+                If BMT = 0.6 Then ReacCapEndStage2 = 9.152
+                If BMT = 0.75 Then ReacCapEndStage2 = 11.44
+                If BMT = 0.9 Then ReacCapEndStage2 = 18.47
+                If BMT = 1 Then ReacCapEndStage2 = 23.17
+                If BlockBearing(XCount, n) < 50 Then
+                    ReacCapEndStage2 = ReacCapEndStage2 / (1 + 0.5 / BMT) * (1 + 0.01 * BlockBearing(XCount, n) / BMT)
+                End If
+                If BlockBearing(XCount, n) < 1 Then
+                    ReacCapEndStage2 = 0.0001
+                End If
+                ReacCapIntStage2 = BMT ^ 2 * 550 / 228 * 0.6892982456140351 * 0.955 * (2006 - 114.87119999999999 / BMT) / 150 / 0.6
+                If 1.06 - 0.15 / BMT < 1 Then
+                    ReacCapIntStage2 = ReacCapIntStage2 * (1.06 - 0.15 / BMT)
+                End If
+                If BlockBearing(XCount, n) > 150 Then
+                    If 150 / BMT > 60 Then
+                        ReacCapIntStage2 = ReacCapIntStage2 * (0.75 + 1.65 / BMT)
+                    Else
+                        ReacCapIntStage2 = ReacCapIntStage2 * (1 + 1.05 / BMT)
+                    End If
+                Else
+                    If BlockBearing(XCount, n) / BMT > 60 Then
+                        ReacCapIntStage2 = ReacCapIntStage2 * (0.75 + 0.011 * BlockBearing(XCount, n) / BMT)
+                    Else
+                        ReacCapIntStage2 = ReacCapIntStage2 * (1 + 0.007 * BlockBearing(XCount, n) / BMT)
+                    End If
+                End If
+                If WetConcRes = 1 Then
+                    ReacCapEndStage2 = 7.5 * BMT ^ 2 * 550 * 0.5339473684210527 * 0.955 * (1 - 0.0761646 / BMT) / 150
+                    If 1.15 - 0.375 / BMT <= 1 Then
+                        If 1.15 - 0.375 / BMT >= 0.5 Then
+                            ReacCapEndStage2 = ReacCapEndStage2 * (1.15 - 0.375 / BMT)
+                        Else
+                            ReacCapEndStage2 = ReacCapEndStage2 * 0.5
+                        End If
+                    End If
+                    If BlockBearing(XCount, n) <= 50 Then
+                        ReacCapEndStage2 = ReacCapEndStage2 * (1 + 0.01 * BlockBearing(XCount, n) / BMT)
+                    Else
+                        ReacCapEndStage2 = ReacCapEndStage2 * (1 + 0.5 / BMT)
+                    End If
+                    If BlockBearing(XCount, n) < 1 Then
+                        ReacCapEndStage2 = 0.0001
+                    End If
+                    ReacCapIntStage2 = 12.225000000000001 * BMT ^ 2 * 550 * 0.6892982456140351 * 0.955 * (1 - 0.057435599999999996 / BMT) / 150
+                    If 1.06 - 0.15 / BMT <= 1 Then
+                        ReacCapIntStage2 = ReacCapIntStage2 * (1.06 - 0.15 / BMT)
+                    End If
+                    If BlockBearing(XCount, n) <= 150 Then
+                        If BlockBearing(XCount, n) / BMT > 60 Then
+                            ReacCapIntStage2 = ReacCapIntStage2 * (0.75 + 0.011 * BlockBearing(XCount, n) / BMT)
+                        Else
+                            ReacCapIntStage2 = ReacCapIntStage2 * (1 + 0.007 * BlockBearing(XCount, n) / BMT)
+                        End If
+                    Else
+                        If 150 / BMT > 60 Then
+                            ReacCapIntStage2 = ReacCapIntStage2 * (0.75 + 1.65 / BMT)
+                        Else
+                            ReacCapIntStage2 = ReacCapIntStage2 * (1 + 1.05 / BMT)
+                        End If
+                    End If
+                End If
+                If n = 1 Or n = SpansInBlock(XCount) + 1 Then
+                    If BlockBearing(XCount, n) < 1 Then
+                        RThis = 0.001
+                    Else
+                        RThis = ReacCapEndStage2 * PhiIntEndCont + XPosThis * PhiIntEndCont * REndAcc
+                    End If
+                Else
+                    RThis = ReacCapIntStage2 * PhiIntEndCont + XPosThis * PhiIntEndCont * RIntAcc
+                End If
+                If RibAttach = 1 And (HPPlusEnds = 0 Or HPPlusEnds = 1 And HPPlusAllSpans(XCount) = 1) Then
+                    If n = 1 Or n = SpansInBlock(XCount) + 1 Then
+                        If BlockBearing(XCount, n) < 1 Then
+                            RThis = 0.001
+                        Else
+                            RThis = RThis + REndAcc
+                        End If
+                    Else
+                        RThis = RThis + RIntAcc
+                    End If
+                End If
+                If (n = 1 Or n = SpansInBlock(XCount) + 1) And BlockBearing(XCount, n) < 1 Then
+                    RThis = 0.0001
+                End If
+            Else
+                StiffBearingEnd = BlockBearing(XCount, n)
+                StiffBearingInt = BlockBearing(XCount, n)
+                If StiffBearingEnd > 50 Then StiffBearingEnd = 50
+                If StiffBearingInt > 100 Then StiffBearingInt = 100
+                ReacCapEndStage2 = 0.075 * BMT ^ 2 * Math.Sqrt(115500000) * (1 - 0.1 * Math.Sqrt(2.5 / BMT)) * (0.5 + Math.Sqrt(StiffBearingEnd / 50 / BMT)) * 3.4 / 1000 * 2 / 300 * 1000
+                If BlockBearing(XCount, n) > 200 Then ReacCapEndStage2 = 0.075 * BMT ^ 2 * Math.Sqrt(115500000) * (1 - 0.1 * Math.Sqrt(2.5 / BMT)) * (0.5 + Math.Sqrt(4 / BMT)) * 3.4 / 1000 * 2 / 300 * 1000
+                ReacCapIntStage2 = 0.15 * BMT ^ 2 * Math.Sqrt(115500000) * (1 - 0.1 * Math.Sqrt(2.5 / BMT)) * (0.5 + Math.Sqrt(StiffBearingInt / 50 / BMT)) * 3.4 / 1000 * 2 / 300 * 1000
+                If n = 1 Or n = SpansInBlock(XCount) + 1 Then
+                    RThis = ReacCapEndStage2 * PhiIntEndCont + XPosThis * PhiIntEndCont * REndAcc
+                Else
+                    RThis = ReacCapIntStage2 * PhiIntEndCont + XPosThis * PhiIntEndCont * RIntAcc
+                End If
+                If RibAttach = 1 And (HPPlusEnds = 0 Or HPPlusEnds = 1 And HPPlusAllSpans(XCount) = 1) Then
+                    If n = 1 Or n = SpansInBlock(XCount) + 1 Then
+                        RThis = RThis + REndAcc
+                    Else
+                        RThis = RThis + RIntAcc
+                    End If
+                End If
+            End If
+            ReacAllow(n) = RThis
+            msg = Int(RThis * 100 + 0.5) / 100
+            AuditFileX = 40 + (n - 1) * 5 - AuditFileTextWidth(e, msg) / 2
+            AuditFileWrite(e, msg)
+        Next n
+        AuditFilePrint(e)
+        If AuditFilePageFull(sender, e) Then Exit Sub
+        AuditFileWrite(e, "OK?")
+        For n = 1 To SpansInBlock(XCount) + 1
+            RThis = ReacAllow(n)
+            If n <= SpansInBlock(XCount) Then
+                If ReactionLHS2a(XCount, n) <= RThis Then
+                    msg = "OK"
+                Else
+                    AuditFileBold = True
+                    msg = "NOT OK"
+                    AuditFileBold = False
+                End If
+
+            ElseIf n = SpansInBlock(XCount) + 1 Then
+                If ReactionRHS2a(XCount, n - 1) <= RThis Then
+                    msg = "OK"
+                Else
+                    AuditFileBold = True
+                    msg = "NOT OK"
+                    AuditFileBold = False
+                End If
+            Else
+                AuditFileBold = True
+                msg = "NOT OK"
+                AuditFileBold = False
+            End If
+            AuditFileX = 40 + (n - 1) * 5 - AuditFileTextWidth(e, msg) / 2
+            AuditFileWrite(e, msg)
+        Next n
+        AuditFilePrint(e)
+        AuditFilePrint(e)
+        If AuditFilePageFull(sender, e) Then Exit Sub
+        AuditFileWrite(e, "Moment and reaction interaction constant")
+        AuditFilePrint(e)
+        If AuditFilePageFull(sender, e) Then Exit Sub
+        If DesignStandard = "AS" Then
+            AuditFileWrite(e, "Mn*/Mncap + " & FactorReac & " R*/Rcap =")
+        Else
+            AuditFileWrite(e, "Mn*/Mncap + R*/Rcap =")
+        End If
+
+        For n = 1 To SpansInBlock(XCount) + 1
+            If n <= SpansInBlock(XCount) Then
+                If DesignStandard = "AS" Then
+                    RThis = System.Math.Abs(NegMomLHS2a(XCount, n)) / NegMomAcc(n) + FactorReac * ReactionLHS2a(XCount, n) / ReacAllow(n)
+                Else
+                    RThis = System.Math.Abs(NegMomLHS2a(XCount, n)) / NegMomAcc(n) + ReactionLHS2a(XCount, n) / ReacAllow(n)
+                End If
+            Else
+                If DesignStandard = "AS" Then
+                    RThis = System.Math.Abs(NegMomRHS2a(XCount, n - 1)) / NegMomAcc(n) + FactorReac * ReactionRHS2a(XCount, n - 1) / ReacAllow(n)
+                Else
+                    RThis = System.Math.Abs(NegMomRHS2a(XCount, n - 1)) / NegMomAcc(n) + ReactionRHS2a(XCount, n - 1) / ReacAllow(n)
+                End If
+            End If
+            MomRAllow(n) = RThis
+            msg = Int(RThis * 100 + 0.5) / 100
+            AuditFileX = 40 + (n - 1) * 5 - AuditFileTextWidth(e, msg) / 2
+            AuditFileWrite(e, msg)
+        Next n
+        AuditFilePrint(e)
+        If AuditFilePageFull(sender, e) Then Exit Sub
+        AuditFileWrite(e, "Maximum interaction constant")
+        For n = 1 To SpansInBlock(XCount) + 1
+            msg = IntActStage2
+            AuditFileX = 40 + (n - 1) * 5 - AuditFileTextWidth(e, msg) / 2
+            AuditFileWrite(e, msg)
+        Next n
+        AuditFilePrint(e)
+        If AuditFilePageFull(sender, e) Then Exit Sub
+        AuditFileWrite(e, "OK?")
+        For n = 1 To SpansInBlock(XCount) + 1
+            RThis = MomRAllow(n)
+            If RThis <= IntActStage2 Then
+                msg = "OK"
+            Else
+                AuditFileBold = True
+                msg = "NOT OK"
+                AuditFileBold = False
+            End If
+            AuditFileX = 40 + (n - 1) * 5 - AuditFileTextWidth(e, msg) / 2
+            AuditFileWrite(e, msg)
+        Next n
+        AuditFilePrint(e)
+        AuditFilePrint(e)
+        If AuditFilePageFull(sender, e) Then Exit Sub
+        AuditFileWrite(e, "Maximum Shear (V*) (kN/m)")
+        For n = 1 To SpansInBlock(XCount) + 1
+            If n = 1 Then
+                RThis = ShearLHS2a(XCount, n)
+            ElseIf n = SpansInBlock(XCount) + 1 Then
+                RThis = ShearRHS2a(XCount, n - 1)
+            Else
+                RThis = ShearLHS2a(XCount, n)
+                If ShearRHS2a(XCount, n - 1) > ShearLHS2a(XCount, n) Then RThis = ShearRHS2a(XCount, n - 1)
+            End If
+            Vallow(n) = RThis
+            msg = Int(RThis * 100 + 0.5) / 100
+            AuditFileX = 40 + (n - 1) * 5 - AuditFileTextWidth(e, msg) / 2
+            AuditFileWrite(e, msg)
+        Next n
+        AuditFilePrint(e)
+        If AuditFilePageFull(sender, e) Then Exit Sub
+        AuditFileWrite(e, "Shear capacity (Vcap) (kN/m)")
+        For n = 1 To SpansInBlock(XCount) + 1
+            If IntEndContinuity = 1 And HPPlusExtra = 1 And BlockSupIntEndCont(XCount, n) = 1 Then
+                PhiIntEndCont = 0.85
+            Else
+                PhiIntEndCont = 1
+            End If
+            RThis = ShearCapStage2 * PhiIntEndCont
+            msg = Int(RThis * 100 + 0.5) / 100
+            AuditFileX = 40 + (n - 1) * 5 - AuditFileTextWidth(e, msg) / 2
+            AuditFileWrite(e, msg)
+        Next n
+        AuditFilePrint(e)
+        If AuditFilePageFull(sender, e) Then Exit Sub
+        AuditFileWrite(e, "OK?")
+        For n = 1 To SpansInBlock(XCount) + 1
+            RThis = Vallow(n)
+            If RThis <= ShearCapStage2 Then
+                msg = "OK"
+            Else
+                AuditFileBold = True
+                msg = "NOT OK"
+                AuditFileBold = False
+            End If
+            AuditFileX = 40 + (n - 1) * 5 - AuditFileTextWidth(e, msg) / 2
+            AuditFileWrite(e, msg)
+        Next n
+        AuditFilePrint(e)
+        AuditFilePrint(e)
+        If AuditFilePageFull(sender, e) Then Exit Sub
+        AuditFileWrite(e, "Moment and shear interaction constant")
+        AuditFilePrint(e)
+        If AuditFilePageFull(sender, e) Then Exit Sub
+        AuditFileWrite(e, "(Mn*/Mncap)^2 + (V*/Vcap)^2 =")
+        For n = 1 To SpansInBlock(XCount) + 1
+            If IntEndContinuity = 1 And HPPlusExtra = 1 And BlockSupIntEndCont(XCount, n) = 1 Then
+                PhiIntEndCont = 0.85
+            Else
+                PhiIntEndCont = 1
+            End If
+            If n <= SpansInBlock(XCount) Then
+                RThis = (NegMomLHS2a(XCount, n) / NegMomAcc(n)) ^ 2 + (Vallow(n) / ShearCapStage2 * PhiIntEndCont) ^ 2
+            Else
+                RThis = (NegMomRHS2a(XCount, n - 1) / NegMomAcc(n)) ^ 2 + (Vallow(n) / ShearCapStage2 * PhiIntEndCont) ^ 2
+            End If
+            MomVAllow(n) = RThis
+            msg = Int(RThis * 100 + 0.5) / 100
+            AuditFileX = 40 + (n - 1) * 5 - AuditFileTextWidth(e, msg) / 2
+            AuditFileWrite(e, msg)
+        Next n
+        AuditFilePrint(e)
+        If AuditFilePageFull(sender, e) Then Exit Sub
+        AuditFileWrite(e, "Maximum interaction constant")
+        For n = 1 To SpansInBlock(XCount) + 1
+            msg = IntActShear
+            AuditFileX = 40 + (n - 1) * 5 - AuditFileTextWidth(e, msg) / 2
+            AuditFileWrite(e, msg)
+        Next n
+        AuditFilePrint(e)
+        If AuditFilePageFull(sender, e) Then Exit Sub
+        AuditFileWrite(e, "OK?")
+        For n = 1 To SpansInBlock(XCount) + 1
+            RThis = MomVAllow(n)
+            If RThis <= IntActShear Then
+                msg = "OK"
+            Else
+                AuditFileBold = True
+                msg = "NOT OK"
+                AuditFileBold = False
+            End If
+            AuditFileX = 40 + (n - 1) * 5 - AuditFileTextWidth(e, msg) / 2
+            AuditFileWrite(e, msg)
+        Next n
+        AuditFilePrint(e)
+        AuditFilePrint(e)
+        If AuditFilePageFull(sender, e) Then Exit Sub
+
+        If DesignStandard = "AS" Then
+            System.Windows.Forms.Application.DoEvents()
+            If ThisCancel = True Then Exit Sub
+            MessageformForm.lblSubMessage.Text = "Generating design report - Stage II - heaped load ...."
+            MessageformForm.lblSubMessage2.Text = "Step " & thisstep & " of " & MaxSteps
+            If AuditFileLine >= AuditFileResume Then thisstep += 1
+            MessageformForm.Refresh()
+        End If
+        If DesignStandard = "AS" Then
+            AuditFileBold = True
+            msg = "Design for Stage II Loads - concrete load and live load of 3kPa over 1.6m x 1.6m area"
+            AuditFileWrite(e, msg)
+            AuditFilePrint(e)
+            AuditFilePrint(e)
+            AuditFileBold = False
+            If AuditFilePageFull(sender, e) Then Exit Sub
+            AuditFileWrite(e, "Max positive moment in span (kNm/m)")
+            For n = 1 To SpansInBlock(XCount)
+                msg = Int(PosMom2b(XCount, n) * 100 + 0.5) / 100
+                AuditFileX = 42.5 + (n - 1) * 5 - AuditFileTextWidth(e, msg) / 2
+                AuditFileWrite(e, msg)
+            Next n
+            AuditFilePrint(e)
+            If AuditFilePageFull(sender, e) Then Exit Sub
+            AuditFileWrite(e, "Positive moment capacity (kNm/m)")
+            For n = 1 To SpansInBlock(XCount)
+                XPosThis = 0
+                If RibAttach = 1 And HPPlusEnds = 1 And HPPlusAllSpans(XCount) = 0 Then
+                    If n = 1 Or n = SpansInBlock(XCount) Or n = 2 And BlockSupportWidth(XCount, 1) = 0 Or n = SpansInBlock(XCount) - 1 And BlockSupportWidth(XCount, SpansInBlock(XCount) + 1) = 0 Or
+                    BlockSupIntEndCont(XCount, n) = 1 Or BlockSupIntEndCont(XCount, n + 1) = 1 Then XPosThis = 1
+                End If
+                If IntEndContinuity = 1 And HPPlusExtra = 1 And (BlockSupIntEndCont(XCount, n) = 1 Or BlockSupIntEndCont(XCount, n + 1) = 1) Then
+                    PhiIntEndCont = 0.85
+                Else
+                    PhiIntEndCont = 1
+                End If
+                RThis = (PosMomCapStage2 * PhiIntEndCont + XPosThis * PhiIntEndCont * MPosAcc) * PhiPosMomStage2
+                msg = Int(RThis * 100 + 0.5) / 100
+                AuditFileX = 42.5 + (n - 1) * 5 - AuditFileTextWidth(e, msg) / 2
+                AuditFileWrite(e, msg)
+            Next n
+            AuditFilePrint(e)
+            If AuditFilePageFull(sender, e) Then Exit Sub
+            AuditFileWrite(e, "OK?")
+            For n = 1 To SpansInBlock(XCount)
+                XPosThis = 0
+                If RibAttach = 1 And HPPlusEnds = 1 And HPPlusAllSpans(XCount) = 0 Then
+                    If n = 1 Or n = SpansInBlock(XCount) Or n = 2 And BlockSupportWidth(XCount, 1) = 0 Or n = SpansInBlock(XCount) - 1 And BlockSupportWidth(XCount, SpansInBlock(XCount) + 1) = 0 Or
+                    BlockSupIntEndCont(XCount, n) = 1 Or BlockSupIntEndCont(XCount, n + 1) = 1 Then XPosThis = 1
+                End If
+                If IntEndContinuity = 1 And HPPlusExtra = 1 And (BlockSupIntEndCont(XCount, n) = 1 Or BlockSupIntEndCont(XCount, n + 1) = 1) Then
+                    PhiIntEndCont = 0.85
+                Else
+                    PhiIntEndCont = 1
+                End If
+                RThis = (PosMomCapStage2 * PhiIntEndCont + XPosThis * PhiIntEndCont * MPosAcc) * PhiPosMomStage2
+
+                If PosMom2b(XCount, n) <= RThis Then
+                    msg = "OK"
+                Else
+                    AuditFileBold = True
+                    msg = "NOT OK"
+                    AuditFileBold = False
+                End If
+                AuditFileX = 42.5 + (n - 1) * 5 - AuditFileTextWidth(e, msg) / 2
+                AuditFileWrite(e, msg)
+            Next n
+            AuditFilePrint(e)
+            AuditFilePrint(e)
+            If AuditFilePageFull(sender, e) Then Exit Sub
+            AuditFileWrite(e, "Maximum negative moment (Mn*) (kNm/m)")
+
+            For n = 1 To SpansInBlock(XCount) + 1
+                If n <= SpansInBlock(XCount) Then RThis = NegMomLHS2b(XCount, n)
+                If n = SpansInBlock(XCount) + 1 Then RThis = NegMomRHS2b(XCount, n - 1)
+                msg = Int(RThis * 100 + 0.5) / 100
+                AuditFileX = 40 + (n - 1) * 5 - AuditFileTextWidth(e, msg) / 2
+                AuditFileWrite(e, msg)
+            Next n
+            AuditFilePrint(e)
+            If AuditFilePageFull(sender, e) Then Exit Sub
+            AuditFileWrite(e, "Negative moment capacity (Mncap) (kNm/m)")
+            For n = 1 To SpansInBlock(XCount) + 1
+                XPosThis = 0
+                If RibAttach = 1 And HPPlusEnds = 1 And HPPlusAllSpans(XCount) = 0 Then
+                    If n <= SpansInBlock(XCount) Then
+                        If n = 1 Or n = 2 Or n = SpansInBlock(XCount) Or n = 3 And BlockSupportWidth(XCount, 1) = 0 Or n = SpansInBlock(XCount) - 1 And BlockSupportWidth(XCount, SpansInBlock(XCount) + 1) = 0 Or
+                        BlockSupIntEndCont(XCount, n) = 1 Or BlockSupIntEndCont(XCount, n + 1) = 1 Then XPosThis = 1
+                        If n >= 3 Then
+                            If BlockSupIntEndCont(XCount, n - 1) = 1 Then XPosThis = 1
+                        End If
+                    Else
+                        XPosThis = 1
+                    End If
+                End If
+                If IntEndContinuity = 1 And HPPlusExtra = 1 And BlockSupIntEndCont(XCount, n) = 1 Then
+                    PhiIntEndCont = 0.85
+                Else
+                    PhiIntEndCont = 1
+                End If
+                RThis = NegMomCapStage2 * PhiIntEndCont + XPosThis * PhiIntEndCont * MNegAcc
+                NegMomAcc(n) = RThis
+                msg = Int(RThis * 100 + 0.5) / 100
+                AuditFileX = 40 + (n - 1) * 5 - AuditFileTextWidth(e, msg) / 2
+                AuditFileWrite(e, msg)
+            Next n
+            AuditFilePrint(e)
+            If AuditFilePageFull(sender, e) Then Exit Sub
+            AuditFileWrite(e, "OK?")
+            For n = 1 To SpansInBlock(XCount) + 1
+                RThis = NegMomAcc(n)
+                If n <= SpansInBlock(XCount) Then
+                    If -NegMomLHS2b(XCount, n) <= RThis Then
+                        msg = "OK"
+                    Else
+                        AuditFileBold = True
+                        msg = "NOT OK"
+                        AuditFileBold = False
+                    End If
+
+                ElseIf n = SpansInBlock(XCount) + 1 Then
+                    If NegMomRHS2b(XCount, n - 1) <= RThis Then
+                        msg = "OK"
+                    Else
+                        AuditFileBold = True
+                        msg = "NOT OK"
+                        AuditFileBold = False
+                    End If
+                Else
+                    AuditFileBold = True
+                    msg = "NOT OK"
+                    AuditFileBold = False
+                End If
+                AuditFileX = 40 + (n - 1) * 5 - AuditFileTextWidth(e, msg) / 2
+                AuditFileWrite(e, msg)
+            Next n
+            AuditFilePrint(e)
+            AuditFilePrint(e)
+            If AuditFilePageFull(sender, e) Then Exit Sub
+            AuditFileWrite(e, "Maximum reaction (R*) (kN/m)")
+            For n = 1 To SpansInBlock(XCount) + 1
+                If n <= SpansInBlock(XCount) Then RThis = ReactionLHS2b(XCount, n)
+                If n = SpansInBlock(XCount) + 1 Then RThis = ReactionRHS2b(XCount, n - 1)
+                msg = Int(RThis * 100 + 0.5) / 100
+                AuditFileX = 40 + (n - 1) * 5 - AuditFileTextWidth(e, msg) / 2
+                AuditFileWrite(e, msg)
+            Next n
+            AuditFilePrint(e)
+            If AuditFilePageFull(sender, e) Then Exit Sub
+            AuditFileWrite(e, "Reaction capacity (Rcap) (kN/m)")
+            For n = 1 To SpansInBlock(XCount) + 1
+                XPosThis = 0
+                If RibAttach = 1 And HPPlusEnds = 1 And HPPlusAllSpans(XCount) = 0 Then
+                    If n <= SpansInBlock(XCount) Then
+                        If n = 1 Or n = 2 Or n = SpansInBlock(XCount) Or n = 3 And BlockSupportWidth(XCount, 1) = 0 Or n = SpansInBlock(XCount) - 1 And BlockSupportWidth(XCount, SpansInBlock(XCount) + 1) = 0 Or
+                        BlockSupIntEndCont(XCount, n) = 1 Or BlockSupIntEndCont(XCount, n + 1) = 1 Then XPosThis = 1
+                        If n >= 3 Then
+                            If BlockSupIntEndCont(XCount, n - 1) = 1 Then XPosThis = 1
+                        End If
+                    Else
+                        XPosThis = 1
+                    End If
+                End If
+                If IntEndContinuity = 1 And HPPlusExtra = 1 And BlockSupIntEndCont(XCount, n) = 1 Then
+                    PhiIntEndCont = 0.85
+                Else
+                    PhiIntEndCont = 1
+                End If
+                If BMT = 0.6 Then ReacCapEndStage2 = 9.152
+                If BMT = 0.75 Then ReacCapEndStage2 = 11.44
+                If BMT = 0.9 Then ReacCapEndStage2 = 18.47
+                If BMT = 1 Then ReacCapEndStage2 = 23.17
+                If BlockBearing(XCount, n) < 50 Then
+                    ReacCapEndStage2 = ReacCapEndStage2 / (1 + 0.5 / BMT) * (1 + 0.01 * BlockBearing(XCount, n) / BMT)
+                End If
+                If BlockBearing(XCount, n) < 1 Then
+                    ReacCapEndStage2 = 0.0001
+                End If
+                ReacCapIntStage2 = BMT ^ 2 * 550 / 228 * 0.6892982456140351 * 0.955 * (2006 - 114.87119999999999 / BMT) / 150 / 0.6
+                If 1.06 - 0.15 / BMT < 1 Then
+                    ReacCapIntStage2 = ReacCapIntStage2 * (1.06 - 0.15 / BMT)
+                End If
+                If BlockBearing(XCount, n) > 150 Then
+                    If 150 / BMT > 60 Then
+                        ReacCapIntStage2 = ReacCapIntStage2 * (0.75 + 1.65 / BMT)
+                    Else
+                        ReacCapIntStage2 = ReacCapIntStage2 * (1 + 1.05 / BMT)
+                    End If
+                Else
+                    If BlockBearing(XCount, n) / BMT > 60 Then
+                        ReacCapIntStage2 = ReacCapIntStage2 * (0.75 + 0.011 * BlockBearing(XCount, n) / BMT)
+                    Else
+                        ReacCapIntStage2 = ReacCapIntStage2 * (1 + 0.007 * BlockBearing(XCount, n) / BMT)
+                    End If
+                End If
+                If WetConcRes = 1 Then
+                    ReacCapEndStage2 = 7.5 * BMT ^ 2 * 550 * 0.5339473684210527 * 0.955 * (1 - 0.0761646 / BMT) / 150
+                    If 1.15 - 0.375 / BMT <= 1 Then
+                        If 1.15 - 0.375 / BMT >= 0.5 Then
+                            ReacCapEndStage2 = ReacCapEndStage2 * (1.15 - 0.375 / BMT)
+                        Else
+                            ReacCapEndStage2 = ReacCapEndStage2 * 0.5
+                        End If
+                    End If
+                    If BlockBearing(XCount, n) <= 50 Then
+                        ReacCapEndStage2 = ReacCapEndStage2 * (1 + 0.01 * BlockBearing(XCount, n) / BMT)
+                    Else
+                        ReacCapEndStage2 = ReacCapEndStage2 * (1 + 0.5 / BMT)
+                    End If
+                    If BlockBearing(XCount, n) < 1 Then
+                        ReacCapEndStage2 = 0.0001
+                    End If
+                    ReacCapIntStage2 = 12.225000000000001 * BMT ^ 2 * 550 * 0.6892982456140351 * 0.955 * (1 - 0.057435599999999996 / BMT) / 150
+                    If 1.06 - 0.15 / BMT <= 1 Then
+                        ReacCapIntStage2 = ReacCapIntStage2 * (1.06 - 0.15 / BMT)
+                    End If
+                    If BlockBearing(XCount, n) <= 150 Then
+                        If BlockBearing(XCount, n) / BMT > 60 Then
+                            ReacCapIntStage2 = ReacCapIntStage2 * (0.75 + 0.011 * BlockBearing(XCount, n) / BMT)
+                        Else
+                            ReacCapIntStage2 = ReacCapIntStage2 * (1 + 0.007 * BlockBearing(XCount, n) / BMT)
+                        End If
+                    Else
+                        If 150 / BMT > 60 Then
+                            ReacCapIntStage2 = ReacCapIntStage2 * (0.75 + 1.65 / BMT)
+                        Else
+                            ReacCapIntStage2 = ReacCapIntStage2 * (1 + 1.05 / BMT)
+                        End If
+                    End If
+                End If
+                If n = 1 Or n = SpansInBlock(XCount) + 1 Then
+                    RThis = ReacCapEndStage2 * PhiIntEndCont + XPosThis * PhiIntEndCont * REndAcc
+                Else
+                    RThis = ReacCapIntStage2 * PhiIntEndCont + XPosThis * PhiIntEndCont * RIntAcc
+                End If
+                If RibAttach = 1 And (HPPlusEnds = 0 Or HPPlusEnds = 1 And HPPlusAllSpans(XCount) = 1) Then
+                    If n = 1 Or n = SpansInBlock(XCount) + 1 Then
+                        RThis = RThis + REndAcc * PhiIntEndCont
+                    Else
+                        RThis = RThis + RIntAcc * PhiIntEndCont
+                    End If
+                End If
+                If (n = 1 Or n = SpansInBlock(XCount) + 1) And BlockBearing(XCount, n) < 1 Then
+                    RThis = 0.0001
+                End If
+                ReacAllow(n) = RThis
+                msg = Int(RThis * 100 + 0.5) / 100
+                AuditFileX = 40 + (n - 1) * 5 - AuditFileTextWidth(e, msg) / 2
+                AuditFileWrite(e, msg)
+            Next n
+            AuditFilePrint(e)
+            If AuditFilePageFull(sender, e) Then Exit Sub
+            AuditFileWrite(e, "OK?")
+            For n = 1 To SpansInBlock(XCount) + 1
+                RThis = ReacAllow(n)
+                If n <= SpansInBlock(XCount) Then
+                    If ReactionLHS2b(XCount, n) <= RThis Then
+                        msg = "OK"
+                    Else
+                        AuditFileBold = True
+                        msg = "NOT OK"
+                        AuditFileBold = False
+                    End If
+
+                ElseIf n = SpansInBlock(XCount) + 1 Then
+                    If ReactionRHS2b(XCount, n - 1) <= RThis Then
+                        msg = "OK"
+                    Else
+                        AuditFileBold = True
+                        msg = "NOT OK"
+                        AuditFileBold = False
+                    End If
+                Else
+                    AuditFileBold = True
+                    msg = "NOT OK"
+                    AuditFileBold = False
+                End If
+                AuditFileX = 40 + (n - 1) * 5 - AuditFileTextWidth(e, msg) / 2
+                AuditFileWrite(e, msg)
+            Next n
+            AuditFilePrint(e)
+            AuditFilePrint(e)
+            If AuditFilePageFull(sender, e) Then Exit Sub
+            AuditFileWrite(e, "Moment and reaction interaction constant")
+            AuditFilePrint(e)
+            If AuditFilePageFull(sender, e) Then Exit Sub
+            AuditFileWrite(e, "Mn*/Mncap + " & FactorReac & " R*/Rcap =")
+
+            For n = 1 To SpansInBlock(XCount) + 1
+                If n <= SpansInBlock(XCount) Then
+
+                    RThis = System.Math.Abs(NegMomLHS2b(XCount, n)) / NegMomAcc(n) + FactorReac * ReactionLHS2b(XCount, n) / ReacAllow(n)
+
+                Else
+                    RThis = System.Math.Abs(NegMomRHS2b(XCount, n - 1)) / NegMomAcc(n) + FactorReac * ReactionRHS2b(XCount, n - 1) / ReacAllow(n)
+                End If
+                MomRAllow(n) = RThis
+                msg = Int(RThis * 100 + 0.5) / 100
+                AuditFileX = 40 + (n - 1) * 5 - AuditFileTextWidth(e, msg) / 2
+                AuditFileWrite(e, msg)
+            Next n
+            AuditFilePrint(e)
+            If AuditFilePageFull(sender, e) Then Exit Sub
+            AuditFileWrite(e, "Maximum interaction constant")
+            For n = 1 To SpansInBlock(XCount) + 1
+                msg = IntActStage2
+                AuditFileX = 40 + (n - 1) * 5 - AuditFileTextWidth(e, msg) / 2
+                AuditFileWrite(e, msg)
+            Next n
+            AuditFilePrint(e)
+            If AuditFilePageFull(sender, e) Then Exit Sub
+            AuditFileWrite(e, "OK?")
+            For n = 1 To SpansInBlock(XCount) + 1
+                RThis = MomRAllow(n)
+                If RThis <= IntActStage2 Then
+                    msg = "OK"
+                Else
+                    AuditFileBold = True
+                    msg = "NOT OK"
+                    AuditFileBold = False
+                End If
+                AuditFileX = 40 + (n - 1) * 5 - AuditFileTextWidth(e, msg) / 2
+                AuditFileWrite(e, msg)
+            Next n
+            AuditFilePrint(e)
+            AuditFilePrint(e)
+            If AuditFilePageFull(sender, e) Then Exit Sub
+            AuditFileWrite(e, "Maximum Shear (V*) (kN/m)")
+            For n = 1 To SpansInBlock(XCount) + 1
+                If n = 1 Then
+                    RThis = ShearLHS2b(XCount, n)
+                ElseIf n = SpansInBlock(XCount) + 1 Then
+                    RThis = ShearRHS2b(XCount, n - 1)
+                Else
+                    RThis = ShearLHS2b(XCount, n)
+                    If ShearRHS2b(XCount, n - 1) > ShearLHS2b(XCount, n) Then RThis = ShearRHS2b(XCount, n - 1)
+                End If
+                Vallow(n) = RThis
+                msg = Int(RThis * 100 + 0.5) / 100
+                AuditFileX = 40 + (n - 1) * 5 - AuditFileTextWidth(e, msg) / 2
+                AuditFileWrite(e, msg)
+            Next n
+            AuditFilePrint(e)
+            If AuditFilePageFull(sender, e) Then Exit Sub
+            AuditFileWrite(e, "Shear capacity (Vcap) (kN/m)")
+            For n = 1 To SpansInBlock(XCount) + 1
+                If IntEndContinuity = 1 And HPPlusExtra = 1 And BlockSupIntEndCont(XCount, n) = 1 Then
+                    PhiIntEndCont = 0.85
+                Else
+                    PhiIntEndCont = 1
+                End If
+                RThis = ShearCapStage2 * PhiIntEndCont
+                msg = Int(RThis * 100 + 0.5) / 100
+                AuditFileX = 40 + (n - 1) * 5 - AuditFileTextWidth(e, msg) / 2
+                AuditFileWrite(e, msg)
+            Next n
+            AuditFilePrint(e)
+            If AuditFilePageFull(sender, e) Then Exit Sub
+            AuditFileWrite(e, "OK?")
+            For n = 1 To SpansInBlock(XCount) + 1
+                RThis = Vallow(n)
+                If RThis <= ShearCapStage2 Then
+                    msg = "OK"
+                Else
+                    AuditFileBold = True
+                    msg = "NOT OK"
+                    AuditFileBold = False
+                End If
+                AuditFileX = 40 + (n - 1) * 5 - AuditFileTextWidth(e, msg) / 2
+                AuditFileWrite(e, msg)
+            Next n
+            AuditFilePrint(e)
+            AuditFilePrint(e)
+            If AuditFilePageFull(sender, e) Then Exit Sub
+            AuditFileWrite(e, "Moment and shear interaction constant")
+            AuditFilePrint(e)
+            If AuditFilePageFull(sender, e) Then Exit Sub
+            AuditFileWrite(e, "(Mn*/Mncap)^2 + (V*/Vcap)^2 =")
+            For n = 1 To SpansInBlock(XCount) + 1
+                If IntEndContinuity = 1 And HPPlusExtra = 1 And BlockSupIntEndCont(XCount, n) = 1 Then
+                    PhiIntEndCont = 0.85
+                Else
+                    PhiIntEndCont = 1
+                End If
+                If n <= SpansInBlock(XCount) Then
+                    RThis = (NegMomLHS2b(XCount, n) / NegMomAcc(n)) ^ 2 + (Vallow(n) / ShearCapStage2 * PhiIntEndCont) ^ 2
+                Else
+                    RThis = (NegMomRHS2b(XCount, n - 1) / NegMomAcc(n)) ^ 2 + (Vallow(n) / ShearCapStage2 * PhiIntEndCont) ^ 2
+                End If
+                MomVAllow(n) = RThis
+                msg = Int(RThis * 100 + 0.5) / 100
+                AuditFileX = 40 + (n - 1) * 5 - AuditFileTextWidth(e, msg) / 2
+                AuditFileWrite(e, msg)
+            Next n
+            AuditFilePrint(e)
+            If AuditFilePageFull(sender, e) Then Exit Sub
+            AuditFileWrite(e, "Maximum interaction constant")
+            For n = 1 To SpansInBlock(XCount) + 1
+                msg = IntActShear
+                AuditFileX = 40 + (n - 1) * 5 - AuditFileTextWidth(e, msg) / 2
+                AuditFileWrite(e, msg)
+            Next n
+            AuditFilePrint(e)
+            If AuditFilePageFull(sender, e) Then Exit Sub
+            AuditFileWrite(e, "OK?")
+            For n = 1 To SpansInBlock(XCount) + 1
+                RThis = MomVAllow(n)
+                If RThis <= IntActShear Then
+                    msg = "OK"
+                Else
+                    AuditFileBold = True
+                    msg = "NOT OK"
+                    AuditFileBold = False
+                End If
+                AuditFileX = 40 + (n - 1) * 5 - AuditFileTextWidth(e, msg) / 2
+                AuditFileWrite(e, msg)
+            Next n
+            AuditFilePrint(e)
+            AuditFilePrint(e)
+            If AuditFilePageFull(sender, e) Then Exit Sub
+        End If
+
+        AuditFilePrint(e)
+        If AuditFilePageFull(sender, e) Then Exit Sub
+        PrintLineFile = 2000
+        Exit Sub
+ErrorHandler:
+        If ErrorToString(Err.Number) = "Cancel was selected." Then
+            Exit Sub
+        Else
+            MsgBox(ErrorToString(Err.Number))
+            MsgBox("Please contact Obsatra Building Products for advice. The project data will now be saved.")
+            SaveProject()
+            Exit Sub
+        End If
+
+    End Sub
+
 End Module

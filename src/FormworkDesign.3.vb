@@ -163,9 +163,9 @@ ErrPrintHandler:
 
         ' Only "AS" selects the AS logo. Any other DesignStandard value uses the BS logo.
         If DesignStandard = "AS" Then
-            c = My.Application.Info.DirectoryPath & "\logoas.bmp"
+            c = IO.Path.Combine(My.Application.Info.DirectoryPath, "logoas.bmp")
         Else
-            c = My.Application.Info.DirectoryPath & "\logobs.bmp"
+            c = IO.Path.Combine(My.Application.Info.DirectoryPath, "logobs.bmp")
         End If
         ' The deck-ends label is shown only when BandBeam is 1.
         If BandBeam = 1 Then

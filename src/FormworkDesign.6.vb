@@ -491,6 +491,11 @@ ErrHandler:
             SaveProject()
         End If
     End Sub
+    Public Sub ProcessPrevAndNext()
+        ' Previous block only past the first block, next block only before the last.
+        PrevBlock.Visible = NoofBlocks > 1 And XCount > 1
+        NextBlock.Visible = NoofBlocks > 1 And XCount < NoofBlocks
+    End Sub
     Private Sub PrevBlock_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PrevBlock.Click
         On Error GoTo ErrHandler
 

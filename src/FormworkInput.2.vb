@@ -171,26 +171,24 @@ cmdReturnSpan_Click_Error:
             FmwkInputMaximised = False
         End If
 
-        With Common
             ' Clearing the shared reference lets the form be created again when next opened.
-            .FormworkInputForm = Nothing
+            Common.FormworkInputForm = Nothing
             If HelpForm IsNot Nothing Then
                 HelpForm.Close()
                 HelpForm = Nothing
             End If
 
-            .InitializeFormworkInput = False
+            Common.InitializeFormworkInput = False
 
             ' Span information is shown only when neither the composite input nor the formwork
             ' output form is open; composite input takes precedence over the output form.
             If Common.CompositeInputForm Is Nothing And Common.FormworkAnalOutputForm Is Nothing Then
-                .SpanInformationForm.Visible = True
+                Common.SpanInformationForm.Visible = True
             ElseIf Common.CompositeInputForm IsNot Nothing Then
-                .CompositeInputForm.Visible = True
+                Common.CompositeInputForm.Visible = True
             ElseIf Common.FormworkAnalOutputForm IsNot Nothing Then
-                .FormworkAnalOutputForm.Visible = True
+                Common.FormworkAnalOutputForm.Visible = True
             End If
 
-        End With
     End Sub
 End Class

@@ -16,7 +16,7 @@ Public Sub FormworkInput_Load(ByVal eventSender As System.Object, ByVal eventArg
    msg = ""
 
         If DesignStandard = "AS" Then
-            msg = My.Application.Info.DirectoryPath & "\logoas.bmp"
+            msg = IO.Path.Combine(My.Application.Info.DirectoryPath, "logoas.bmp")
         Else
         End If
         If msg <> "" Then PictLogo.Image = System.Drawing.Bitmap.FromFile(msg)

@@ -45,9 +45,9 @@ Partial Public Class ReoInput
         formHeight = 735
         formWidth = 801
         If DesignStandard = "AS" Then
-            sLogo = My.Application.Info.DirectoryPath & "\logoas.bmp"
+            sLogo = IO.Path.Combine(My.Application.Info.DirectoryPath, "logoas.bmp")
         Else
-            sLogo = My.Application.Info.DirectoryPath & "\logobs.bmp"
+            sLogo = IO.Path.Combine(My.Application.Info.DirectoryPath, "logobs.bmp")
         End If
         Me.PictLogo.Image = System.Drawing.Bitmap.FromFile(sLogo)
         ' sLogo is reused here to hold the licence text for the status bar.

@@ -4,7 +4,7 @@ Partial Public Class ReoInput
 	Private Sub ReoInput_Resize(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles Me.Resize
 		' Until the form is initialised, formHeight and formWidth may not hold its size, so
 		' scaling is skipped.
-		If InitializeReoInput = False Then Exit Sub
+		If InitializeReoInput = False Or formHeight = 0 Then Exit Sub
 		
         ' Scaling is relative to the last recorded size, so storing the new size below keeps later
         ' resizes incremental. For example, a height going from 800 to 1000 gives a factor of

@@ -61,7 +61,6 @@ Partial Public Class SpanInformation
                         txtSpanLength(n).Text = txtSpanLength(1).Text
                     Next n
                 End If
-                Int_80(Index)
                 If DesignStandard = "BS" And Standard = "Beams" Then
                     ' Under BS with "Beams", spans over 3000 cannot use beam test results, so
                     ' Standard switches to "Other".

@@ -59,7 +59,7 @@ Partial Public Class SpanInformation
                 ' NoofSpans + 1 entries.
                 For n = 2 To NoofSpans
                     'Check if the spans are simply supported, supports have nonzero width and the total overhang is less than the span
-                    If RHSDeckEnd(n - 1) = 1 And -(LHSDeckOverhang(n) + RHSDeckOverhang(n - 1)) <= RHSDeckLength(n - 1) / 2 And SupportWidth(n - 1) > 0 And SupportWidth(n + 1) > 0 Then
+                    If RHSDeckEnd(n - 1) = 1 And -(LHSDeckOverhang(n) + RHSDeckOverhang(n - 1)) <= SpanLength(n - 1) / 2 And SupportWidth(n - 1) > 0 And SupportWidth(n + 1) > 0 Then
                         Num = 1
                         ' IntEndSup is only ever set to 1 in this loop, so joints flagged earlier
                         ' keep their flag even when they no longer qualify.

@@ -3,7 +3,7 @@ Partial Public Class SpanInformation
 
 
 #Region "Event Handlers"
-    Private Sub cmdCompositeInput_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+    Friend Sub cmdCompositeInput_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
         Dim BrochureMode As Short
         Dim Flag As Boolean
         Dim SpanNumber As Short
@@ -112,6 +112,7 @@ Partial Public Class SpanInformation
             Next
             ' The composite input form opens only when no span check stopped the loop.
             If TryCount = 0 Then
+                If CompositeInputForm Is Nothing Then InitializeCompositeInput = False : CompositeInputForm = New CompositeInput
                 Call CompositeInputForm.Show()
 
             End If
@@ -251,7 +252,7 @@ TRAPERROR: 'INPUT TEST FOR NUMBER WAS CANCELLED.
         Call SaveProject()
     End Sub
 
-    Private Sub cmdFmwkInput_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+    Friend Sub cmdFmwkInput_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
         Dim BrochureMode As Short
         Dim TryCount As Short
         On Error GoTo TRAPERROR
@@ -326,8 +327,8 @@ TRAPERROR: 'INPUT TEST FOR NUMBER WAS CANCELLED.
                 End If
             Next n
             If TryCount = 0 Then
-
-
+                If FormworkInputForm Is Nothing Then InitializeFormworkInput = False : FormworkInputForm = New FormworkInput
+                Call FormworkInputForm.Show()
             End If
         End If
         Exit Sub

@@ -20,12 +20,12 @@ Partial Public Class SpanInformation
 
 		On Error GoTo Form_load_error
 
-        'ESTABLISH MINIMUM SIZE FOR FORM
-        Me.MinimumSize = New System.Drawing.Size(819, 694)
-
         ' RECORD HEIGTH AND WIDTH OF FORM TO ENABLE SCALING OF FORM 10NOV01
 		formHeight = Me.Height
 		formWidth = Me.Width
+
+        'ESTABLISH MINIMUM SIZE FOR FORM
+        Me.MinimumSize = New System.Drawing.Size(819, 694)
 
         'ESTABLISH FORM TOOLBAR
         ConfigureToolbar(True)
@@ -47,9 +47,9 @@ Partial Public Class SpanInformation
         End If
 
 		If SpanInputCheck.DesignStandard = "AS" Then
-			strnewdirectory = My.Application.Info.DirectoryPath & "\logoas.bmp"
+			strnewdirectory = IO.Path.Combine(My.Application.Info.DirectoryPath, "logoas.bmp")
 		Else
-			strnewdirectory = My.Application.Info.DirectoryPath & "\logobs.bmp"
+			strnewdirectory = IO.Path.Combine(My.Application.Info.DirectoryPath, "logobs.bmp")
 		End If
 
 		' FromFile raises an error if the bitmap is missing; Form_load_error then reports it and

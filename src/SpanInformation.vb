@@ -102,6 +102,7 @@ Partial Public Class SpanInformation
     Dim formWidth As Integer
     Dim LHSValid As Boolean
     Dim RHSValid As Boolean
+    Dim m_Terminate_Called As Boolean
     ''' <summary>
     ''' These arrays are declared without bounds. Handles clauses cannot bind to array elements, so
     ''' any events for these controls must be wired with AddHandler or through the individually

@@ -1,4 +1,6 @@
 Partial Module SpanInputCheck
+    Private Const BlckClick As Short = 1
+    Private Const BtnClick As Short = 0
     Public Sub DrawPtLdInput()
 
         Dim TrialDepth As Single

@@ -1,9 +1,65 @@
 ' Stand-in for Microsoft.VisualBasic.PowerPacks.Printing.PrintForm (not to be had here): prints the
 ' form's image through System.Drawing.Printing.
+Imports System.Drawing.Printing
+
 Namespace Microsoft.VisualBasic.PowerPacks.Printing
 
     Public Class PrintForm
         Inherits System.ComponentModel.Component
+        Private mSettings As PrinterSettings
+
+        Public Property Form As Form
+        Public Property PrintAction As PrintAction = PrintAction.PrintToPrinter
+        Public Property DocumentName As String = "document"
+        Public Property PrintFileName As String
+
+        Public Sub New()
+        End Sub
+
+        Public Sub New(container As System.ComponentModel.IContainer)
+            container.Add(Me)
+        End Sub
+
+        Public Property PrinterSettings As PrinterSettings
+            Get
+                If mSettings Is Nothing Then mSettings = New PrinterSettings()
+                Return mSettings
+            End Get
+            Set(value As PrinterSettings)
+                mSettings = value
+            End Set
+        End Property
+
+        ' Takes the form's image as it is on screen and prints it on one page, fitted in the margins.
+        Public Sub Print()
+            Dim image As New Bitmap(Form.Width, Form.Height)
+            Form.DrawToBitmap(image, New Rectangle(0, 0, image.Width, image.Height))
+            Using doc As New PrintDocument()
+                doc.DocumentName = DocumentName
+                doc.PrinterSettings = PrinterSettings
+                doc.DefaultPageSettings = CType(PrinterSettings.DefaultPageSettings.Clone(), PageSettings)
+                If PrintAction = PrintAction.PrintToPreview Then Compatibility.VB6.PageTurn.ForPreview(doc.DefaultPageSettings)
+                AddHandler doc.PrintPage, Sub(s, e)
+                                              Dim m As Rectangle = e.MarginBounds
+                                              Dim k As Single = Math.Min(1.0F, Math.Min(m.Width / image.Width, m.Height / image.Height))
+                                              e.Graphics.DrawImage(image, m.X, m.Y, image.Width * k, image.Height * k)
+                                          End Sub
+                Select Case PrintAction
+                    Case PrintAction.PrintToPreview
+                        Using dlg As New PrintPreviewDialog()
+                            dlg.Text = "Print preview"
+                            dlg.Document = doc
+                            dlg.ShowDialog()
+                        End Using
+                    Case Else
+                        PrinterSettings.PrintToFile = (PrintAction = PrintAction.PrintToFile)
+                        If PrintAction = PrintAction.PrintToFile Then PrinterSettings.PrintFileName = PrintFileName
+                        doc.PrintController = New StandardPrintController()
+                        doc.Print()
+                End Select
+            End Using
+            image.Dispose()
+        End Sub
     End Class
 
 End Namespace

@@ -1,0 +1,441 @@
+Option Strict Off
+Option Explicit On
+Imports System.Math
+Partial Module CompositeCalculations
+
+    'Building location (ThisLocation): 1 Sydney/Brisbane, 2 Melbourne, 3 other
+    Public Enum clsThisLocation
+        C1 = 1
+        C2 = 2
+        C3 = 3
+        C4 = 4
+    End Enum
+
+    'BandBeam input: 1 = band beams included
+    Public Enum clsBandBeam
+        No = 0
+        Yes = 1
+    End Enum
+
+    'ShowCompositeinput: 1 writes kcs back to the composite input screen, so the crack control
+    'recalculation during the deflection run uses another value
+    Public Enum clsInputFacility
+        CrackControl = 2
+    End Enum
+
+    Public Sub AnalyseSlab()
+        'Composite slab analysis: loads, unit load analyses, patterned load rows, design actions,
+        'deflections and the drawing of the analysis results
+        Dim J, k, Pat, NoofPasses As Short
+        Dim ConcWt, LiveFac, ShortFac As Double
+        Dim Dd(4), Ll(4), Ss(4) As Double
+
+        On Error GoTo Err_Handler
+
+        If ProgressformForm Is Nothing Then ProgressformForm = New Progressform
+        ProgressformForm.Text = "Analysing composite slab ..."
+        ProgressformForm.ProgressBar.Value = 5
+        ProgressformForm.Show()
+        ProgressformForm.Refresh()
+
+        ErasingArraysComposite()
+        ReDimensioningArraysComposite()
+        PointLoadExists = NoofPointloads > 0
+        BendingDesign = False
+        Composite = 1
+
+        'Deck self weight (same values as the audit report uses)
+        If SelfwtDeck = 0 Then
+            If BMT = 0.6 Then
+                SelfwtDeck = 0.007957872 * 10
+                If DesignStandard = "BS" Then SelfwtDeck = 0.007761672 * 10
+            ElseIf BMT = 0.75 Then
+                SelfwtDeck = 0.00994734 * 10
+                If DesignStandard = "BS" Then SelfwtDeck = 0.00970209 * 10
+            ElseIf BMT = 0.9 Then
+                SelfwtDeck = 0.01181124 * 10
+                If DesignStandard = "BS" Then SelfwtDeck = 0.0115758 * 10
+            Else
+                SelfwtDeck = 0.01305711 * 10
+                If DesignStandard = "BS" Then SelfwtDeck = 0.01282167 * 10
+            End If
+            If RibAttach = 1 Then SelfwtDeckPlus = 0.03561575
+        End If
+
+        If DesignStandard = "AS" Then
+            DeadLoadFacMax = 1.25 : DeadLoadFacMin = 0.8 : LiveLoadFac = 1.5
+        Else
+            'BS5950 Part 4: the same dead load factor on all spans
+            DeadLoadFacMax = 1.4 : DeadLoadFacMin = 1.4 : LiveLoadFac = 1.6
+            BSEsteel = 205000
+        End If
+
+        'Dead loads (concrete weight as in the formwork analysis), I values and the change of
+        'section (band beam edge) distances
+        For n = 1 To NoofSpans
+            ConcWt = (ConcDens(n) + ReoAllow(n)) * 9.81 / 1000000.0#
+            SlabDeadLoad2(n) = SlabDepth(n) * ConcWt + SuperDeadLoad(n) + SelfwtDeck
+            If RibAttach = 1 And HPPlusEnds = 0 Then SlabDeadLoad2(n) = SlabDeadLoad2(n) + SelfwtDeckPlus
+            SlabDeadLoad1(n) = SlabDeadLoad2(n)
+            SlabDeadLoad3(n) = SlabDeadLoad2(n)
+            Alpha(n) = 10
+            If ConcDens(n) < 2000 Then Alpha(n) = 15
+            ISlab2(n) = 1000 / 12 * SlabDepth(n) ^ 3
+            If DesignStandard = "BS" Then ISlab2(n) = ISlab2(n) / Alpha(n)
+            ISlab1(n) = ISlab2(n)
+            ISlab3(n) = ISlab2(n)
+            If BandBeam = clsBandBeam.Yes Then
+                SlabDeadLoad1(n) = BandBeamDepth(n) * ConcWt + SuperDeadLoad(n)
+                SlabDeadLoad3(n) = BandBeamDepth(n + 1) * ConcWt + SuperDeadLoad(n)
+                ISlab1(n) = ISlab2(n) * (BandBeamDepth(n) / SlabDepth(n)) ^ 3
+                ISlab3(n) = ISlab2(n) * (BandBeamDepth(n + 1) / SlabDepth(n)) ^ 3
+            End If
+            ChangeDist1(n) = SupportWidth(n) / 2
+            ChangeDist2(n) = SpanLength(n) - SupportWidth(n + 1) / 2
+            IeffSlab(n) = ISlab2(n)
+            Asup(n) = SupportWidth(n) / 2
+        Next n
+        Asup(NoofSpans + 1) = SupportWidth(NoofSpans + 1) / 2
+
+        'Live load patterns: 1 all spans, 2 odd spans, 3 even spans, 4 on two adjacent spans
+        For Pat = 1 To 3 + NoofSpans - 1
+            For J = 1 To NoofSpans
+                k = 0
+                If Pat = 1 Or (Pat = 2 And J Mod 2 = 1) Or (Pat = 3 And J Mod 2 = 0) Or (Pat > 3 And (J = Pat - 3 Or J = Pat - 2)) Then k = 1
+                SlabLoad(Pat, J) = k
+                SlabLoad(Pat + NoofSpans + 4, J) = k
+                ShortTermLiveLoad(Pat, J) = k
+                ShortTerm1LiveLoad(Pat, J) = k
+            Next J
+        Next Pat
+
+        StartMoving = True
+        EndMoving = True
+        MaximumSaved = True
+        MaxDefSaved = False
+        NoofMovLds = 0
+        NoofPasses = 1
+        If PointLoadExists Then NoofPasses = 2
+        'Pass 1 gives the bending actions (point loads over their bending widths), pass 2 the shears
+        For TryBendingShear = 1 To NoofPasses
+            Analyse1kPa()
+            AnalyseDeadLoad()
+            If PointLoadExists Then
+                For Ln = 1 To NoofPointloads
+                    If MovingLoad(Ln) Then PA(Ln) = StartPoint(Ln)
+                Next Ln
+                TRY_Renamed = 1
+                PTLocation()
+                AnalyseDead = True
+                AnalysePointLoad()
+                AnalyseDead = False
+                AnalysePointLoad()
+            End If
+            ProgressformForm.ProgressBar.Value = 20 + 20 * (TryBendingShear - 1)
+            ProgressformForm.Refresh()
+
+            For n = 1 To NoofSpans
+                For k = 1 To 4
+                    Dd(k) = 0
+                Next k
+                For J = 1 To NoofSpans
+                    Dd(1) = Dd(1) + NegativeMomentDeadLoadLHS(J, n)
+                    Dd(2) = Dd(2) + NegativeMomentDeadLoadRHS(J, n)
+                    Dd(3) = Dd(3) + ShearForceDeadLoadLHS(J, n)
+                    Dd(4) = Dd(4) + ShearForceDeadLoadRHS(J, n)
+                Next J
+                If PointLoadExists Then
+                    Dd(1) = Dd(1) + NegativeMomentPtLHS(0, n)
+                    Dd(2) = Dd(2) + NegativeMomentPtRHS(0, n)
+                    Dd(3) = Dd(3) + ShearForcePtLHS(0, n)
+                    Dd(4) = Dd(4) + ShearForcePtRHS(0, n)
+                End If
+                For Pat = 1 To 3 + NoofSpans - 1
+                    For k = 1 To 4
+                        Ll(k) = 0
+                        Ss(k) = 0
+                    Next k
+                    For J = 1 To NoofSpans
+                        If SlabLoad(Pat, J) = 1 Then
+                            ShortFac = 1
+                            If DesignStandard = "AS" Then ShortFac = ShortTermFac(J)
+                            LiveFac = ImposedLoad(J)
+                            Ll(1) = Ll(1) + LiveFac * NegativeMomentLiveLoadLHS(J, n)
+                            Ll(2) = Ll(2) + LiveFac * NegativeMomentLiveLoadRHS(J, n)
+                            Ll(3) = Ll(3) + LiveFac * ShearForceLiveLoadLHS(J, n)
+                            Ll(4) = Ll(4) + LiveFac * ShearForceLiveLoadRHS(J, n)
+                            Ss(1) = Ss(1) + ShortFac * LiveFac * NegativeMomentLiveLoadLHS(J, n)
+                            Ss(2) = Ss(2) + ShortFac * LiveFac * NegativeMomentLiveLoadRHS(J, n)
+                            Ss(3) = Ss(3) + ShortFac * LiveFac * ShearForceLiveLoadLHS(J, n)
+                            Ss(4) = Ss(4) + ShortFac * LiveFac * ShearForceLiveLoadRHS(J, n)
+                        End If
+                    Next J
+                    If PointLoadExists Then
+                        For Ln = 1 To TotalLivePtLds
+                            J = WhichLiveLoadSpan(Ln)
+                            If SlabLoad(Pat, J) = 1 Then
+                                ShortFac = 1
+                                If DesignStandard = "AS" Then ShortFac = ShortTermFac(J)
+                                Ll(1) = Ll(1) + NegativeMomentPtLHS(Ln, n)
+                                Ll(2) = Ll(2) + NegativeMomentPtRHS(Ln, n)
+                                Ll(3) = Ll(3) + ShearForcePtLHS(Ln, n)
+                                Ll(4) = Ll(4) + ShearForcePtRHS(Ln, n)
+                                Ss(1) = Ss(1) + ShortFac * NegativeMomentPtLHS(Ln, n)
+                                Ss(2) = Ss(2) + ShortFac * NegativeMomentPtRHS(Ln, n)
+                                Ss(3) = Ss(3) + ShortFac * ShearForcePtLHS(Ln, n)
+                                Ss(4) = Ss(4) + ShortFac * ShearForcePtRHS(Ln, n)
+                            End If
+                        Next Ln
+                    End If
+                    'Factored rows: maximum dead load factor 1 to NoofSpans + 2, minimum dead load
+                    'factor NoofSpans + 5 to 2 * NoofSpans + 6
+                    k = Pat + NoofSpans + 4
+                    NegMomSlabLHS(Pat, n) = DeadLoadFacMax * Dd(1) + LiveLoadFac * Ll(1)
+                    NegMomSlabRHS(Pat, n) = DeadLoadFacMax * Dd(2) + LiveLoadFac * Ll(2)
+                    ShearSlabLHS(Pat, n) = DeadLoadFacMax * Dd(3) + LiveLoadFac * Ll(3)
+                    ShearSlabRHS(Pat, n) = DeadLoadFacMax * Dd(4) + LiveLoadFac * Ll(4)
+                    NegMomSlabLHS(k, n) = DeadLoadFacMin * Dd(1) + LiveLoadFac * Ll(1)
+                    NegMomSlabRHS(k, n) = DeadLoadFacMin * Dd(2) + LiveLoadFac * Ll(2)
+                    ShearSlabLHS(k, n) = DeadLoadFacMin * Dd(3) + LiveLoadFac * Ll(3)
+                    ShearSlabRHS(k, n) = DeadLoadFacMin * Dd(4) + LiveLoadFac * Ll(4)
+                    'Service rows: short term live load factor, and dead plus full live load
+                    ShortTermNegMomLHS(Pat, n) = Dd(1) + Ss(1)
+                    ShortTermNegMomRHS(Pat, n) = Dd(2) + Ss(2)
+                    ShortTermShearLHS(Pat, n) = Dd(3) + Ss(3)
+                    ShortTermShearRHS(Pat, n) = Dd(4) + Ss(4)
+                    ShortTerm1NegMomLHS(Pat, n) = Dd(1) + Ll(1)
+                    ShortTerm1NegMomRHS(Pat, n) = Dd(2) + Ll(2)
+                    ShortTerm1ShearLHS(Pat, n) = Dd(3) + Ll(3)
+                    ShortTerm1ShearRHS(Pat, n) = Dd(4) + Ll(4)
+                Next Pat
+                'Row 3 + NoofSpans + 1: all spans under service loads
+                k = 3 + NoofSpans + 1
+                NegMomSlabLHS(k, n) = ShortTermNegMomLHS(1, n)
+                NegMomSlabRHS(k, n) = ShortTermNegMomRHS(1, n)
+                ShearSlabLHS(k, n) = ShortTermShearLHS(1, n)
+                ShearSlabRHS(k, n) = ShortTermShearRHS(1, n)
+                'Row 3 + NoofSpans: all spans under dead and imposed loads (deflection)
+                NegMomSlabLHS(k - 1, n) = ShortTerm1NegMomLHS(1, n)
+                NegMomSlabRHS(k - 1, n) = ShortTerm1NegMomRHS(1, n)
+                ShearSlabLHS(k - 1, n) = ShortTerm1ShearLHS(1, n)
+                ShearSlabRHS(k - 1, n) = ShortTerm1ShearRHS(1, n)
+            Next n
+
+            MaxBMShear()
+
+            If TryBendingShear = 1 Then
+                ProgressformForm.ProgressBar.Value = 50
+                ProgressformForm.Refresh()
+                If DesignStandard = "AS" Then
+                    FinalDefCalcAS()
+                    'back to the gross section properties for the shear pass
+                    For n = 1 To NoofSpans
+                        ISlab2(n) = 1000 / 12 * SlabDepth(n) ^ 3
+                        ISlab1(n) = ISlab2(n)
+                        ISlab3(n) = ISlab2(n)
+                        If BandBeam = clsBandBeam.Yes Then
+                            ISlab1(n) = ISlab2(n) * (BandBeamDepth(n) / SlabDepth(n)) ^ 3
+                            ISlab3(n) = ISlab2(n) * (BandBeamDepth(n + 1) / SlabDepth(n)) ^ 3
+                        End If
+                    Next n
+                    TryBendingShear = 1
+                    If PointLoadExists Then
+                        TRY_Renamed = 1
+                        PTLocation()
+                    End If
+                Else
+                    CalcSlabDef()
+                End If
+                ProgressformForm.ProgressBar.Value = 80
+                ProgressformForm.Refresh()
+            End If
+            DrawOutputSlab(DrawOutputSlabPictureType)
+        Next TryBendingShear
+        TryBendingShear = 1
+        CompAnalOutputForm.Refresh()
+
+        ProgressformForm.ProgressBar.Value = 100
+        ProgressformForm.Close()
+        Exit Sub
+Err_Handler:
+        If ProgressformForm IsNot Nothing Then ProgressformForm.Close()
+        If ErrorToString(Err.Number) = "Cancel was selected." Then
+            Exit Sub
+        End If
+        MsgBox(ErrorToString(Err.Number))
+        MsgBox("Please contact Obsatra Building Products for advice. The project data will now be saved.")
+        Call SaveProject()
+    End Sub
+
+    Public Sub SlabDesignAS()
+        'Slab design calculations - Australian Standard AS3600, built as SlabDesignBS is:
+        'capacities at midspan and supports, shear, deflection, then the design checks
+        Dim B1, Dn, Fyd, Tf, Dt, D, C, a, Mu, Phi, Alpha2Fac, Gamma, Fsy, AsMin, Beta1 As Double
+        Dim MStar, AsProv, AsMesh As Double
+        Dim J As Short
+        Dim TotalLength As Single
+
+        On Error GoTo Err_Handler
+        CompAnalOutputForm.CompDesignButton.Visible = False
+        CompAnalOutputForm.TabResults.Visible = False
+        CompAnalOutputForm.txtWait.Visible = True
+        CompAnalOutputForm.LinePosMom.BorderColor = Color.Magenta
+        CompAnalOutputForm.lblPosMom.Text = "BM for Short Term Loads"
+
+        '***** Decking cross-section properties (area, centroid height, design yield stress)
+        If BMT = 0.6 Then
+            B1 = 968.8 : Dn = 15.2 : Fyd = 412.5
+        ElseIf BMT = 0.75 Then
+            B1 = 1211 : Dn = 15.29 : Fyd = 412.5
+        ElseIf BMT = 0.9 Then
+            B1 = 1456 : Dn = 15.36 : Fyd = 511.5
+        ElseIf BMT = 1 Then
+            B1 = 1620 : Dn = 15.41 : Fyd = 511.5
+        End If
+
+        For n = 1 To NoofSpans
+            'crack control mesh: the chosen mesh, else the area the degree of crack control needs
+            AsMesh = AsecLt(n)
+            If CrackControl = "Moderate" Then AsMesh = AsecMod(n)
+            If CrackControl = "Strong" Then AsMesh = AsecStr(n)
+            If ChosenMeshSize <> "" Then AsMesh = ChosenMeshAreaPrim
+            ASecPos(n) = 0
+            ASecNeg(n) = 0
+            If CrackControlReoPos = "Bottom" Then ASecPos(n) = AsMesh Else ASecNeg(n) = AsMesh
+            'stress block factors as used in the moment redistribution
+            Alpha2Fac = 1 - 0.003 * ConcStrength(n)
+            If Alpha2Fac > 0.85 Then Alpha2Fac = 0.85
+            If Alpha2Fac < 0.67 Then Alpha2Fac = 0.67
+            alpha2(n) = Alpha2Fac
+
+            '*****Positive Moment Capacity: decking, effective bottom bars and ductile mesh in tension
+            Tf = B1 * Fyd
+            Dt = Tf * (SlabDepth(n) - Dn)
+            If PosReoArea(n) > 0 And PosReoEffLHS(n) <= SpanLength(n) / 2 And SpanLength(n) - PosReoEffRHS(n) >= SpanLength(n) / 2 Then
+                Tf = Tf + PosReoArea(n) * PosReoStrength(n)
+                Dt = Dt + PosReoArea(n) * PosReoStrength(n) * PosReoEffDepth(n)
+            End If
+            If ASecPos(n) > 0 And DuctileMesh <> "Low" Then
+                Tf = Tf + ASecPos(n) * 500
+                Dt = Dt + ASecPos(n) * 500 * (SlabDepth(n) - 50)
+            End If
+            D = Dt / Tf
+            a = Tf / (Alpha2Fac * ConcStrength(n) * 1000)
+            PhiPosMom(n) = 0.8
+            PosMomCapCCS(n) = PhiPosMom(n) * Tf * (D - a / 2) / 1000 / 1000
+            PosMomCCS(n) = MaxSlabPosMom(n)
+        Next n
+
+        '*****Negative moments at the supports (LHS of spans 2.., RHS of spans ..NoofSpans-1)
+        For n = 1 To NoofSpans
+            For k As Short = 1 To 2
+                If (k = 1 And n > 1) Or (k = 2 And n < NoofSpans) Then
+                    J = n + k - 1
+                    C = SlabDepth(n) - NegReoCentre(J)
+                    Fsy = NegReoStrength(J)
+                    If Fsy = 0 Then Fsy = 500
+                    Phi = 0.8
+                    If NegReoDuctility(J) = "Low" Then Phi = 0.64
+                    If k = 1 Then MStar = -MaxSlabDesNegMomLHS(n) Else MStar = MaxSlabDesNegMomRHS(n)
+                    If MomRedist = 1 Then
+                        If k = 1 Then MStar = -MaxSlabDesNegMomRedistLHS(n) Else MStar = MaxSlabDesNegMomRedistRHS(n)
+                    End If
+                    If MStar < 0 Then MStar = 0
+                    'required area from the rectangular stress block, at least the minimum
+                    AsMin = 0.24 * (SlabDepth(n) / C) ^ 2 * 0.6 * Sqrt(ConcStrength(n)) / Fsy * 1000 * C
+                    Beta1 = C * C - 2 * MStar * 1000000.0# / Phi / (alpha2(n) * ConcStrength(n) * 1000)
+                    If Beta1 >= 0 Then
+                        a = C - Sqrt(Beta1)
+                        AsProv = alpha2(n) * ConcStrength(n) * 1000 * a / Fsy
+                        If AsProv < AsMin Then AsProv = AsMin
+                    Else
+                        msg = MsgBox("Compression reinforcement needed at support " & J & ". Increase slab depth/concrete strength or reduce span/load and try again.", , "Obsatra JalroLia® Slab Designer™")
+                        AsProv = 0
+                    End If
+                    Mu = 0
+                    If NegReoArea(J) > 0 Then
+                        If (k = 1 And Asup(n) <= NegReoEffRHS(J)) Or (k = 2 And Asup(J) <= NegReoEffLHS(J)) Then
+                            a = NegReoArea(J) * Fsy / (alpha2(n) * ConcStrength(n) * 1000)
+                            Mu = Phi * NegReoArea(J) * Fsy * (C - a / 2) / 1000 / 1000
+                            If NegReoArea(J) > AsProv Then AsProv = NegReoArea(J)
+                        Else
+                            msg = MsgBox("Negative reinforcement ineffective where needed. Increase length of reinforcement.", , "Obsatra JalroLia® Slab Designer™")
+                        End If
+                    End If
+                    If k = 1 Then
+                        AstnegLHS(n) = AsProv : MNegLHS(n) = Mu : SaveKuNegLHS(n) = a / C
+                    Else
+                        AstnegRHS(n) = AsProv : MNegRHS(n) = Mu : SaveKuNegRHS(n) = a / C
+                    End If
+                End If
+            Next k
+            'sagging under the minimum load pattern needs top steel in the span
+            If MinSlabPosMom(n) < 0 And NoofSpans > 1 Then
+                C = SlabDepth(n) - Max(NegReoCentre(n), NegReoCentre(n + 1))
+                Beta1 = C * C + 2 * MinSlabPosMom(n) * 1000000.0# / 0.8 / (alpha2(n) * ConcStrength(n) * 1000)
+                If Beta1 >= 0 Then AstNegMidspan(n) = alpha2(n) * ConcStrength(n) * 1000 * (C - Sqrt(Beta1)) / 500
+            End If
+        Next n
+
+        '*****Shear capacity without shear reinforcement: support bars as tension steel at the
+        'interior supports, the decking at the slab ends
+        For n = 1 To NoofSpans
+            For k As Short = 1 To 2
+                If k = 1 And n > 1 Then
+                    D = SlabDepth(n) - NegReoCentre(n) : AsProv = AstnegLHS(n)
+                ElseIf k = 2 And n < NoofSpans Then
+                    D = SlabDepth(n) - NegReoCentre(n + 1) : AsProv = AstnegRHS(n)
+                Else
+                    D = SlabDepth(n) - Dn : AsProv = B1
+                End If
+                Beta1 = 1.1 * (1.6 - D / 1000)
+                If Beta1 < 1.1 Then Beta1 = 1.1
+                Mu = 0.7 * Beta1 * D * (AsProv * ConcStrength(n) / (1000 * D)) ^ (1 / 3)
+                If k = 1 Then VucLHS(n) = Mu Else VucRHS(n) = Mu
+            Next k
+            PhiVucPos(n) = 0.7
+        Next n
+
+        '******* Composite deflection
+        heightfac = (CompAnalOutputForm.picDeflection.Height / 1395) / 1.7
+        widthfac = CompAnalOutputForm.picDeflection.Width / 10035
+        FinalDefCalcAS()
+        TryBendingShear = 1
+
+        If FlexCrackControl = 1 And NoofSpans > 1 Then FlexCrackControlCalcs()
+        If FireResPeriod > 0 Then FireDesignAS()
+        If NoofPointloads > 0 Then PunchingShearDesign()
+
+        '*****Design moment diagram, whole slab or the zoomed span
+        If ZoomSpan = "" Then
+            For n = 1 To NoofSpans
+                TotalLength = TotalLength + SpanLength(n)
+            Next n
+            TotalLength = TotalLength + Max(SupportWidth(1) / 2, LHSDeckOverhang(1)) + Max(SupportWidth(NoofSpans + 1) / 2, RHSDeckOverhang(NoofSpans))
+        Else
+            TotalLength = SpanLength(ZoomSpan) + Max(SupportWidth(ZoomSpan) / 2, LHSDeckOverhang(ZoomSpan)) + Max(SupportWidth(ZoomSpan + 1) / 2, RHSDeckOverhang(ZoomSpan))
+        End If
+        heightfac = (CompAnalOutputForm.picStageI.Height / 1515) / 2.6
+        widthfac = CompAnalOutputForm.picStageI.Width / 10035
+        ScaleDrawLength = (CompAnalOutputForm.picStageI.ClientRectangle.Width - 40 / 669 * CompAnalOutputForm.picStageI.ClientRectangle.Width) / TotalLength
+        BendingDesign = True
+        DrawOutputSlab(DrawOutputSlabPictureType)
+        CompAnalOutputForm.picStageI.Refresh()
+
+        CheckDesign()
+        CompDesDone = True
+        CompAnalOutputForm.txtWait.Visible = False
+        CompAnalOutputForm.BacktoAnalysis.Visible = True
+        CompAnalOutputForm.TabResults.Visible = True
+
+        Exit Sub
+Err_Handler:
+        If ErrorToString(Err.Number) = "Cancel was selected." Then
+            Exit Sub
+        End If
+        MsgBox(ErrorToString(Err.Number))
+        MsgBox("Please contact Obsatra Building Products for advice. The project data will now be saved.")
+        Call SaveProject()
+    End Sub
+
+End Module
