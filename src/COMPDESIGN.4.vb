@@ -256,9 +256,9 @@ Partial Class CompDesign
         Dim tstring As String
         ' Any DesignStandard other than "AS" takes the BS logo.
         If DesignStandard = "AS" Then
-            tstring = My.Application.Info.DirectoryPath & "\logoas.bmp"
+            tstring = IO.Path.Combine(My.Application.Info.DirectoryPath, "logoas.bmp")
         Else
-            tstring = My.Application.Info.DirectoryPath & "\logobs.bmp"
+            tstring = IO.Path.Combine(My.Application.Info.DirectoryPath, "logobs.bmp")
         End If
         ' Image.FromFile raises an error if the file is missing, and it keeps the file open while
         ' the image is in use.

@@ -27,9 +27,9 @@ Partial Public Class CompAnalOutput
             Dim strFileName As String = ""
 
             If DesignStandard = "AS" Then
-                strFileName = My.Application.Info.DirectoryPath & "\logoas.bmp"
+                strFileName = IO.Path.Combine(My.Application.Info.DirectoryPath, "logoas.bmp")
             Else
-                strFileName = My.Application.Info.DirectoryPath & "\logobs.bmp"
+                strFileName = IO.Path.Combine(My.Application.Info.DirectoryPath, "logobs.bmp")
             End If
             ' If the logo file is missing, an error is raised here. The handler then runs and
             ' CompAnalOutputStarted stays False.
@@ -152,9 +152,9 @@ ErrorHandler:
 
     Private Sub CompAnalOutput_Resize(eventSender As System.Object, eventArgs As System.EventArgs) Handles Me.Resize
 
-        ' The handler does nothing until InitializeCompAnalOutput is set. toolSpanInput_Click
-        ' clears it when the window is closed for span input.
-        If InitializeCompAnalOutput = False Then
+        ' The handler does nothing until InitializeCompAnalOutput is set, nor before Load has
+        ' stored the form size. toolSpanInput_Click clears it when the window is closed for span input.
+        If InitializeCompAnalOutput = False Or formHeight = 0 Then
             Exit Sub
         End If
 

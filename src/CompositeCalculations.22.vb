@@ -80,8 +80,8 @@ Partial Module CompositeCalculations
             End If
 
             ' The enlarged layout is used for on-screen display when both end supports are
-            ' nonzero.
-            If PrintCompAnal = 0 And Asup(1) <> 0 And Asup(NoofSpans + 1) <> 0 Then
+            ' nonzero, and is applied once: while picStageI still overlaps picDeflection.
+            If PrintCompAnal = 0 And Asup(1) <> 0 And Asup(NoofSpans + 1) <> 0 And Common.CompAnalOutputForm.picStageI.Top < Common.CompAnalOutputForm.picDeflection.Top + Common.CompAnalOutputForm.picDeflection.Height Then
                 Common.CompAnalOutputForm.picStageI.Height = Common.CompAnalOutputForm.picStageI.Height * 2.6
                 Common.CompAnalOutputForm.picDeflection.Height = Common.CompAnalOutputForm.picDeflection.Height * 1.7
                 Common.CompAnalOutputForm.picStageI.Top = Common.CompAnalOutputForm.picDeflection.Top + Common.CompAnalOutputForm.picDeflection.Height + 6

@@ -227,6 +227,8 @@ Partial Module CompositeCalculations
                 ProgressformForm.ProgressBar.Value = 50
                 ProgressformForm.Refresh()
                 If DesignStandard = "AS" Then
+                    heightfac = (CompAnalOutputForm.picDeflection.Height / 1395) / 1.7
+                    widthfac = CompAnalOutputForm.picDeflection.Width / 10035
                     FinalDefCalcAS()
                     'back to the gross section properties for the shear pass
                     For n = 1 To NoofSpans
@@ -418,8 +420,16 @@ Err_Handler:
         heightfac = (CompAnalOutputForm.picStageI.Height / 1515) / 2.6
         widthfac = CompAnalOutputForm.picStageI.Width / 10035
         ScaleDrawLength = (CompAnalOutputForm.picStageI.ClientRectangle.Width - 40 / 669 * CompAnalOutputForm.picStageI.ClientRectangle.Width) / TotalLength
+        Maximum = 0
+        MaximumPositive = 0
+        For n = 1 To NoofSpans
+            Maximum = Max(Maximum, Max(-MaxSlabNegMomLHS(n), MaxSlabNegMomRHS(n)))
+            MaximumPositive = Max(MaximumPositive, MaxSlabPosMom(n))
+        Next n
+        ScaleDrawHeight = 500 * heightfac / Max(Maximum, MaximumPositive)
         BendingDesign = True
         DrawOutputSlab(DrawOutputSlabPictureType)
+        DrawDeckSup()
         CompAnalOutputForm.picStageI.Refresh()
 
         CheckDesign()
@@ -428,6 +438,83 @@ Err_Handler:
         CompAnalOutputForm.BacktoAnalysis.Visible = True
         CompAnalOutputForm.TabResults.Visible = True
 
+        Exit Sub
+Err_Handler:
+        If ErrorToString(Err.Number) = "Cancel was selected." Then
+            Exit Sub
+        End If
+        MsgBox(ErrorToString(Err.Number))
+        MsgBox("Please contact Obsatra Building Products for advice. The project data will now be saved.")
+        Call SaveProject()
+    End Sub
+
+    Public Sub TabulatedOutput()
+        'Composite design results in tables: actions against capacities and OK per check, by span
+        'and support, on the CompDesign form (its Load lays out the columns)
+        Dim A, Cap, A2, Cap2 As Double
+        Dim Ok As Boolean
+        On Error GoTo Err_Handler
+        If CompDesignForm Is Nothing Then
+            InitializeCompDesign = False
+            CompDesignForm = New CompDesign
+        End If
+        CompDesignForm.Show()
+        With CompDesignForm
+            .lblProjectName.Text = ProjectName
+            For n = 1 To NoofSpans
+                .Controls("_lblSpanNo_" & n).Text = n
+                .Controls("_lblSpan_" & n).Text = SpanLength(n)
+                .Controls("_lblSlabDepth_" & n).Text = SlabDepth(n)
+                .Controls("_txtPosMom_" & n).Text = Round(PosMomCCS(n), 2)
+                .Controls("_txtPosMomCap_" & n).Text = Round(PosMomCapCCS(n), 2)
+                .Controls("_txtPosMomOK_" & n).Text = IIf(PosMomCCS(n) <= PosMomCapCCS(n) + 0.001, "OK", "NOT OK")
+                .Controls("_txtShortTermMom_" & n).Text = Round(MaxSlabPosMomShortTerm(n), 2)
+                .Controls("_txtDef_" & n).Text = Round(Max(Abs(MaxSlabDef(n)), Abs(MinSlabDef(n))), 2)
+                .Controls("_txtMaxDef1_" & n).Text = Round(SpanLength(n) / SlabDefLimit(n), 2)
+                Ok = Max(Abs(MaxSlabDef(n)), Max(Abs(MinSlabDef(n)), Abs(SlabDeflection(n)))) <= SpanLength(n) / SlabDefLimit(n) + 0.000001
+                .Controls("_txtCompositeDefOK_" & n).Text = IIf(Ok, "OK", "NOT OK")
+                .Controls("_txtAsec_" & n).Text = Round(ASecPos(n) + ASecNeg(n))
+                If FireResPeriod > 0 Then
+                    .Controls("_txtFERReqd_" & n).Text = Round(AstPosFire(n))
+                    .Controls("_txtFireDesOK_" & n).Text = IIf(FERArea(n) = 0 Or AstPosFire(n) <= FERArea(n), "OK", "NOT OK")
+                End If
+            Next n
+            'supports: the critical side of each support (both sides at the inner ones)
+            For J As Short = 1 To NoofSpans + 1
+                .Controls("_lblSupportNo_" & J).Text = J
+                A = 0 : Cap = 0 : A2 = 0 : Cap2 = 0
+                If J > 1 And J <= NoofSpans Then
+                    A = Max(-MaxSlabDesNegMomLHS(J), MaxSlabDesNegMomRHS(J - 1))
+                    If MomRedist = 1 Then A = Max(-MaxSlabDesNegMomRedistLHS(J), MaxSlabDesNegMomRedistRHS(J - 1))
+                    Cap = Min(MNegLHS(J), MNegRHS(J - 1))
+                    .Controls("_txtNegMom_" & J).Text = Round(A, 2)
+                    .Controls("_txtNegReo_" & J).Text = Round(Max(NegReoArea(J), Max(AstnegLHS(J), AstnegRHS(J - 1))))
+                    .Controls("_txtNegMomCap_" & J).Text = Round(Cap, 2)
+                    .Controls("_txtNegMomOK_" & J).Text = IIf(NegReoArea(J) = 0 Or A <= Cap + 0.000001, "OK", "NOT OK")
+                End If
+                If J <= NoofSpans Then
+                    A = MaxSlabDesShearLHS(J) : Cap = VucLHS(J)
+                    If MomRedist = 1 Then A = MaxSlabDesShearRedistLHS(J)
+                End If
+                If J > 1 Then
+                    A2 = MaxSlabDesShearRHS(J - 1) : Cap2 = VucRHS(J - 1)
+                    If MomRedist = 1 Then A2 = MaxSlabDesShearRedistRHS(J - 1)
+                    If J > NoofSpans Or Cap2 - A2 < Cap - A Then
+                        A = A2 : Cap = Cap2
+                    End If
+                End If
+                .Controls("_txtShear_" & J).Text = Round(A, 2)
+                .Controls("_txtShearCap_" & J).Text = Round(Cap, 2)
+                .Controls("_txtShearOK_" & J).Text = IIf(Cap + 0.000001 > A, "OK", "NOT OK")
+            Next J
+            For Ln = 1 To NoofPointloads
+                .Controls("_txtPunchShear_" & Ln).Text = Round(MaxPunchShear(Ln), 2)
+                .Controls("_txtPunchShearCap_" & Ln).Text = Round(VuPunchShear(Ln), 2)
+                .Controls("_txtSecReo_" & Ln).Text = SecReoPtLd(Ln)
+            Next Ln
+            .panelCover.Visible = False
+            .Refresh()
+        End With
         Exit Sub
 Err_Handler:
         If ErrorToString(Err.Number) = "Cancel was selected." Then

@@ -779,7 +779,7 @@ ErrorHandler:
     End Sub
 
 
-    Private Sub Accept_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub Accept_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles Button1.Click
 
         ' Accept behaves exactly like starting a new project.
         toolNew1_Click(sender, e)

@@ -3,10 +3,10 @@ Public Class CompositeTests
     Private Shared ReadOnly Msgs As New List(Of String)
     Private Shared Closer As Timer
 
-    ' Message boxes are closed as they come up and their text kept in Msgs.
+    ' Message boxes (and a save dialog after an error) are closed as they come up, their text kept.
     Private Shared Sub CloseBoxes(sender As Object, e As EventArgs)
         For Each f As Form In Application.OpenForms.Cast(Of Form).ToList()
-            If f.GetType().Name = "MessageBoxForm" Then
+            If f.GetType().Assembly Is GetType(Form).Assembly Then
                 Dim fi = f.GetType().GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
                 Msgs.Add(If(fi Is Nothing, f.Text, CStr(fi.GetValue(f))))
                 f.Close()

@@ -30,10 +30,13 @@ Namespace Microsoft.VisualBasic.PowerPacks.Printing
             End Set
         End Property
 
-        ' Takes the form's image as it is on screen and prints it on one page, fitted in the margins.
+        ' Takes the form's client area as it is on screen and prints it on one page, fitted in the margins.
         Public Sub Print()
-            Dim image As New Bitmap(Form.Width, Form.Height)
-            Form.DrawToBitmap(image, New Rectangle(0, 0, image.Width, image.Height))
+            Dim area As Rectangle = Form.RectangleToScreen(Form.ClientRectangle)
+            Dim image As New Bitmap(area.Width, area.Height)
+            Using g As Graphics = Graphics.FromImage(image)
+                g.CopyFromScreen(area.Location, Point.Empty, area.Size)
+            End Using
             Using doc As New PrintDocument()
                 doc.DocumentName = DocumentName
                 doc.PrinterSettings = PrinterSettings

@@ -181,7 +181,9 @@ Namespace Microsoft.VisualBasic.PowerPacks.Printing.Compatibility.VB6
         Public Function TextWidth(text As String) As Single
             Dim w As Single = 0
             For Each part As String In If(text, "").Split(ChrW(10))
-                w = Math.Max(w, Measure.MeasureString(part.TrimEnd(ChrW(13)), CurrentFont, PointF.Empty, Typographic).Width)
+                ' measured with a full stop after it and less the stop, so trailing spaces count
+                Dim width As Single = Measure.MeasureString(part.TrimEnd(ChrW(13)) & ".", CurrentFont, PointF.Empty, Typographic).Width
+                w = Math.Max(w, width - Measure.MeasureString(".", CurrentFont, PointF.Empty, Typographic).Width)
             Next
             Return w * 100 / Measure.DpiX * ScaleWidth / PageSize.Width
         End Function
@@ -271,29 +273,23 @@ Namespace Microsoft.VisualBasic.PowerPacks.Printing.Compatibility.VB6
             End Using
         End Sub
 
-        ' On the printer, text goes as outlines: Mono's printer Graphics puts DrawString text at
-        ' 100/72 of its place.
+        ' In points: Mono's printer Graphics puts text where it belongs only in that unit, and draws
+        ' it 96/72 too large.
         Private Shared Sub DrawPage(page As Page, g As Graphics, preview As Boolean)
+            Const k As Single = 0.72F ' hundredths of an inch to points
+            Dim fontScale As Single = If(Not preview AndAlso Type.GetType("Mono.Runtime") IsNot Nothing, 0.75F, 1)
+            g.PageUnit = GraphicsUnit.Point
             For Each it As PageItem In page.Items
                 If it.Text IsNot Nothing Then
                     If it.Text = "" Then Continue For
-                    If preview Then
-                        g.DrawString(it.Text, it.Font, Brushes.Black, it.X1, it.Y1)
-                        Continue For
-                    End If
-                    Using path As New Drawing2D.GraphicsPath()
-                        path.AddString(it.Text, it.Font.FontFamily, it.Font.Style And Not FontStyle.Underline, it.Font.SizeInPoints * 100 / 72, New PointF(it.X1, it.Y1), StringFormat.GenericDefault)
-                        g.FillPath(Brushes.Black, path)
-                        If it.Font.Underline Then
-                            Dim y As Single = it.Y1 + it.Font.SizeInPoints * 100 / 72 * 1.05F
-                            g.DrawLine(Pens.Black, it.X1, y, path.GetBounds().Right, y)
-                        End If
+                    Using f As New Font(it.Font.FontFamily, it.Font.SizeInPoints * fontScale, it.Font.Style, GraphicsUnit.Point)
+                        g.DrawString(it.Text, f, Brushes.Black, it.X1 * k, it.Y1 * k)
                     End Using
                     Continue For
                 End If
-                Using pen As New Pen(it.Color, it.PenWidth)
+                Using pen As New Pen(it.Color, it.PenWidth * k)
                     If it.Dashed Then pen.DashStyle = Drawing2D.DashStyle.Dash
-                    Dim r As New RectangleF(Math.Min(it.X1, it.X2), Math.Min(it.Y1, it.Y2), Math.Abs(it.X2 - it.X1), Math.Abs(it.Y2 - it.Y1))
+                    Dim r As New RectangleF(Math.Min(it.X1, it.X2) * k, Math.Min(it.Y1, it.Y2) * k, Math.Abs(it.X2 - it.X1) * k, Math.Abs(it.Y2 - it.Y1) * k)
                     If it.Fill Then
                         Using b As New SolidBrush(it.Color)
                             g.FillRectangle(b, r)
@@ -301,7 +297,7 @@ Namespace Microsoft.VisualBasic.PowerPacks.Printing.Compatibility.VB6
                     ElseIf it.Box Then
                         g.DrawRectangle(pen, r.X, r.Y, r.Width, r.Height)
                     Else
-                        g.DrawLine(pen, it.X1, it.Y1, it.X2, it.Y2)
+                        g.DrawLine(pen, it.X1 * k, it.Y1 * k, it.X2 * k, it.Y2 * k)
                     End If
                 End Using
             Next

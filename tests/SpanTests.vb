@@ -1,0 +1,170 @@
+' Span input (job 2), input sketch (job 3) and project files (job 4), through the span screen as
+' the program opens it from MainForm's Accept button.
+Public Class SpanTests
+    Implements IDisposable
+
+    Private Shared ReadOnly Shown As New List(Of String)
+    Private ReadOnly Closer As New Timer With {.Interval = 50}
+
+    Public Sub New()
+        AddHandler Closer.Tick, AddressOf CloseDialogs
+        Closer.Start()
+        Shown.Clear()
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        Closer.Dispose()
+    End Sub
+
+    ' Message boxes: the text is kept and "No" is pressed where there is one, else the box is
+    ' closed. File dialogs: their Open/Save button is pressed on the name already in them.
+    Private Shared Sub CloseDialogs(sender As Object, e As EventArgs)
+        For Each f As Form In Application.OpenForms.Cast(Of Form).ToList()
+            If f.GetType().Name = "MessageBoxForm" Then
+                Shown.Add(CStr(f.GetType().GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(f)))
+                Dim no = f.Controls.OfType(Of Button)().FirstOrDefault(Function(b) b.Text.Replace("&", "") = "No")
+                If no IsNot Nothing Then no.PerformClick() Else f.Close()
+            ElseIf f.GetType().Name = "DialogForm" Then
+                f.Controls.OfType(Of Button)().First(Function(b) b.Text = "Open" Or b.Text = "Save").PerformClick()
+            End If
+        Next
+    End Sub
+
+    ' The span screen as MainForm's Accept opens it, with a new project started.
+    Private Shared Function SpanScreen() As SpanInformation
+        If SpanInformationForm Is Nothing Then
+            Dim m As New MainForm
+            m.Show()
+            m.Accept.PerformClick()
+        Else
+            SpanInformationForm.Visible = True
+            SpanInformationForm.toolNew1_Click(Nothing, EventArgs.Empty)
+        End If
+        Application.DoEvents()
+        Return SpanInformationForm
+    End Function
+
+    ' Typing a value: focus first (so leaving the previous box validates it), then the text.
+    Private Shared Sub Enter(box As Control, text As String)
+        box.Focus()
+        box.Text = text
+        Application.DoEvents()
+    End Sub
+
+    ' Three spans of 4000 x 150 on 300 wide supports, deck ends overhanging 50 at both ends.
+    Private Shared Function ThreeSpans() As SpanInformation
+        Dim f = SpanScreen()
+        Enter(f.txtProjectName, "Bridge Street")
+        Enter(f.txtNoofSpans, "3")
+        Enter(f.txtSpanLength(1), "4000")
+        Enter(f.txtSlabDepth(1), "150")
+        Enter(f.txtSupportWidth(1), "300")
+        Enter(f.txtLHSDeckOverhang(1), "50")
+        Enter(f.txtRHSDeckOverhang(3), "50")
+        Enter(f.txtProjectName, "Bridge Street")
+        Return f
+    End Function
+
+    <Fact>
+    Public Sub Job2_SpanInputFromAccept_FillsTheSpansAndOpensFormworkAndCompositeInput()
+        Dim f = ThreeSpans()
+        Assert.Equal({4000.0F, 4000.0F, 4000.0F}, {SpanLength(1), SpanLength(2), SpanLength(3)})
+        Assert.Equal({150.0F, 150.0F, 150.0F}, {SlabDepth(1), SlabDepth(2), SlabDepth(3)})
+        Assert.Equal({300.0F, 300.0F, 300.0F, 300.0F}, {SupportWidth(1), SupportWidth(2), SupportWidth(3), SupportWidth(4)})
+        Assert.Equal({"YES", "No", "No", "YES"}, {f.txtRHSDeckEnd(0).Text, f.txtRHSDeckEnd(1).Text, f.txtRHSDeckEnd(2).Text, f.txtRHSDeckEnd(3).Text})
+        Assert.True(f.FmwkInput.Visible And f.cmdDrawInput.Visible)
+
+        f.FmwkInput.PerformClick()
+        Assert.True(FormworkInputForm IsNot Nothing AndAlso FormworkInputForm.Visible)
+        Assert.False(f.Visible)
+        FormworkInputForm.Close()
+        ReturnSpanInput()
+        Assert.True(f.Visible)
+        Assert.Equal("4000", f.txtSpanLength(2).Text)
+
+        ConcDens(1) = 2400
+        SpanInputChanged = False
+        f.ConfigureToolbar(False)
+        f.CompositeInput.PerformClick()
+        Assert.True(CompositeInputForm IsNot Nothing AndAlso CompositeInputForm.Visible)
+        CompositeInputForm.Close()
+        ReturnSpanInput()
+    End Sub
+
+    <Fact>
+    Public Sub Job3_DrawInput_DrawsTheSketchOfTheSpans()
+        Dim f = ThreeSpans()
+        f.Picture1.Image = Nothing
+        f.cmdDrawInput.PerformClick()
+        Dim bmp = CType(f.Picture1.Image, Drawing.Bitmap)
+        Assert.NotNull(bmp)
+        Dim blue = 0
+        For x = 0 To bmp.Width - 1 Step 2
+            For y = 0 To bmp.Height - 1 Step 2
+                If bmp.GetPixel(x, y).ToArgb() = Drawing.Color.Blue.ToArgb() Then blue += 1
+            Next
+        Next
+        Assert.True(blue > 100, "slab outline drawn in blue: " & blue)
+    End Sub
+
+    <Fact>
+    Public Sub Job4_SaveThenNewThenOpen_BringsTheSameValuesBack()
+        Dim f = ThreeSpans()
+        Enter(f.txtSpanLength(2), "5000")
+        Enter(f.txtSlabDepth(2), "200")
+        f.cmbFRR.SelectedIndex = 1
+        f.cmbDeckThickness.SelectedIndex = 1
+        Enter(f.txtProjectName, "Bridge Street")
+        Dim path = IO.Path.Combine(IO.Path.GetTempPath(), "SpanTests.cdk")
+        FileManagement.ProjectPath = path
+        f.ToolSave1.PerformClick()
+        Assert.True(IO.File.Exists(path))
+        Assert.Equal(1, ProjectSaved)
+
+        f.toolNew1_Click(Nothing, EventArgs.Empty)
+        Assert.Equal("", f.txtSpanLength(1).Text)
+        Assert.Equal(0, NoofSpans)
+
+        f.SavingProjectsOpen.FileName = path
+        f.ToolOpen1.PerformClick()
+        Assert.Equal("Bridge Street", f.txtProjectName.Text)
+        Assert.Equal("3", f.txtNoofSpans.Text)
+        Assert.Equal({"4000", "5000", "4000"}, {f.txtSpanLength(1).Text, f.txtSpanLength(2).Text, f.txtSpanLength(3).Text})
+        Assert.Equal({150.0F, 200.0F, 150.0F}, {SlabDepth(1), SlabDepth(2), SlabDepth(3)})
+        Assert.Equal("300", f.txtSupportWidth(4).Text)
+        Assert.Equal({"50", "50"}, {f.txtLHSDeckOverhang(1).Text, f.txtRHSDeckOverhang(3).Text})
+        Assert.Equal({50.0F, 50.0F}, {LHSDeckOverhang(1), RHSDeckOverhang(3)})
+        Assert.Equal({"60", "0.90"}, {f.cmbFRR.Text, f.cmbDeckThickness.Text})
+        Assert.Equal(100, FireSlabDepth)
+        Assert.Equal(0, CheckedSpanInfo)
+        Assert.NotNull(f.Picture1.Image)
+    End Sub
+
+    <Fact>
+    Public Sub FieldChecks_ShowTheirMessagesAndKeepTheScreenUsable()
+        Dim f = ThreeSpans()
+        Enter(f.txtSpanLength(3), "4a")
+        Assert.Contains("Span length must be a number", Shown)
+        Assert.Equal("", f.txtSpanLength(3).Text)
+        Assert.Equal(0.0F, SpanLength(3))
+        Enter(f.txtSlabDepth(2), "1500")
+        Assert.Contains("Slab depth must be between 90 and 1000", Shown)
+        Enter(f.txtSpanLength(3), "4000")
+        Enter(f.txtSlabDepth(2), "150")
+
+        ' An empty project name stops the Formwork button at the check; the screen stays.
+        Enter(f.txtProjectName, "")
+        f.FmwkInput.PerformClick()
+        Assert.Contains("Check Project Name", Shown)
+        Assert.Equal(1, CheckedSpanInfo)
+        Assert.True(FormworkInputForm Is Nothing OrElse Not FormworkInputForm.Visible)
+        Assert.True(f.Visible)
+
+        Enter(f.txtProjectName, "Bridge Street")
+        Enter(f.txtNoofSpans, "12")
+        Enter(f.txtSpanLength(1), "4000")
+        Assert.Contains("Number of spans must be between 1 and 10", Shown)
+        Assert.Equal("", f.txtNoofSpans.Text)
+        Assert.Equal(3, NoofSpans)
+    End Sub
+End Class
