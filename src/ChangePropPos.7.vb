@@ -28,6 +28,8 @@ Partial Public Class ChangePropPos
         strLblName = "_txtBlockSpan_"
         Index = eventSender.name.substring(strLblName.Length, eventSender.name.length - strLblName.Length)
         On Error GoTo TxtValidateErr
+        ' A box past the block's spans stands for no span (it may still hold its designer text).
+        If Index > SpansInBlock(XCount) Then Exit Sub
         If Not IsNumeric(txtBlockSpan(Index).Text) Then
             msg = MsgBox("Span length must be a number", MsgBoxStyle.OkOnly, "Obsatra JalroLia® Slab Designer™")
             GoTo PutBack
@@ -64,7 +66,7 @@ Partial Public Class ChangePropPos
         DrawProps()
         Exit Sub
 PutBack:
-        txtBlockSpan(Index).Text = Int(OldValue(Index) * 10 + 0.5) / 10
+        txtBlockSpan(Index).Text = Int(BlockSpan(XCount, Index) * 10 + 0.5) / 10
         eventArgs.Cancel = True
         Exit Sub
 TxtValidateErr:

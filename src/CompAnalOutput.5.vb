@@ -250,6 +250,7 @@ ErrHandler:
         ' Zooming to one span is only offered when the slab has more than one span.
         If NoofSpans > 1 Then
             Me.ZoomOne.Visible = True
+            Me.ZoomOne.Enabled = True
         Else
             Me.ZoomOne.Visible = False
         End If
@@ -338,6 +339,7 @@ ErrHandler:
         Me.ZoomAll.Visible = False
         If NoofSpans > 1 Then
             Me.ZoomOne.Visible = True
+            Me.ZoomOne.Enabled = True
         Else
             Me.ZoomOne.Visible = False
         End If

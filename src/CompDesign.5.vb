@@ -8,7 +8,7 @@ Partial Public Class CompDesign
     Private Sub compdesign_Resize(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles Me.Resize
 
         ' Resize can fire while the form is still being set up, before sizes are stored.
-        If InitializeCompDesign = False Then Exit Sub
+        If InitializeCompDesign = False Or formHeight = 0 Then Exit Sub
 
         'when form is minimised
         If Me.WindowState = FormWindowState.Minimized Then Exit Sub

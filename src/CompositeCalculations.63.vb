@@ -43,6 +43,7 @@ Partial Module CompositeCalculations
         PointLoadExists = NoofPointloads > 0
         BendingDesign = False
         Composite = 1
+        Formwork = 0
 
         'Deck self weight (same values as the audit report uses)
         If SelfwtDeck = 0 Then
@@ -482,6 +483,9 @@ Err_Handler:
             'supports: the critical side of each support (both sides at the inner ones)
             For J As Short = 1 To NoofSpans + 1
                 .Controls("_lblSupportNo_" & J).Text = J
+                For Each Cell As String In {"_lblSupportNo_", "_txtNegMom_", "_txtNegReo_", "_txtNegMomCap_", "_txtNegMomOK_", "_txtShear_", "_txtShearCap_", "_txtShearOK_"}
+                    .Controls(Cell & J).Visible = True
+                Next Cell
                 A = 0 : Cap = 0 : A2 = 0 : Cap2 = 0
                 If J > 1 And J <= NoofSpans Then
                     A = Max(-MaxSlabDesNegMomLHS(J), MaxSlabDesNegMomRHS(J - 1))
@@ -508,8 +512,6 @@ Err_Handler:
                 .Controls("_txtShearOK_" & J).Text = IIf(Cap + 0.000001 > A, "OK", "NOT OK")
             Next J
             For Ln = 1 To NoofPointloads
-                .Controls("_txtPunchShear_" & Ln).Text = Round(MaxPunchShear(Ln), 2)
-                .Controls("_txtPunchShearCap_" & Ln).Text = Round(VuPunchShear(Ln), 2)
                 .Controls("_txtSecReo_" & Ln).Text = SecReoPtLd(Ln)
             Next Ln
             .panelCover.Visible = False

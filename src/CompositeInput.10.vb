@@ -116,6 +116,12 @@ FormWDP:
 
     End Sub
 
+    ' Closing validates the active box only, as on Windows; Mono's close would otherwise validate
+    ' every box, hidden ones too, and ask each span-1 question again.
+    Public Overrides Function ValidateChildren() As Boolean
+        Return Validate(True)
+    End Function
+
     Private Sub CompositeInput_FormClosing(sender As Object, e As FormClosingEventArgs) Handles Me.FormClosing
 
         CompFormHeight = Me.Height

@@ -66,6 +66,7 @@ Partial Class FmwkModeResultsSummary
         Me.FmwkSummary.Name = "FmwkSummary"
         Me.FmwkSummary.RowHeadersBorderStyle = System.Windows.Forms.DataGridViewHeaderBorderStyle.None
         Me.FmwkSummary.RowHeadersVisible = False
+        Me.FmwkSummary.AllowUserToAddRows = False
         DataGridViewCellStyle2.Alignment = System.Windows.Forms.DataGridViewContentAlignment.MiddleCenter
         Me.FmwkSummary.RowsDefaultCellStyle = DataGridViewCellStyle2
         Me.FmwkSummary.ShowEditingIcon = False

@@ -132,9 +132,9 @@ PROC_ERR:
         ' With ProvProp 0 each block gets one row showing a span range, and the props column is
         ' hidden.
         If ProvProp = 0 Then
-            If NoofBlocks > 1 Then
-                For i2 = 1 To NoofBlocks - 1
-                    FmwkSummary.Rows.Add(i2)
+            If NoofBlocks > 0 Then
+                For i2 = 1 To NoofBlocks
+                    FmwkSummary.Rows.Add()
                 Next i2
 
             End If
@@ -193,9 +193,9 @@ PROC_ERR:
         ElseIf ProvProp = 1 Then
             ' With ProvProp 1 the spans and their prop counts are listed per block, for example
             ' "3, 4" and "6, 8".
-            If NoofSpans > 1 Then
-                For i2 = 1 To NoofSpans - 1
-                    FmwkSummary.Rows.Add(i2)
+            If NoofSpans > 0 Then
+                For i2 = 1 To NoofSpans
+                    FmwkSummary.Rows.Add()
                 Next i2
 
             End If

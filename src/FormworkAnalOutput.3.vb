@@ -9,8 +9,6 @@ Partial Public Class FormworkAnalOutput
         ' It becomes True only when loading finishes without error.
         FormworkAnalOutputStarted = False
 
-        Me.MinimumSize = New System.Drawing.Size(831, 692)
-
         toolItemClosed = False
 
         ' These are the designed form size, the same as MinimumSize. The first Resize ratio is
@@ -18,6 +16,7 @@ Partial Public Class FormworkAnalOutput
         ' below changes the form and raises Resize.
         formHeight = 692
         formWidth = 831
+        Me.MinimumSize = New System.Drawing.Size(831, 692)
 
         ConfigureToolbar()
 

@@ -67,6 +67,18 @@ Partial Module FormworkCalculations
         Next n
 
         With FormworkDesignForm
+            'Columns past the block's spans and supports are hidden and no figure of another block is left
+            For n = 1 To 11
+                For Each c As System.Windows.Forms.Control() In New System.Windows.Forms.Control()() {.lblBlockSupportNo, .txtNegMom1, .txtNegMom2a, .txtNegMom2b, .txtNegMomCap1, .txtNegMomCap2, .txtReact1, .txtReact2a, .txtReact2b, .txtReactCap1, .txtReactCap2, .txtMomReac1, .txtMomReac2a, .txtMomReac2b, .txtMomReacCap1, .txtMomReacCap2, .txtShear1, .txtShear2a, .txtShear2b, .txtMomShear1, .txtMomShear2a, .txtMomShear2b, .txtMomShearCap1}
+                    If c(n) IsNot Nothing Then c(n).Visible = n <= S + 1 : c(n).Text = ""
+                Next
+                If n <= 10 Then
+                    For Each c As System.Windows.Forms.Control() In New System.Windows.Forms.Control()() {.lblSpanNo, .lblBlockSpanNo, .lblBlockSpan, .lblBlockSlabDepth, .lblSpanDesignOK, .txtDef, .txtAllowDef, .txtPosMom1, .txtPosMom2a, .txtPosMom2b, .txtPosMomCap1, .txtPosMomCap2}
+                        If c(n) IsNot Nothing Then c(n).Visible = n <= S : c(n).Text = ""
+                    Next
+                End If
+            Next n
+
             'Serviceability: the rib deflection both ways must stay under span / deflection limit
             For n = 1 To S
                 Limit = BlockSpan(XCount, n) / FmwkDefLimit(OriginalSpanNo(XCount, n))
@@ -104,21 +116,11 @@ Partial Module FormworkCalculations
                 Designfmwkstage2b(XCount, n)
             Next n
 
-            For n = 1 To 11
-                If n <= S + 1 Then
-                    If SupportOK(n) = 0 Then DesignOK(XCount) = 0
-                    .lblBlockSupportNo(n).Text = n
-                End If
-                For Each c As System.Windows.Forms.Control() In New System.Windows.Forms.Control()() {.lblBlockSupportNo, .txtNegMom1, .txtNegMom2a, .txtNegMom2b, .txtNegMomCap1, .txtNegMomCap2, .txtReact1, .txtReact2a, .txtReact2b, .txtReactCap1, .txtReactCap2, .txtMomReac1, .txtMomReac2a, .txtMomReac2b, .txtMomReacCap1, .txtMomReacCap2, .txtShear1, .txtShear2a, .txtShear2b, .txtMomShear1, .txtMomShear2a, .txtMomShear2b, .txtMomShearCap1}
-                    If c(n) IsNot Nothing Then c(n).Visible = n <= S + 1
-                Next
-                If n <= 10 Then
-                    For Each c As System.Windows.Forms.Control() In New System.Windows.Forms.Control()() {.lblSpanNo, .lblBlockSpanNo, .lblBlockSpan, .lblBlockSlabDepth, .lblSpanDesignOK, .txtDef, .txtAllowDef, .txtPosMom1, .txtPosMom2a, .txtPosMom2b, .txtPosMomCap1, .txtPosMomCap2}
-                        If c(n) IsNot Nothing Then c(n).Visible = n <= S
-                    Next
-                End If
+            For n = 1 To S + 1
+                If SupportOK(n) = 0 Then DesignOK(XCount) = 0
+                .lblBlockSupportNo(n).Text = n
                 If n <= S Then
-                    .lblSpanNo(n).Text = OriginalSpanNo(XCount, n)
+                    .lblSpanNo(n).Text = OriginalSpanNo(XCount, n) & " (" & NoofProps(OriginalSpanNo(XCount, n)) & ")"
                     .lblBlockSpanNo(n).Text = n
                     .lblBlockSpan(n).Text = Int(BlockSpan(XCount, n) + 0.5)
                     .lblBlockSlabDepth(n).Text = BlockSlabDepth(XCount, n)
@@ -446,7 +448,7 @@ BadData:
         For n = 1 To S
             Xs(n + 1) = Xs(n) + BlockSpan(XCount, n) * Sc
         Next n
-        Yd = pic.Height * 0.55
+        Yd = pic.Height * IIf(Stage = 0, 0.4, 0.55)
         gr.DrawLine(New Pen(Color.Black, 2), Xs(1), CSng(Yd), Xs(S + 1), CSng(Yd))
         'Supports: a post and triangle for a permanent support, a T for a prop inside an original span
         For n = 1 To S + 1
@@ -498,7 +500,7 @@ BadData:
             If Stage = 3 Then
                 For n = 1 To S
                     V = Xs(1) + LoadPosition3kPaPosMom(XCount, n) * Sc
-                    gr.DrawLine(New Pen(Color.Magenta, 2), CSng(V), CSng(Yd - 26 - 3 * n), CSng(System.Math.Min(V + 1600 * Sc, Xs(S + 1))), CSng(Yd - 26 - 3 * n))
+                    gr.DrawLine(New Pen(Color.Magenta, 2), CSng(V), CSng(Yd - 11), CSng(System.Math.Min(V + 1600 * Sc, Xs(S + 1))), CSng(Yd - 11))
                 Next n
             End If
         End If

@@ -144,13 +144,13 @@ ErrPrintHandler:
 
         If FormworkAnalOutputForm IsNot Nothing Then FormworkAnalOutputForm.toolItemClosed = False
 
-        Me.MinimumSize = New Size(843, 800)
         ' A zero height means no baseline has been set yet. The baseline is set to the minimum
         ' size, 843 by 800, which the Resize handler divides by. It is never left at zero.
         If formHeight = 0 Then
             formHeight = 800
             formWidth = 843
         End If
+        Me.MinimumSize = New Size(843, 800)
 
         ' The block counter is shown only when there is more than one block, as "Current Block: 2
         ' of (3)".

@@ -302,9 +302,7 @@ ErrHandler:
 
                         MessageformForm.Hide()
 
-                        Dim FmwkResultsF As FmwkModeResultsSummary = New FmwkModeResultsSummary()
 
-                        FmwkResultsF.Show()
                     Else
                         If MessageformForm Is Nothing Then
                             MessageformForm = New MessageForm()

@@ -1,23 +1,9 @@
-' Composite input screen (job 7): the screen as the span screen's Composite button opens it for a
-' typed-in 3-span AS project, and the field checks it rests on. Message boxes are closed by a
-' timer, which records their text.
+' Composite input screen (job 7): the screen as the Composite button opens it for a typed-in 3-span
+' AS project, and the field checks it rests on. Message boxes are answered by Dialogs.MessagesOf.
 Public Class CompositeInputTests
-    Private ReadOnly Shown As New List(Of String)
-    Private WithEvents Closer As New Timer With {.Interval = 100}
 
-    Private Sub Closer_Tick(sender As Object, e As EventArgs) Handles Closer.Tick
-        For Each f As Form In Application.OpenForms
-            If f.GetType().Name = "MessageBoxForm" Then
-                Shown.Add(CStr(f.GetType().GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(f)))
-                f.Close()
-                Exit For
-            End If
-        Next
-    End Sub
-
-    ' Span input of a new 3-span project, then the composite screen opened as ValidateSpanInfo does.
-    Private Function OpenScreen(Optional newProject As Boolean = True) As CompositeInput
-        Closer.Start()
+    ' Span input of a new 3-span project, then the screen opened as ValidateSpanInfo opens it.
+    Private Shared Function OpenScreen(Optional newProject As Boolean = True) As CompositeInput
         If newProject Then
             SpanInputCheck.NewProject()
             ProjectName = "Three spans" : NoofSpans = 3 : DesignStandard = "AS" : Standard = "Amended"
@@ -30,45 +16,49 @@ Public Class CompositeInputTests
         Return CompositeInputForm
     End Function
 
-    Private Sub CloseScreen(f As CompositeInput)
+    Private Shared Sub CloseScreen(f As CompositeInput)
         If SpanInformationForm Is Nothing Then SpanInformationForm = New SpanInformation()
         f.Close()
         SpanInformationForm.Visible = False
-        Closer.Stop()
     End Sub
 
     <Fact>
     Public Sub ThreeSpans_ValuesAndChoicesAreKeptWhenTheScreenIsOpenedAgain()
-        Dim f = OpenScreen()
-        Assert.True(f.txtImposedLoad(3).Visible And f.txtCombFac(3).Visible And f.cmbExposure.Visible)
-        Assert.False(f.txtImposedLoad(4).Visible)
-        Assert.Equal("1", f.txtSuperDeadLoad(1).Text)
-        f.txtImposedLoad(1).Text = "3"
-        f.txtConcStrength(1).Text = "32"
-        f.txtSlabDefCriterion(1).Text = "t"
-        Assert.Equal("3", f.txtImposedLoad(3).Text)
-        Assert.Equal("Total", f.txtSlabDefCriterion(3).Text)
-        Assert.Equal("250", f.txtSlabDefLimit(2).Text)
-        f.txtImposedLoad(2).Text = "5"
-        f.cmbExposure.SelectedIndex = 2
-        f.cmbBuildLocation.SelectedIndex = 0
-        f.cmbDegCC.SelectedIndex = 1
-        f._optUsage_2.Checked = True
-        Assert.Equal({3.0F, 5.0F, 3.0F}, {ImposedLoad(1), ImposedLoad(2), ImposedLoad(3)})
-        Assert.Equal(32.0F, ConcStrength(3))
-        Assert.Equal("Temperate|1|Moderate|Storage", Exposure & "|" & ThisLocation & "|" & CrackControl & "|" & Usage)
-        CheckCompInput()
-        Assert.Equal(0, CheckedComp)
-        CloseScreen(f)
+        Dim f As CompositeInput = Nothing
+        Dim shown = MessagesOf(Sub()
+                                   f = OpenScreen()
+                                   Assert.True(f.txtImposedLoad(3).Visible And f.txtCombFac(3).Visible And f.cmbExposure.Visible)
+                                   Assert.False(f.txtImposedLoad(4).Visible)
+                                   Assert.Equal("1", f.txtSuperDeadLoad(1).Text)
+                                   f.txtImposedLoad(1).Text = "3"
+                                   f.txtConcStrength(1).Text = "32"
+                                   f.txtSlabDefCriterion(1).Text = "t"
+                                   Assert.Equal("3", f.txtImposedLoad(3).Text)
+                                   Assert.Equal("Total", f.txtSlabDefCriterion(3).Text)
+                                   Assert.Equal("250", f.txtSlabDefLimit(2).Text)
+                                   f.txtImposedLoad(2).Text = "5"
+                                   f.cmbExposure.SelectedIndex = 2
+                                   f.cmbBuildLocation.SelectedIndex = 0
+                                   f.cmbDegCC.SelectedIndex = 1
+                                   f._optUsage_2.Checked = True
+                                   Assert.Equal({3.0F, 5.0F, 3.0F}, {ImposedLoad(1), ImposedLoad(2), ImposedLoad(3)})
+                                   Assert.Equal(32.0F, ConcStrength(3))
+                                   Assert.Equal("Temperate|1|Moderate|Storage", Exposure & "|" & ThisLocation & "|" & CrackControl & "|" & Usage)
+                                   CheckCompInput()
+                                   Assert.Equal(0, CheckedComp)
+                                   CloseScreen(f)
+                               End Sub)
+        ' Leaving asks nothing: only the box in use is checked on closing.
+        Assert.Empty(shown)
 
         ExistingProject = 1
-        f = OpenScreen(False)
+        MessagesOf(Sub() f = OpenScreen(False))
         Assert.Equal("5", f.txtImposedLoad(2).Text)
         Assert.Equal("32", f.txtConcStrength(3).Text)
         Assert.Equal("Total", f.txtSlabDefCriterion(2).Text)
         Assert.Equal({2, 0, 1, 1}, {f.cmbExposure.SelectedIndex, f.cmbBuildLocation.SelectedIndex, f.cmbDegCC.SelectedIndex, f.cmbRedist.SelectedIndex})
         Assert.True(f._optUsage_2.Checked)
-        CloseScreen(f)
+        MessagesOf(Sub() CloseScreen(f))
     End Sub
 
     <Theory>
@@ -83,25 +73,30 @@ Public Class CompositeInputTests
     <InlineData("_txtLongTermFac_", "5", "Value must be 0.4 or 0.6")>
     <InlineData("_txtCombFac_", "0.9", "Value must be 0.4 or 0.6")>
     Public Sub MistakeInAFieldShowsItsMessageAndEmptiesTheField(box As String, typed As String, message As String)
-        Dim f = OpenScreen()
-        Dim t = CType(f.Controls(box & "2"), TextBox)
-        t.Text = typed
-        Assert.Equal({message}, Shown.ToArray())
+        Dim t As TextBox = Nothing
+        Dim shown = MessagesOf(Sub()
+                                   Dim f = OpenScreen()
+                                   t = CType(f.Controls(box & "2"), TextBox)
+                                   t.Text = typed
+                                   CloseScreen(f)
+                               End Sub)
+        Assert.Equal({message}, shown.ToArray())
         Assert.Equal("", t.Text)
-        CloseScreen(f)
     End Sub
 
     <Fact>
     Public Sub EmptyFieldIsReportedWhenLeavingTheScreen()
-        Dim f = OpenScreen()
-        f.txtImposedLoad(1).Text = "3"
-        f.txtConcStrength(1).Text = "32"
-        f.txtSlabDefCriterion(1).Text = "i"
-        f.txtSuperDeadLoad(2).Text = ""
-        Assert.Equal("500", f.txtSlabDefLimit(3).Text)
-        CheckCompInput()
-        Assert.Equal(1, CheckedComp)
-        Assert.Equal("Check superimposed dead loads", Shown.Last())
-        CloseScreen(f)
+        Dim shown = MessagesOf(Sub()
+                                   Dim f = OpenScreen()
+                                   f.txtImposedLoad(1).Text = "3"
+                                   f.txtConcStrength(1).Text = "32"
+                                   f.txtSlabDefCriterion(1).Text = "i"
+                                   f.txtSuperDeadLoad(2).Text = ""
+                                   Assert.Equal("500", f.txtSlabDefLimit(3).Text)
+                                   CheckCompInput()
+                                   Assert.Equal(1, CheckedComp)
+                                   CloseScreen(f)
+                               End Sub)
+        Assert.Equal({"Check superimposed dead loads"}, shown.ToArray())
     End Sub
 End Class

@@ -2,11 +2,16 @@
 Public Class CompositeTests
     Private Shared ReadOnly Msgs As New List(Of String)
     Private Shared Closer As Timer
+    Private Shared InputReply As String = ""
 
-    ' Message boxes (and a save dialog after an error) are closed as they come up, their text kept.
+    ' Message boxes (and a save dialog after an error) are closed as they come up, their text kept;
+    ' an input box (a plain form holding a text box) is answered with InputReply.
     Private Shared Sub CloseBoxes(sender As Object, e As EventArgs)
         For Each f As Form In Application.OpenForms.Cast(Of Form).ToList()
-            If f.GetType().Assembly Is GetType(Form).Assembly Then
+            If f.GetType() Is GetType(Form) AndAlso f.Controls.OfType(Of TextBox).Any() Then
+                f.Controls.OfType(Of TextBox).First().Text = InputReply
+                f.Controls.OfType(Of Button).First(Function(b) b.Text = "OK").PerformClick()
+            ElseIf f.GetType().Assembly Is GetType(Form).Assembly Then
                 Dim fi = f.GetType().GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
                 Msgs.Add(If(fi Is Nothing, f.Text, CStr(fi.GetValue(f))))
                 f.Close()
@@ -20,8 +25,8 @@ Public Class CompositeTests
     End Function
 
     ' A typed-in 3-span AS project: 3000, 3600, 3000 mm, 150 mm slab on 200 mm supports, composite
-    ' input (1 kPa superimposed, 3 kPa imposed, 32 MPa), N12 top bars over the inner supports and a
-    ' 10 kN live point load in span 2.
+    ' input (1 kPa superimposed, 3 kPa imposed, 32 MPa), N12@200 top bars over the inner supports
+    ' and a 10 kN live point load in span 2.
     Private Shared Sub NewProject(Optional pointLoad As Boolean = True)
         If Closer Is Nothing Then
             Closer = New Timer With {.Interval = 50}
@@ -31,12 +36,13 @@ Public Class CompositeTests
         For Each f As Form In Application.OpenForms.Cast(Of Form).ToList()
             f.Close()
         Next
+        Application.DoEvents()
         CompAnalOutputForm = Nothing : CompDesignForm = Nothing
         Msgs.Clear()
         NoofSpans = 3 : ProjectName = "Job10" : DesignStandard = "AS" : Standard = "Amended" : BMT = 1
-        RibAttach = 0 : HPPlusEnds = 0 : BandBeam = 0 : MomRedist = 0 : FireResPeriod = 0 : ZoomSpan = ""
+        Formwork = 1 : RibAttach = 0 : HPPlusEnds = 0 : BandBeam = 0 : MomRedist = 0 : FireResPeriod = 0 : ZoomSpan = ""
         CrackControl = "Minor" : Exposure = "Interior" : CompDesMtd = "Unrestrained" : CrackControlReoPos = "Bottom"
-        DuctileMesh = "Normal" : FlexCrackControl = 0 : ChosenMeshSize = "" : ThisLocation = 3 : Brochure = 0
+        DuctileMesh = "Normal" : FlexCrackControl = 0 : ChosenMeshSize = "" : ThisLocation = 3
         For n = 1 To 4
             SupportWidth(n) = 200 : NegReoArea(n) = 0 : NegReoStrength(n) = 500 : NegReoDuctility(n) = "Normal"
             NegReoCentre(n) = 30 : NegReoEffLHS(n) = 1000 : NegReoEffRHS(n) = 1000
@@ -55,7 +61,7 @@ Public Class CompositeTests
         SpanInformationForm = New SpanInformation
     End Sub
 
-    ' What Calculate on the composite input screen does once the input checks pass.
+    ' What Calculate on the composite input screen does once its input checks pass.
     Private Shared Sub Calculate()
         If CompAnalOutputForm Is Nothing Then
             InitializeCompAnalOutput = False
@@ -70,19 +76,127 @@ Public Class CompositeTests
         Application.DoEvents()
     End Sub
 
+    Private Shared Function Ink(b As Drawing.Bitmap) As Integer
+        For x = 0 To b.Width - 1 Step 3
+            For y = 0 To b.Height - 1 Step 3
+                If b.GetPixel(x, y).ToArgb() <> Drawing.Color.White.ToArgb() Then Ink += 1
+            Next
+        Next
+    End Function
+
     <Fact>
-    Public Sub CalculateShowsAnalysisResults()
+    Public Sub CalculateShowsMomentShearAndDeflectionDiagrams()
         NewProject()
         Calculate()
         Assert.Empty(Msgs)
         Dim pos = Arr("MaxSlabPosMom")
-        Dim negR = Arr("MaxSlabNegMomRHS")
         For n = 1 To 3
-            Assert.True(CDbl(pos(n)) > 1 And CDbl(pos(n)) < 30, "span " & n & " moment " & pos(n))
-            Assert.True(MaxSlabDef(n) > 0, "span " & n & " deflection " & MaxSlabDef(n))
+            Assert.InRange(CDbl(pos(n)), 5.0, 20.0)
+            Assert.InRange(MaxSlabDef(n), 0.5, 5.0)
         Next
-        Assert.True(CDbl(negR(1)) > 1, "support 2 moment " & negR(1))
-        Assert.True(CompAnalOutputForm.Visible)
-        Assert.True(CompAnalOutputForm.CompDesignButton.Visible)
+        ' the loaded middle span carries the most, the end spans match (the load is central)
+        Assert.True(pos(2) > pos(1) And Math.Abs(pos(1) - pos(3)) < 0.001)
+        Assert.True(CDbl(Arr("MaxSlabNegMomRHS")(1)) > 10)
+        With CompAnalOutputForm
+            Assert.True(.Visible And .CompDesignButton.Visible And Not .TabResults.Visible)
+            Assert.True(Ink(.picStageI.Image) > 500 And Ink(.picDeflection.Image) > 200)
+        End With
+        Assert.Null(ProgressformForm)
+    End Sub
+
+    <Fact>
+    Public Sub DesignButtonAndTabShowCapacitiesAgainstActions()
+        NewProject()
+        Calculate()
+        CompAnalOutputForm.CompDesignButton.PerformClick()
+        Application.DoEvents()
+        Assert.Equal("Design OK", CompAnalOutputForm.LblDesignResult.Text)
+        Assert.True(CompAnalOutputForm.TabResults.Visible And CompAnalOutputForm.BacktoAnalysis.Visible)
+        CompAnalOutputForm.TabResults.PerformClick()
+        Application.DoEvents()
+        With CompDesignForm
+            Assert.True(.Visible)
+            For n = 1 To 3
+                Assert.True(CDbl(.Controls("_txtPosMom_" & n).Text) < CDbl(.Controls("_txtPosMomCap_" & n).Text))
+                Assert.Equal("OK", .Controls("_txtPosMomOK_" & n).Text)
+                Assert.Equal("OK", .Controls("_txtCompositeDefOK_" & n).Text)
+            Next
+            For j = 1 To 4
+                Assert.Equal("OK", .Controls("_txtShearOK_" & j).Text)
+                Assert.True(.Controls("_txtShearOK_" & j).Visible And .Controls("_txtPosMom_" & Math.Min(j, 3)).Visible)
+            Next
+            Assert.Equal("OK", .Controls("_txtNegMomOK_2").Text)
+            Assert.True(CDbl(.Controls("_txtNegMomCap_2").Text) > CDbl(.Controls("_txtNegMom_2").Text))
+        End With
+        Assert.Empty(Msgs)
+    End Sub
+
+    <Fact>
+    Public Sub ZoomOneSpanThenAllSpans()
+        NewProject()
+        Calculate()
+        CompAnalOutputForm.CompDesignButton.PerformClick()
+        Dim whole = ScaleDrawLength
+        InputReply = "2"
+        CompAnalOutputForm.ZoomOne.PerformClick()
+        Application.DoEvents()
+        Assert.Equal("2", ZoomSpan)
+        Assert.True(ScaleDrawLength > whole * 2)
+        Assert.True(CompAnalOutputForm.ZoomAll.Visible And Not CompAnalOutputForm.ZoomOne.Visible)
+        CompAnalOutputForm.ZoomAll.PerformClick()
+        Assert.Equal("", ZoomSpan)
+        Assert.Equal(whole, ScaleDrawLength, 3)
+        Assert.True(CompAnalOutputForm.ZoomOne.Visible And CompAnalOutputForm.ZoomOne.Enabled)
+        Assert.Empty(Msgs)
+    End Sub
+
+    ' Going back, changing a load and re-running changes the numbers; each pattern row stays in
+    ' equilibrium with its factored loads.
+    <Fact>
+    Public Sub RerunWithMoreLoadAndRowsBalanceTheLoads()
+        NewProject(False)
+        Calculate()
+        Dim before = CDbl(Arr("MaxSlabPosMom")(2))
+        ImposedLoad(2) = 6
+        Calculate()
+        Assert.True(CDbl(Arr("MaxSlabPosMom")(2)) > before + 1)
+        Dim vl = Arr("ShearSlabLHS"), vr = Arr("ShearSlabRHS"), dl = Arr("SlabLoad")
+        For row = 1 To 5
+            For n = 1 To 3
+                Dim w = 1.25 * SlabDeadLoad2(n) + If(CInt(dl(row, n)) = 1, 1.5 * ImposedLoad(n), 0)
+                Assert.Equal(w * SpanLength(n) / 1000, CDbl(vl(row, n)) + CDbl(vr(row, n)), 3)
+            Next
+        Next
+        ' patterns: all spans, odd spans, even spans, then adjacent pairs
+        Assert.Equal("111101010110011", String.Join("", Enumerable.Range(1, 5).SelectMany(Function(r) Enumerable.Range(1, 3).Select(Function(c) CStr(dl(r, c))))))
+    End Sub
+
+    ' A single simply supported span takes wL²/8 under 1.25G + 1.5Q.
+    <Fact>
+    Public Sub SingleSpanTakesSimpleSpanMoment()
+        NewProject(False)
+        NoofSpans = 1 : NegReoArea(2) = 0
+        Calculate()
+        Dim w = 1.25 * SlabDeadLoad2(1) + 1.5 * 3
+        Assert.Equal(w * 3.0 ^ 2 / 8, CDbl(Arr("MaxSlabPosMom")(1)), 2)
+        Assert.Empty(Msgs)
+    End Sub
+
+    ' An overloaded slab fails its checks: the screen says so, the tables say where, and top bars
+    ' that stop short of the critical section are reported.
+    <Fact>
+    Public Sub OverloadAndShortBarsAreReported()
+        NewProject(False)
+        For n = 1 To 3 : ImposedLoad(n) = 25 : Next
+        NegReoEffRHS(3) = 50
+        Calculate()
+        CompAnalOutputForm.CompDesignButton.PerformClick()
+        Application.DoEvents()
+        Assert.Equal("Design not OK", CompAnalOutputForm.LblDesignResult.Text)
+        Assert.Contains("Negative reinforcement ineffective where needed. Increase length of reinforcement.", Msgs)
+        TabulatedOutput()
+        Assert.Equal("NOT OK", CompDesignForm.Controls("_txtNegMomOK_2").Text)
+        Assert.Equal("0", CompDesignForm.Controls("_txtNegMomCap_3").Text)
+        Assert.Equal("OK", CompDesignForm.Controls("_txtPosMomOK_2").Text)
     End Sub
 End Class

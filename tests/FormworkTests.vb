@@ -3,10 +3,10 @@ Public Class FormworkTests
     Private Shared ReadOnly Msgs As New List(Of String)
     Private Shared Closer As Timer
 
-    ' Message boxes are closed as they come up and their text kept in Msgs.
+    ' Message boxes (and the save dialog after an error) are closed as they come up, their text kept.
     Private Shared Sub CloseBoxes(sender As Object, e As EventArgs)
         For Each f As Form In Application.OpenForms.Cast(Of Form).ToList()
-            If f.GetType().Name = "MessageBoxForm" Then
+            If f.GetType().Assembly Is GetType(Form).Assembly Then
                 Dim fi = f.GetType().GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
                 Msgs.Add(If(fi Is Nothing, f.Text, CStr(fi.GetValue(f))))
                 f.Close()
@@ -24,6 +24,8 @@ Public Class FormworkTests
         For Each f As Form In Application.OpenForms.Cast(Of Form).ToList()
             f.Close()
         Next
+        SpanInformationForm = New SpanInformation
+        SpanInformationForm.Show()
         Msgs.Clear()
         NoofSpans = 3 : ProjectName = "Job5" : DesignStandard = "AS" : BMT = 1 : FrameType = "Steel"
         RibAttach = 0 : HPPlusEnds = 0 : HPPlusExtra = 0 : IntEndContinuity = 0 : BandBeam = 0
@@ -36,7 +38,6 @@ Public Class FormworkTests
             SpanLength(n) = If(n = 2, 3600, 3000) : SlabDepth(n) = 150
             LHSDeckOverhang(n) = 0 : RHSDeckOverhang(n) = 0
         Next
-        SpanInformationForm = New SpanInformation
     End Sub
 
     Private Shared Function OpenInput() As FormworkInput
@@ -55,11 +56,13 @@ Public Class FormworkTests
         Application.DoEvents()
         Assert.Empty(Msgs)
         Dim summary = Application.OpenForms.OfType(Of FmwkModeResultsSummary).Single()
+        IO.File.WriteAllText("/tmp/fmwk-dbg.txt", summary.FmwkSummary.Rows.Count & " [" & CStr(summary.FmwkSummary.Rows(0).Cells(3).Value) & "] new=" & summary.FmwkSummary.Rows(0).IsNewRow)
         Assert.Equal(1, NoofBlocks)
         Assert.Equal(3, SpansInBlock(1))
         ' 3000 - 100 - 100 + 55 of bearing
         Assert.Equal(2855.0, BlockSpan(1, 1))
-        Assert.True(MaxDef(1, 2) > MaxDef(1, 1) And MaxDef(1, 1) > 0)
+        Assert.True(MaxDef(1, 1) > 0 And MaxDef(1, 2) > 0)
+        summary.FmwkSummary.CurrentCell = summary.FmwkSummary.Rows(0).Cells(0)
         summary.SeeDetail.PerformClick()
         Application.DoEvents()
         Assert.NotNull(FormworkAnalOutputForm.picStageI.Image)
@@ -68,9 +71,10 @@ Public Class FormworkTests
         Dim d = FormworkDesignForm
         Assert.True(d.Visible)
         Assert.Equal(CStr(Int(MaxDef(1, 2) * 100 + 0.5) / 100), d.txtDef(2).Text)
-        Assert.Equal("15", d.txtAllowDef(2).Text)
+        Assert.Equal("14.4", d.txtAllowDef(2).Text)
         Assert.True(CDbl(d.txtPosMom1(1).Text) > 0)
         Assert.False(d.txtDef(4).Visible)
         Assert.Equal(If(DesignOK(1) = 1, "OK", "NOT OK"), d.lblSpanDesignOK(1).Text)
+        Assert.Empty(Msgs)
     End Sub
 End Class

@@ -1,6 +1,7 @@
 Imports System.Drawing.Printing
 
-' Jobs 12 (print a screen, print options) and 13 (reports), through the program's own routines.
+' Jobs 12 (print a screen, print options) and 13 (reports), through the program's own routines; what
+' goes to the printer is read back from the PDF the CUPS printer leaves in ~/PDF.
 Public Class PrintingTests
 
     Private Shared Function NewOptions() As PrintOptions
@@ -26,8 +27,64 @@ Public Class PrintingTests
         Return seen
     End Function
 
+    ' Runs what prints (the print options answered with "Printer") and gives the text of the PDF
+    ' the printer leaves.
+    Friend Shared Function PrintedText(run As Action) As String
+        Dim dir = IO.Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.UserProfile), "PDF")
+        IO.Directory.CreateDirectory(dir)
+        Dim before = IO.Directory.GetFiles(dir, "*.pdf")
+        Dialogs.MessagesOf(run, Sub(f)
+                                    Dim o = TryCast(f, PrintOptions)
+                                    If o Is Nothing Then Return
+                                    o.radioPrinter.Checked = True
+                                    o.buttonOk.PerformClick()
+                                End Sub)
+        For i = 1 To 120
+            Threading.Thread.Sleep(500)
+            Dim pdf = IO.Directory.GetFiles(dir, "*.pdf").Except(before).FirstOrDefault()
+            If pdf Is Nothing Then Continue For
+            Threading.Thread.Sleep(1000)
+            Dim p = Process.Start(New ProcessStartInfo("pdftotext", "-layout """ & pdf & """ -") With {.UseShellExecute = False, .RedirectStandardOutput = True})
+            Dim text = p.StandardOutput.ReadToEnd()
+            p.WaitForExit()
+            Return text
+        Next
+        Return ""
+    End Function
+
+    ' The span screen from MainForm's Accept, with a typed-in 2-span project.
+    Friend Shared Function SpanScreen() As SpanInformation
+        If SpanInformationForm Is Nothing Then
+            Dim m As New MainForm
+            m.Show()
+            m.Accept.PerformClick()
+        Else
+            SpanInformationForm.Visible = True
+            SpanInformationForm.toolNew1_Click(Nothing, EventArgs.Empty)
+        End If
+        Application.DoEvents()
+        Dim f = SpanInformationForm
+        For Each t In {(f.txtProjectName, "Print Lane"), (f.txtNoofSpans, "2"), (f.txtSpanLength(1), "3000"), (f.txtSpanLength(2), "3700"),
+                       (f.txtSlabDepth(1), "160"), (f.txtSupportWidth(1), "250"), (f.txtProjectName, "Print Lane")}
+            t.Item1.Focus()
+            t.Item1.Text = t.Item2
+            Application.DoEvents()
+        Next
+        Return f
+    End Function
+
     <Fact>
-    Public Sub PrintOptionsKeepsTheChoicesAndCancelPrintsNothing()
+    Public Sub Job12_PrintScreen_PreviewsTheSpanScreenAndPutsItBack()
+        Dim f = SpanScreen()
+        Dim size = f.Size
+        Assert.True(ClosePreviewWhenShown(Sub() Dialogs.MessagesOf(Sub() f.PrintToolStripMenuItem.PerformClick())))
+        Assert.Equal(size, f.Size)
+        Assert.True(f.ToolStrip1.Visible)
+        Assert.Null(f.Controls("printTitle"))
+    End Sub
+
+    <Fact>
+    Public Sub Job12_PrintOptions_KeepsTheChoicesAndCancelPrintsNothing()
         PrinterOptions = New PrinterOptionsClass
         CurrentForm = CurrentFormEnum.SpanInformation
         Dim f = NewOptions()
@@ -43,15 +100,19 @@ Public Class PrintingTests
         f = NewOptions()
         Assert.True(f.radioPrinter.Checked)
         Assert.True(f.radioHorizontal.Checked)
-        f.toolPreview.Checked = True
         f.buttonCancel.PerformClick()
         Assert.False(PrintOptionOK)
-        ' what was clicked before Cancel is kept, as the dialog's radios write through at once
-        Assert.Equal(PrintAction.PrintToPreview, PrinterOptions.PrintAction)
+
+        ' Cancel on the span screen's report: nothing is built for the printer
+        Dim s = SpanScreen()
+        PrintPageNo = 0
+        Dialogs.MessagesOf(Sub() s.PrintInputDataAsReportToolStripMenuItem.PerformClick(), Sub(o) CType(o, PrintOptions).buttonCancel.PerformClick())
+        Assert.False(PrintOptionOK)
+        Assert.Equal(0, PrintPageNo)
     End Sub
 
     <Fact>
-    Public Sub PrintOptionsChoosesTheBlocksToPrint()
+    Public Sub PrintOptions_ChoosesTheBlocksToPrint()
         PrinterOptions = New PrinterOptionsClass
         CurrentForm = CurrentFormEnum.FormworkAnalysisResults
         SpanInputCheck.SummaryPrint = False
@@ -69,7 +130,7 @@ Public Class PrintingTests
         f.listviewSpans.Items(3).Checked = True
         Assert.False(f.listviewSpans.Items(0).Checked)
         f.buttonOk.PerformClick()
-        Assert.Equal(New Integer() {0, 1, 3, 0}, New Integer() {PrinterOptions.PrintSpans(0), PrinterOptions.PrintSpans(1), PrinterOptions.PrintSpans(2), PrinterOptions.PrintSpans(3)})
+        Assert.Equal({0, 1, 3, 0}, PrinterOptions.PrintSpans.Take(4).ToArray())
         Assert.Equal(30, SpanInputCheck.MaxSteps)
 
         f = NewOptions()
@@ -81,23 +142,9 @@ Public Class PrintingTests
         Assert.Equal(45, SpanInputCheck.MaxSteps)
     End Sub
 
-    <Fact>
-    Public Sub PrintScreenPreviewsTheFormAndPutsItBack()
-        Dim f As New Form With {.Tag = "Test screen", .Width = 500, .Height = 300}
-        f.Controls.Add(New ToolStrip With {.Name = "ToolStrip1"})
-        f.Controls.Add(New Label With {.Text = "span 1 = 4200 mm", .Location = New System.Drawing.Point(20, 60)})
-        f.Show()
-        Application.DoEvents()
-        Assert.True(ClosePreviewWhenShown(Sub() Printing.Print(f)))
-        Assert.Equal(500, f.Width)
-        Assert.True(f.Controls("ToolStrip1").Visible)
-        Assert.Null(f.Controls("printTitle"))
-        f.Close()
-    End Sub
-
     ' The Printer reports break pages at 90 on the 0-100 scale: footer, new page, header.
     <Fact>
-    Public Sub ReportPageBreaksNearTheFoot()
+    Public Sub Reports_BreakThePageNearItsFoot()
         Printer.KillDoc()
         Printer.ScaleTop = 0 : Printer.ScaleLeft = 0 : Printer.ScaleWidth = 100 : Printer.ScaleHeight = 100
         PrintPageNo = 0
@@ -112,6 +159,16 @@ Public Class PrintingTests
         Assert.True(ThisNewPage)
         Assert.InRange(Printer.CurrentY, 5.0F, 40.0F)
         Printer.KillDoc()
+    End Sub
+
+    <Fact>
+    Public Sub Job13_InputDataReport_LandsOnThePrinterWithTheProjectsNumbers()
+        Dim f = SpanScreen()
+        Dim text = PrintedText(Sub() f.PrintInputDataAsReportToolStripMenuItem.PerformClick())
+        Assert.Contains("Project Name: Print Lane", text)
+        Assert.Matches("Centre to centre span length \(mm\) +3000 +3700", text)
+        Assert.Matches("Support width \(mm\) +250 +250 +250", text)
+        Assert.Contains("END OF INPUT DATA", text)
     End Sub
 
 End Class
