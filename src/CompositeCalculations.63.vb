@@ -331,6 +331,7 @@ Err_Handler:
 
         '*****Negative moments at the supports (LHS of spans 2.., RHS of spans ..NoofSpans-1)
         For n = 1 To NoofSpans
+            Gamma = Min(0.85, Max(0.67, 1.05 - 0.007 * ConcStrength(n)))
             For k As Short = 1 To 2
                 If (k = 1 And n > 1) Or (k = 2 And n < NoofSpans) Then
                     J = n + k - 1
@@ -366,9 +367,9 @@ Err_Handler:
                         End If
                     End If
                     If k = 1 Then
-                        AstnegLHS(n) = AsProv : MNegLHS(n) = Mu : SaveKuNegLHS(n) = a / C
+                        AstnegLHS(n) = AsProv : MNegLHS(n) = Mu : SaveKuNegLHS(n) = a / Gamma / C
                     Else
-                        AstnegRHS(n) = AsProv : MNegRHS(n) = Mu : SaveKuNegRHS(n) = a / C
+                        AstnegRHS(n) = AsProv : MNegRHS(n) = Mu : SaveKuNegRHS(n) = a / Gamma / C
                     End If
                 End If
             Next k
@@ -462,6 +463,15 @@ Err_Handler:
         CompDesignForm.Show()
         With CompDesignForm
             .lblProjectName.Text = ProjectName
+            'a column for each span and each support
+            For J As Short = 1 To 11
+                For Each Cell As String In {"_txtPosMom_", "_txtPosMomCap_", "_txtPosMomOK_", "_txtShortTermMom_", "_txtDef_", "_txtMaxDef1_", "_txtCompositeDefOK_", "_txtAsec_"}
+                    If J <= 10 Then .Controls(Cell & J).Visible = J <= NoofSpans
+                Next Cell
+                For Each Cell As String In {"_lblSupportNo_", "_txtNegMom_", "_txtNegReo_", "_txtNegMomCap_", "_txtNegMomOK_", "_txtShear_", "_txtShearCap_", "_txtShearOK_"}
+                    .Controls(Cell & J).Visible = J <= NoofSpans + 1
+                Next Cell
+            Next J
             For n = 1 To NoofSpans
                 .Controls("_lblSpanNo_" & n).Text = n
                 .Controls("_lblSpan_" & n).Text = SpanLength(n)
@@ -483,9 +493,6 @@ Err_Handler:
             'supports: the critical side of each support (both sides at the inner ones)
             For J As Short = 1 To NoofSpans + 1
                 .Controls("_lblSupportNo_" & J).Text = J
-                For Each Cell As String In {"_lblSupportNo_", "_txtNegMom_", "_txtNegReo_", "_txtNegMomCap_", "_txtNegMomOK_", "_txtShear_", "_txtShearCap_", "_txtShearOK_"}
-                    .Controls(Cell & J).Visible = True
-                Next Cell
                 A = 0 : Cap = 0 : A2 = 0 : Cap2 = 0
                 If J > 1 And J <= NoofSpans Then
                     A = Max(-MaxSlabDesNegMomLHS(J), MaxSlabDesNegMomRHS(J - 1))

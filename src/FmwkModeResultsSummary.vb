@@ -14,7 +14,9 @@ Public Class FmwkModeResultsSummary
             Else
                 Me.Close()
                 FormworkInputForm.Visible = True
-                FormworkInputForm.Enabled = True
+                ' Mono closes no disabled form, and validates every box of a form it closes.
+            FormworkInputForm.Enabled = True
+            For Each c As Control In FormworkInputForm.Controls : c.CausesValidation = False : Next
                 FormworkInputForm.Show()
                 FormworkInputForm.BringToFront()
             End If
@@ -80,6 +82,9 @@ PROC_ERR:
         DrawOutputFmwk()
         Me.Close()
         If FormworkInputForm IsNot Nothing Then
+            ' Mono closes no disabled form, and validates every box of a form it closes.
+            FormworkInputForm.Enabled = True
+            For Each c As Control In FormworkInputForm.Controls : c.CausesValidation = False : Next
             FormworkInputForm.Close()
             FormworkInputForm = Nothing
         End If

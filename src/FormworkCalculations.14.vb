@@ -22,6 +22,7 @@ Partial Module FormworkCalculations
         End If
         On Error GoTo BadData
         If FormworkDesignForm Is Nothing Then
+            InitializeFormworkDesign = False
             FormworkDesignForm = New FormworkDesign
             FormworkDesignForm.FormworkDesign_Load(FormworkDesignForm, New System.EventArgs())
         End If

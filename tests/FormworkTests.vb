@@ -1,80 +1,136 @@
 ' Job 5: formwork input, analysis, results summary, block detail and formwork design.
 Public Class FormworkTests
-    Private Shared ReadOnly Msgs As New List(Of String)
-    Private Shared Closer As Timer
 
-    ' Message boxes (and the save dialog after an error) are closed as they come up, their text kept.
-    Private Shared Sub CloseBoxes(sender As Object, e As EventArgs)
-        For Each f As Form In Application.OpenForms.Cast(Of Form).ToList()
-            If f.GetType().Assembly Is GetType(Form).Assembly Then
-                Dim fi = f.GetType().GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
-                Msgs.Add(If(fi Is Nothing, f.Text, CStr(fi.GetValue(f))))
-                f.Close()
-            End If
-        Next
-    End Sub
-
-    ' A 3-span project as the span screen leaves it: 3000, 3600 and 3000 mm on 200 mm supports.
+    ' A 3-span project as the span screen leaves it: 3000, 3600 and 3000 mm on 200 mm supports,
+    ' the decking ending (70 mm past the centre line each side) at support 3: two blocks.
     Private Shared Sub NewProject()
-        If Closer Is Nothing Then
-            Closer = New Timer With {.Interval = 50}
-            AddHandler Closer.Tick, AddressOf CloseBoxes
-            Closer.Start()
+        If SpanInformationForm Is Nothing Then
+            SpanInformationForm = New SpanInformation
+            SpanInformationForm.Show()
         End If
-        For Each f As Form In Application.OpenForms.Cast(Of Form).ToList()
-            f.Close()
-        Next
-        SpanInformationForm = New SpanInformation
-        SpanInformationForm.Show()
-        Msgs.Clear()
+        MessagesOf(Sub()
+                       For Each f As Form In Application.OpenForms.Cast(Of Form).ToList()
+                           f.Enabled = True
+                           If f IsNot SpanInformationForm Then f.Close()
+                       Next
+                   End Sub)
         NoofSpans = 3 : ProjectName = "Job5" : DesignStandard = "AS" : BMT = 1 : FrameType = "Steel"
-        RibAttach = 0 : HPPlusEnds = 0 : HPPlusExtra = 0 : IntEndContinuity = 0 : BandBeam = 0
+        RibAttach = 0 : HPPlusEnds = 0 : HPPlusExtra = 0 : IntEndContinuity = 0 : BandBeam = 0 : PropWidth = 0
         ExistingProject = 0 : NewFmwkInfo = 1 : FormstartFmwkInfo = 0 : MoveProps = False : SavedProps = False
-        For n = 1 To 4
+        For n = 0 To 4
             SupportWidth(n) = 200 : IntEndSup(n) = 0
-        Next
-        For n = 0 To 3
-            RHSDeckEnd(n) = 0
+            RHSDeckEnd(n) = If(n = 2, 1, 0) : RHSDeckOverhang(n) = If(n = 2, 70, 0) : LHSDeckOverhang(n) = If(n = 3, 70, 0)
             SpanLength(n) = If(n = 2, 3600, 3000) : SlabDepth(n) = 150
-            LHSDeckOverhang(n) = 0 : RHSDeckOverhang(n) = 0
         Next
-    End Sub
-
-    Private Shared Function OpenInput() As FormworkInput
         FormworkInputForm = New FormworkInput
         FormworkInputForm.Show()
-        FormworkInputForm.txtFmwkDefLimit(1).Text = "240"
-        Return FormworkInputForm
+    End Sub
+
+    ' Types the deflection limit on the formwork input and runs the calculation.
+    Private Shared Function Calc(Optional limit As String = "240") As List(Of String)
+        Return MessagesOf(Sub()
+                              FormworkInputForm.txtFmwkDefLimit(1).Text = limit
+                              FormworkInputForm.FmwkCalc.PerformClick()
+                              Application.DoEvents()
+                          End Sub)
+    End Function
+
+    Private Shared Function Summary() As FmwkModeResultsSummary
+        Return Application.OpenForms.OfType(Of FmwkModeResultsSummary).Single()
     End Function
 
     <Fact>
     Public Sub FormworkInputRunsAnalysisSummaryDetailAndDesign()
         NewProject()
-        Dim f = OpenInput()
-        Assert.Equal("2400", f.txtConcDens(3).Text)
-        f.FmwkCalc.PerformClick()
-        Application.DoEvents()
-        Assert.Empty(Msgs)
-        Dim summary = Application.OpenForms.OfType(Of FmwkModeResultsSummary).Single()
-        IO.File.WriteAllText("/tmp/fmwk-dbg.txt", summary.FmwkSummary.Rows.Count & " [" & CStr(summary.FmwkSummary.Rows(0).Cells(3).Value) & "] new=" & summary.FmwkSummary.Rows(0).IsNewRow)
-        Assert.Equal(1, NoofBlocks)
-        Assert.Equal(3, SpansInBlock(1))
+        Assert.Empty(Calc())
+        Dim s = Summary()
+        Assert.Equal(2, NoofBlocks)
+        Assert.Equal("1-2", CStr(s.FmwkSummary.Rows(0).Cells(1).Value))
+        Assert.Equal("3", CStr(s.FmwkSummary.Rows(1).Cells(1).Value))
+        Assert.Equal(If(DesignOK(2) = 1, "OK", "NOT OK"), CStr(s.FmwkSummary.Rows(1).Cells(3).Value))
         ' 3000 - 100 - 100 + 55 of bearing
         Assert.Equal(2855.0, BlockSpan(1, 1))
-        Assert.True(MaxDef(1, 1) > 0 And MaxDef(1, 2) > 0)
-        summary.FmwkSummary.CurrentCell = summary.FmwkSummary.Rows(0).Cells(0)
-        summary.SeeDetail.PerformClick()
-        Application.DoEvents()
-        Assert.NotNull(FormworkAnalOutputForm.picStageI.Image)
-        FormworkAnalOutputForm.FmwkDesign.PerformClick()
-        Application.DoEvents()
+        Assert.True(MaxDef(1, 1) > 0 And MaxDef(1, 2) > MaxDef(1, 1))
+        Dim msgs = MessagesOf(Sub()
+                                  s.FmwkSummary.CurrentCell = s.FmwkSummary.Rows(0).Cells(0)
+                                  s.SeeDetail.PerformClick()
+                                  Application.DoEvents()
+                                  Dim o = FormworkAnalOutputForm
+                                  Assert.NotNull(o.picStageIIb.Image)
+                                  o.NextBlock.PerformClick()
+                                  Assert.Equal("Current Block: 2 of (2)", o.lblCurrentSpan.Text)
+                                  Assert.False(o.NextBlock.Visible)
+                                  o.PreviousBlock.PerformClick()
+                                  Assert.Equal(1, XCount)
+                                  o.FmwkDesign.PerformClick()
+                                  Application.DoEvents()
+                              End Sub)
+        Assert.Empty(msgs)
         Dim d = FormworkDesignForm
         Assert.True(d.Visible)
         Assert.Equal(CStr(Int(MaxDef(1, 2) * 100 + 0.5) / 100), d.txtDef(2).Text)
-        Assert.Equal("14.4", d.txtAllowDef(2).Text)
-        Assert.True(CDbl(d.txtPosMom1(1).Text) > 0)
-        Assert.False(d.txtDef(4).Visible)
-        Assert.Equal(If(DesignOK(1) = 1, "OK", "NOT OK"), d.lblSpanDesignOK(1).Text)
-        Assert.Empty(Msgs)
+        Assert.Equal(CStr(Int(BlockSpan(1, 2) / 240 * 100 + 0.5) / 100), d.txtAllowDef(2).Text)
+        Assert.Equal("7.98", d.txtNegMomCap1(1).Text)
+        Assert.Equal("5.51", d.txtPosMomCap1(1).Text)
+        Assert.False(d.txtDef(3).Visible)
+        Assert.Empty(MessagesOf(Sub() d.NextBlock.PerformClick()))
+        Assert.Equal("3 (0)", d.lblSpanNo(1).Text)
+        Assert.False(d.txtDef(2).Visible)
+        ' Stage II is not checked at a block's last support: no figure of block 1 stays there.
+        Assert.Equal("", d.txtNegMom2a(2).Text)
+        Assert.Equal(If(DesignOK(2) = 1, "OK", "NOT OK"), d.lblSpanDesignOK(1).Text)
+    End Sub
+
+    <Fact>
+    Public Sub DeflectionFailsOnlyPastSpanOverLimit()
+        NewProject()
+        Calc("100")
+        Assert.DoesNotContain("Def", FmwkFail(1, 1))
+        NewProject()
+        Calc("1000")
+        ' 2855 / 1000 = 2.86 mm allowed: every span fails and so does its block
+        For b = 1 To 2
+            Assert.Contains("Def", FmwkFail(b, 1))
+            Assert.Equal(0, DesignOK(b))
+        Next
+        Assert.Equal("Design is NOT OK", Summary().lblResult.Text)
+    End Sub
+
+    <Fact>
+    Public Sub CapacitiesFollowTheDeckThickness()
+        NewProject()
+        BMT = 0.75
+        Calc()
+        XCount = 1
+        DesignFormwork()
+        Assert.Equal("5.75", FormworkDesignForm.txtNegMomCap1(1).Text)
+        Assert.Equal("3.25", FormworkDesignForm.txtPosMomCap1(1).Text)
+    End Sub
+
+    <Fact>
+    Public Sub NarrowSupportGetsEdgePropAndBearingIsCappedAt55()
+        NewProject()
+        SupportWidth(1) = 20
+        Calc()
+        ' 10 mm bearing will not do: a prop of 50 mm takes the end
+        Assert.Equal(1S, NoofProps(1))
+        Assert.Equal(50.0F, BlockBearing(1, 1))
+        Assert.Equal(3000.0 - 10 - 100 + 55, BlockSpan(1, 1))
+    End Sub
+
+    <Fact>
+    Public Sub InputMistakesShowTheirMessageAndStopTheRun()
+        NewProject()
+        Dim f = FormworkInputForm
+        Dim msgs = MessagesOf(Sub()
+                                  f.txtConcDens(2).Text = "x"
+                                  f.txtConcDens(3).Text = "1500"
+                              End Sub)
+        Assert.Equal({"Value must be a number", "Value must be between 1800 and 2500"}, msgs)
+        Assert.Equal("", f.txtConcDens(2).Text)
+        Assert.Equal(0S, ConcDens(3))
+        Assert.Equal({"Check concrete density"}, Calc())
+        Assert.Equal(1, CheckedFmwk)
+        Assert.Empty(Application.OpenForms.OfType(Of FmwkModeResultsSummary))
     End Sub
 End Class

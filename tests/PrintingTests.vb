@@ -52,25 +52,27 @@ Public Class PrintingTests
         Return ""
     End Function
 
-    ' The span screen from MainForm's Accept, with a typed-in 2-span project.
+    ' The span screen from MainForm's Accept, with a typed-in 2-span project (its questions answered Yes).
     Friend Shared Function SpanScreen() As SpanInformation
-        If SpanInformationForm Is Nothing Then
-            Dim m As New MainForm
-            m.Show()
-            m.Accept.PerformClick()
-        Else
-            SpanInformationForm.Visible = True
-            SpanInformationForm.toolNew1_Click(Nothing, EventArgs.Empty)
-        End If
-        Application.DoEvents()
-        Dim f = SpanInformationForm
-        For Each t In {(f.txtProjectName, "Print Lane"), (f.txtNoofSpans, "2"), (f.txtSpanLength(1), "3000"), (f.txtSpanLength(2), "3700"),
-                       (f.txtSlabDepth(1), "160"), (f.txtSupportWidth(1), "250"), (f.txtProjectName, "Print Lane")}
-            t.Item1.Focus()
-            t.Item1.Text = t.Item2
-            Application.DoEvents()
-        Next
-        Return f
+        Dialogs.MessagesOf(Sub()
+                               If SpanInformationForm Is Nothing Then
+                                   Dim m As New MainForm
+                                   m.Show()
+                                   m.Accept.PerformClick()
+                               Else
+                                   SpanInformationForm.Visible = True
+                                   SpanInformationForm.toolNew1_Click(Nothing, EventArgs.Empty)
+                               End If
+                               Application.DoEvents()
+                               Dim f = SpanInformationForm
+                               For Each t In {(f.txtProjectName, "Print Lane"), (f.txtNoofSpans, "2"), (f.txtSpanLength(1), "3000"), (f.txtSpanLength(2), "3700"),
+                                              (f.txtSlabDepth(1), "160"), (f.txtSupportWidth(1), "250"), (f.txtProjectName, "Print Lane")}
+                                   t.Item1.Focus()
+                                   t.Item1.Text = t.Item2
+                                   Application.DoEvents()
+                               Next
+                           End Sub, answer:=DialogResult.Yes)
+        Return SpanInformationForm
     End Function
 
     <Fact>

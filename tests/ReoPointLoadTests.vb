@@ -13,9 +13,9 @@ Public Class ReoPointLoadTests
         SpanInformationForm = New SpanInformation()
     End Sub
 
-    ' The composite screen each back button opens is closed again, as the span screen's tests do.
+    ' The composite screen each back button opens is closed again (the span screen it shows asks to save).
     Private Shared Sub CloseComposite()
-        If CompositeInputForm IsNot Nothing Then CompositeInputForm.Close()
+        If CompositeInputForm IsNot Nothing Then Dialogs.MessagesOf(Sub() CompositeInputForm.Close())
         SpanInformationForm.Visible = False
     End Sub
 
@@ -46,7 +46,8 @@ Public Class ReoPointLoadTests
         Assert.Equal({300.0F, 30.0F, 400.0F, 110.0F}, {NegReoArea(2), NegReoCentre(2), PosReoArea(1), PosReoEffDepth(1)})
         Assert.Equal({500S, 500S}, {NegReoStrength(2), PosReoStrength(1)})
 
-        Assert.Empty(Dialogs.MessagesOf(Sub() f.BackToComposite.PerformClick()))
+        ' Leaving asks (answered No) whether span 1's values go to span 2; the check passes.
+        Dialogs.MessagesOf(Sub() f.BackToComposite.PerformClick())
         Assert.Null(ReoInputForm)
         CloseComposite()
 

@@ -32,6 +32,12 @@ Public Class SpanTests
 
     ' The span screen as MainForm's Accept opens it, with a new project started.
     Private Shared Function SpanScreen() As SpanInformation
+        ' A span form left disposed or unbuilt by another test class is dropped first.
+        If SpanInformationForm IsNot Nothing AndAlso (SpanInformationForm.IsDisposed OrElse SpanInformationForm.txtProjectName Is Nothing) Then
+            JalroLia.My.MyProject.Forms.SpanInformation = Nothing
+            SpanInformationForm = Nothing
+            InitializeSpanInformation = False
+        End If
         If SpanInformationForm Is Nothing Then
             Dim m As New MainForm
             m.Show()
