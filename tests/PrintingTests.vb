@@ -59,10 +59,8 @@ Public Class PrintingTests
                                    Dim m As New MainForm
                                    m.Show()
                                    m.Accept.PerformClick()
-                               Else
-                                   SpanInformationForm.Visible = True
-                                   SpanInformationForm.toolNew1_Click(Nothing, EventArgs.Empty)
                                End If
+                               SpanInformationForm.Visible = True
                                Application.DoEvents()
                                Dim f = SpanInformationForm
                                For Each t In {(f.txtProjectName, "Print Lane"), (f.txtNoofSpans, "2"), (f.txtSpanLength(1), "3000"), (f.txtSpanLength(2), "3700"),

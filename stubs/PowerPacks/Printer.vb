@@ -273,12 +273,12 @@ Namespace Microsoft.VisualBasic.PowerPacks.Printing.Compatibility.VB6
             End Using
         End Sub
 
-        ' In points: Mono's printer Graphics puts text where it belongs only in that unit, and draws
-        ' it 96/72 too large.
+        ' The printer gets points: Mono's printer Graphics puts text where it belongs only in that
+        ' unit, and draws it 96/72 too large. The preview keeps hundredths of an inch.
         Private Shared Sub DrawPage(page As Page, g As Graphics, preview As Boolean)
-            Const k As Single = 0.72F ' hundredths of an inch to points
+            Dim k As Single = If(preview, 1, 0.72F) ' hundredths of an inch to points
             Dim fontScale As Single = If(Not preview AndAlso Type.GetType("Mono.Runtime") IsNot Nothing, 0.75F, 1)
-            g.PageUnit = GraphicsUnit.Point
+            If Not preview Then g.PageUnit = GraphicsUnit.Point
             For Each it As PageItem In page.Items
                 If it.Text IsNot Nothing Then
                     If it.Text = "" Then Continue For
