@@ -14,9 +14,7 @@ Public Class FmwkModeResultsSummary
             Else
                 Me.Close()
                 FormworkInputForm.Visible = True
-                ' Mono closes no disabled form, and validates every box of a form it closes.
-            FormworkInputForm.Enabled = True
-            For Each c As Control In FormworkInputForm.Controls : c.CausesValidation = False : Next
+                FormworkInputForm.Enabled = True
                 FormworkInputForm.Show()
                 FormworkInputForm.BringToFront()
             End If

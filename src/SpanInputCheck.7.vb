@@ -43,7 +43,7 @@ Partial Module SpanInputCheck
             If FmwkAuditPrint Or CompAuditPrint Then
                 ' Audit pages are numbered from PageNoAudit - 1 rather than from PrintPageNoFile,
                 ' matching the status text above.
-                Dim save As String = ProjectPath & "\" & MainFileName & "Pg" & PageNoAudit - 1 & ".bmp"
+                Dim save As String = IO.Path.Combine(ProjectPath, MainFileName & "Pg" & PageNoAudit - 1 & ".bmp")
                 img.Save(save)
                 img.Dispose()
                 graph.Dispose()
@@ -64,7 +64,7 @@ Partial Module SpanInputCheck
                 ' Incremented before the name is built, so a counter at 0 produces Pg1 for the
                 ' first page.
                 PrintPageNoFile = PrintPageNoFile + 1
-                Dim save As String = ProjectPath & "\" & MainFileName & "Pg" & PrintPageNoFile & ".bmp"
+                Dim save As String = IO.Path.Combine(ProjectPath, MainFileName & "Pg" & PrintPageNoFile & ".bmp")
                 img.Save(save)
             End If
         Next

@@ -22,11 +22,20 @@ Public Class ChangePropPosTests
         Return Enumerable.Range(1, SpansInBlock(1)).Select(Function(i) BlockSpan(1, i)).ToArray()
     End Function
 
+    ' Forms close, the last opened first (a question to save is answered No), and the propping
+    ' choices made here go back to no props, so that other tests start as they expect.
+    Private Shared Sub CloseAll()
+        MessagesOf(Sub()
+                       For Each f As Form In Application.OpenForms.Cast(Of Form).Reverse().ToList()
+                           f.Close()
+                       Next
+                   End Sub, answer:=DialogResult.No)
+        ProvProp = 0 : PropType = 1 : MoveProps = False : MovePropsThisTime = False
+    End Sub
+
     ' Two spans of 6000 mm: the formwork run with props added automatically gives each two props.
     Private Shared Sub Analyse()
-        For Each f As Form In Application.OpenForms.Cast(Of Form).ToList()
-            f.Close()
-        Next
+        CloseAll()
         SpanInformationForm = New SpanInformation
         SpanInformationForm.Show()
         NoofSpans = 2 : ProjectName = "Job6" : DesignStandard = "AS" : BMT = 1 : FrameType = "Steel"
@@ -103,13 +112,12 @@ Public Class ChangePropPosTests
         Assert.Equal(first, Spans())
         Assert.Equal(2S, NoofProps(1))
         Assert.Equal(firstDef, MaxDef(1, 1), 6)
+        CloseAll()
     End Sub
 
     ' A block of one original span of 6000 mm with two props.
     Private Shared Function OpenBlock() As ChangePropPos
-        For Each f As Form In Application.OpenForms.Cast(Of Form).ToList()
-            f.Close()
-        Next
+        CloseAll()
         NoofSpans = 1 : NoofBlocks = 1 : XCount = 1 : PropType = 1 : SpansInBlock(1) = 3 : ReAnalyse = 0
         SupportWidth(1) = 200 : SupportWidth(2) = 200
         For i = 1 To 4
@@ -149,6 +157,6 @@ Public Class ChangePropPosTests
         Assert.Equal(was, f.picprop(2).Location)
         Assert.Equal({2000.0, 2000.0, 2000.0}, Spans())
         Assert.True(Typed(f, 2, "1950") = False And BlockSpan(1, 3) = 2050)
-        f.Close()
+        CloseAll()
     End Sub
 End Class

@@ -1,22 +1,27 @@
 ' Job 5: formwork input, analysis, results summary, block detail and formwork design.
 Public Class FormworkTests
+    Implements IDisposable
+
+    ' Open forms close (a disabled one is enabled first), questions answered No.
+    Public Sub Dispose() Implements IDisposable.Dispose
+        MessagesOf(Sub()
+                       For Each f As Form In Application.OpenForms.Cast(Of Form).Reverse().ToList()
+                           f.Enabled = True
+                           f.Close()
+                       Next
+                   End Sub, answer:=DialogResult.No)
+    End Sub
 
     ' A 3-span project as the span screen leaves it: 3000, 3600 and 3000 mm on 200 mm supports,
     ' the decking ending (70 mm past the centre line each side) at support 3: two blocks.
-    Private Shared Sub NewProject()
-        If SpanInformationForm Is Nothing Then
-            SpanInformationForm = New SpanInformation
-            SpanInformationForm.Show()
-        End If
-        MessagesOf(Sub()
-                       For Each f As Form In Application.OpenForms.Cast(Of Form).ToList()
-                           f.Enabled = True
-                           If f IsNot SpanInformationForm Then f.Close()
-                       Next
-                   End Sub)
+    Private Sub NewProject()
+        Dispose()
+        InitializeSpanInformation = False : InitializeFormworkInput = False
+        SpanInformationForm = New SpanInformation
+        SpanInformationForm.Show()
         NoofSpans = 3 : ProjectName = "Job5" : DesignStandard = "AS" : BMT = 1 : FrameType = "Steel"
         RibAttach = 0 : HPPlusEnds = 0 : HPPlusExtra = 0 : IntEndContinuity = 0 : BandBeam = 0 : PropWidth = 0
-        ExistingProject = 0 : NewFmwkInfo = 1 : FormstartFmwkInfo = 0 : MoveProps = False : SavedProps = False
+        ExistingProject = 0 : NewFmwkInfo = 1 : FormstartFmwkInfo = 0 : MoveProps = False : SavedProps = False : StackdMatPos = 1 : WetConcRes = 0
         For n = 0 To 4
             SupportWidth(n) = 200 : IntEndSup(n) = 0
             RHSDeckEnd(n) = If(n = 2, 1, 0) : RHSDeckOverhang(n) = If(n = 2, 70, 0) : LHSDeckOverhang(n) = If(n = 3, 70, 0)
@@ -27,7 +32,7 @@ Public Class FormworkTests
     End Sub
 
     ' Types the deflection limit on the formwork input and runs the calculation.
-    Private Shared Function Calc(Optional limit As String = "240") As List(Of String)
+    Private Function Calc(Optional limit As String = "240") As List(Of String)
         Return MessagesOf(Sub()
                               FormworkInputForm.txtFmwkDefLimit(1).Text = limit
                               FormworkInputForm.FmwkCalc.PerformClick()
@@ -35,7 +40,7 @@ Public Class FormworkTests
                           End Sub)
     End Function
 
-    Private Shared Function Summary() As FmwkModeResultsSummary
+    Private Function Summary() As FmwkModeResultsSummary
         Return Application.OpenForms.OfType(Of FmwkModeResultsSummary).Single()
     End Function
 

@@ -55,16 +55,20 @@ Public Class PrintingTests
     ' The span screen from MainForm's Accept, with a typed-in 2-span project (its questions answered Yes).
     Friend Shared Function SpanScreen() As SpanInformation
         Dialogs.MessagesOf(Sub()
-                               If SpanInformationForm Is Nothing Then
-                                   Dim m As New MainForm
-                                   m.Show()
-                                   m.Accept.PerformClick()
-                               End If
-                               SpanInformationForm.Visible = True
+                               For Each o As Form In Application.OpenForms.Cast(Of Form).ToList()
+                                   o.Close()
+                               Next
+                           End Sub, answer:=DialogResult.No)
+        SpanInformationForm = Nothing : FormworkInputForm = Nothing : CompositeInputForm = Nothing
+        Dialogs.MessagesOf(Sub()
+                               Dim m As New MainForm
+                               m.Show()
+                               m.Accept.PerformClick()
                                Application.DoEvents()
                                Dim f = SpanInformationForm
                                For Each t In {(f.txtProjectName, "Print Lane"), (f.txtNoofSpans, "2"), (f.txtSpanLength(1), "3000"), (f.txtSpanLength(2), "3700"),
-                                              (f.txtSlabDepth(1), "160"), (f.txtSupportWidth(1), "250"), (f.txtProjectName, "Print Lane")}
+                                              (f.txtSlabDepth(1), "160"), (f.txtSupportWidth(1), "250"), (f.txtLHSDeckOverhang(1), "60"),
+                                              (f.txtRHSDeckOverhang(2), "60"), (f.txtProjectName, "Print Lane")}
                                    t.Item1.Focus()
                                    t.Item1.Text = t.Item2
                                    Application.DoEvents()
@@ -169,6 +173,137 @@ Public Class PrintingTests
         Assert.Matches("Centre to centre span length \(mm\) +3000 +3700", text)
         Assert.Matches("Support width \(mm\) +250 +250 +250", text)
         Assert.Contains("END OF INPUT DATA", text)
+    End Sub
+
+    ' From the span screen: formwork input, formwork analysis, its detailed results.
+    Private Shared Function FormworkResults() As FormworkAnalOutput
+        Dim s = SpanScreen()
+        Dialogs.MessagesOf(Sub()
+                               s.FmwkInput.PerformClick()
+                               FormworkInputForm.FmwkCalc.PerformClick()
+                               Dim summary = Application.OpenForms.OfType(Of FmwkModeResultsSummary).Single()
+                               summary.FmwkSummary.CurrentCell = summary.FmwkSummary.Rows(0).Cells(0)
+                               summary.SeeDetail.PerformClick()
+                           End Sub)
+        Application.DoEvents()
+        Return FormworkAnalOutputForm
+    End Function
+
+    <Fact>
+    Public Sub Job13_FormworkAuditAndSummaries_LandOnThePrinter()
+        Dim f = FormworkResults()
+        Dim audit = PrintedText(Sub() f.toolAudit.PerformClick())
+        Assert.Contains("FORMWORK ANALYSIS AND DESIGN RESULTS", audit)
+        Assert.Matches("Original span length \(mm\) +3000 +3700", audit)
+        Assert.Contains("ANALYSIS RESULTS", audit)
+        Assert.Contains("DESIGN RESULTS", audit)
+        Assert.Contains("END OF FORMWORK MODE AUDIT TRAIL", audit)
+        Assert.Contains("Page 3", audit)
+
+        Dialogs.MessagesOf(Sub() f.FmwkDesign.PerformClick())
+        Dim withInput = PrintedText(Sub() FormworkDesignForm.ToolSummaryInput.PerformClick())
+        Dim without = PrintedText(Sub() FormworkDesignForm.ToolSummaryNoInput.PerformClick())
+        For Each t In {withInput, without}
+            Assert.Contains("SUMMARY OF FORMWORK DESIGN RESULTS", t)
+            Assert.Matches("Original span length \(mm\) +3000 +3700", t)
+            Assert.Contains("END OF FORMWORK RESULTS SUMMARY", t)
+        Next
+        Assert.Contains("FORMWORK MODE DATA", withInput)
+        Assert.DoesNotContain("FORMWORK MODE DATA", without)
+    End Sub
+
+    ' The audit trail's page-by-page form (the "File (images)" choice): each PrintPage call draws
+    ' one page and the next goes on where it stopped, through the sections of their own until the
+    ' block is done.
+    <Fact>
+    Public Sub FormworkAuditFileForm_GoesOnPageByPageToTheEnd()
+        FormworkResults()
+        CurrentForm = CurrentFormEnum.FormworkAnalysisResults
+        FmwkAuditPrint = True : FmwkAuditComplete = False : SummaryPrint = False : CompAuditPrint = False
+        PageNoAudit = 1 : PrintPageNo = 0 : ThisXCount = 0 : ThisNewPage = False
+        PrinterOptions.PrintAction = PrintAction.PrintToFile
+        PrinterOptions.PrintSpans(0) = 1
+        PrintLineFile = 2100
+        Dim lines As New List(Of Integer)
+        Dim pages As Integer
+        Do While Not FmwkAuditComplete And pages < 40
+            pdoc = New PrintDocument With {.PrintController = New PreviewPrintController}
+            AddHandler pdoc.PrintPage, Sub(sender, e)
+                                           SpanInputCheck.pdoc_PrintPage(sender, e)
+                                           lines.Add(PrintLineFile)
+                                       End Sub
+            pdoc.Print()
+            pages += 1
+        Loop
+        FmwkAuditPrint = False
+        Assert.True(FmwkAuditComplete)
+        Assert.InRange(pages, 4, 39)
+        Assert.Equal(pages, PrintPageNo)
+        ' the analysis results (4100-4690), the design actions (4800-5250), its own design rows
+        ' (5300), then the block is done (2000)
+        Assert.Contains(lines, Function(l) l >= 4110 And l <= 4690)
+        Assert.Contains(lines, Function(l) l >= 4800 And l <= 5250)
+        Assert.Equal(2000, lines.Last())
+        Assert.Equal(lines.OrderBy(Function(l) If(l = 2000, Integer.MaxValue, l)).ToList(), lines)
+    End Sub
+
+    ' The composite helper's typed-in 3-span project (no point load), analysed and designed.
+    Private Shared Function CompositeDesign() As CompAnalOutput
+        Dim t = GetType(CompositeTests)
+        Dim flags = Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Static
+        t.GetMethod("NewProject", flags).Invoke(Nothing, {False})
+        t.GetMethod("Calculate", flags).Invoke(Nothing, Nothing)
+        Dialogs.MessagesOf(Sub() CompAnalOutputForm.CompDesignButton.PerformClick())
+        Application.DoEvents()
+        Return CompAnalOutputForm
+    End Function
+
+    <Fact>
+    Public Sub Job13_CompositeAuditAndSummaries_LandOnThePrinter()
+        Dim f = CompositeDesign()
+        Dim audit = PrintedText(Sub() f.toolAudit.PerformClick())
+        Assert.Contains("COMPOSITE SLAB ANALYSIS AND DESIGN RESULTS", audit)
+        Assert.Matches("Span length \(mm\) +3000 +3600 +3000", audit)
+        Assert.Contains("Design for Vertical Shear", audit)
+        Assert.Contains("END OF COMPOSITE SLAB DESIGN AUDIT TRAIL", audit)
+
+        Dim withInput = PrintedText(Sub() f.ToolSummaryInput.PerformClick())
+        Dim without = PrintedText(Sub() f.ToolSummaryNoInput.PerformClick())
+        For Each t In {withInput, without}
+            Assert.Contains("SUMMARY OF COMPOSITE SLAB DESIGN RESULTS", t)
+            Assert.Matches("Centre to centre span length \(mm\) +3000 +3600 +3000", t)
+            Assert.Contains("END OF COMPOSITE SLAB DESIGN SUMMARY", t)
+        Next
+        Assert.Contains("COMPOSITE SLAB DATA", withInput)
+        Assert.DoesNotContain("COMPOSITE SLAB DATA", without)
+    End Sub
+
+    <Fact>
+    Public Sub CompositeAuditFileForm_GoesOnPageByPageToTheEnd()
+        CompositeDesign()
+        CompAuditPrint = True : CompAuditComplete = False : SummaryPrint = False : FmwkAuditPrint = False
+        PageNoAudit = 1 : PrintPageNo = 0 : ThisNewPage = False
+        PrintLineFile = 10000
+        Dim lines As New List(Of Integer)
+        Do While Not CompAuditComplete And lines.Count < 40
+            pdoc = New PrintDocument With {.PrintController = New PreviewPrintController}
+            AddHandler pdoc.PrintPage, Sub(sender, e)
+                                           SpanInputCheck.pdoc_PrintPage(sender, e)
+                                           lines.Add(PrintLineFile)
+                                       End Sub
+            pdoc.Print()
+        Loop
+        CompAuditPrint = False
+        Assert.True(CompAuditComplete)
+        Assert.InRange(lines.Count, 4, 39)
+        Assert.Equal(lines.Count, PrintPageNo)
+        ' its own rows (10010), then its sections in order, ending past the fire section (15460)
+        Assert.Equal(10010, lines.First())
+        Assert.Contains(lines, Function(l) l >= 13000 And l <= 13300)
+        Assert.Contains(lines, Function(l) l >= 14310 And l <= 14800)
+        Assert.Contains(lines, Function(l) l >= 14810 And l <= 15200)
+        Assert.Equal(15460, lines.Last())
+        Assert.Equal(lines.OrderBy(Function(l) l).ToList(), lines)
     End Sub
 
 End Class

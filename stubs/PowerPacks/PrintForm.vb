@@ -41,7 +41,7 @@ Namespace Microsoft.VisualBasic.PowerPacks.Printing
                 doc.DocumentName = DocumentName
                 doc.PrinterSettings = PrinterSettings
                 doc.DefaultPageSettings = CType(PrinterSettings.DefaultPageSettings.Clone(), PageSettings)
-                If PrintAction = PrintAction.PrintToPreview Then Compatibility.VB6.PageTurn.ForPreview(doc.DefaultPageSettings)
+                Compatibility.VB6.PageTurn.Turn(doc.DefaultPageSettings)
                 AddHandler doc.PrintPage, Sub(s, e)
                                               Dim m As Rectangle = e.MarginBounds
                                               Dim k As Single = Math.Min(1.0F, Math.Min(m.Width / image.Width, m.Height / image.Height))

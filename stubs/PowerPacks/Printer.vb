@@ -181,11 +181,19 @@ Namespace Microsoft.VisualBasic.PowerPacks.Printing.Compatibility.VB6
         Public Function TextWidth(text As String) As Single
             Dim w As Single = 0
             For Each part As String In If(text, "").Split(ChrW(10))
-                ' measured with a full stop after it and less the stop, so trailing spaces count
-                Dim width As Single = Measure.MeasureString(part.TrimEnd(ChrW(13)) & ".", CurrentFont, PointF.Empty, Typographic).Width
-                w = Math.Max(w, width - Measure.MeasureString(".", CurrentFont, PointF.Empty, Typographic).Width)
+                w = Math.Max(w, Width(part.TrimEnd(ChrW(13)), CurrentFont))
             Next
-            Return w * 100 / Measure.DpiX * ScaleWidth / PageSize.Width
+            Return w * ScaleWidth / PageSize.Width
+        End Function
+
+        ' Width in hundredths of an inch, measured ten times as large (the screen's whole pixels
+        ' would round each letter), with a full stop after it and less the stop, so trailing spaces
+        ' count.
+        Private Shared Function Width(text As String, font As Font) As Single
+            Using big As New Font(font.FontFamily, font.SizeInPoints * 10, font.Style, GraphicsUnit.Point)
+                Dim w As Single = Measure.MeasureString(text & ".", big, PointF.Empty, Typographic).Width - Measure.MeasureString(".", big, PointF.Empty, Typographic).Width
+                Return w / 10 * 100 / Measure.DpiX
+            End Using
         End Function
 
         Public Function TextHeight(text As String) As Single
@@ -252,7 +260,7 @@ Namespace Microsoft.VisualBasic.PowerPacks.Printing.Compatibility.VB6
                 doc.DocumentName = "Printer document"
                 If Duplex <> Duplex.Default Then doc.PrinterSettings.Duplex = Duplex
                 doc.DefaultPageSettings.Landscape = pages(0).Landscape
-                If preview Then PageTurn.ForPreview(doc.DefaultPageSettings)
+                PageTurn.Turn(doc.DefaultPageSettings)
                 AddHandler doc.BeginPrint, Sub(s, e) index = 0
                 AddHandler doc.PrintPage, Sub(s, e)
                                               DrawPage(pages(index), e.Graphics, preview)
@@ -274,17 +282,29 @@ Namespace Microsoft.VisualBasic.PowerPacks.Printing.Compatibility.VB6
         End Sub
 
         ' The printer gets points: Mono's printer Graphics puts text where it belongs only in that
-        ' unit, and draws it 96/72 too large. The preview keeps hundredths of an inch.
+        ' unit, and sizes its letters for 96 dots an inch. The preview keeps hundredths of an inch.
         Private Shared Sub DrawPage(page As Page, g As Graphics, preview As Boolean)
             Dim k As Single = If(preview, 1, 0.72F) ' hundredths of an inch to points
-            Dim fontScale As Single = If(Not preview AndAlso Type.GetType("Mono.Runtime") IsNot Nothing, 0.75F, 1)
+            Dim fontScale As Single = If(preview OrElse Type.GetType("Mono.Runtime") Is Nothing, 1, 0.75F)
+            Dim big As Single = If(preview, 1, 10)
             If Not preview Then g.PageUnit = GraphicsUnit.Point
             For Each it As PageItem In page.Items
                 If it.Text IsNot Nothing Then
                     If it.Text = "" Then Continue For
-                    Using f As New Font(it.Font.FontFamily, it.Font.SizeInPoints * fontScale, it.Font.Style, GraphicsUnit.Point)
-                        g.DrawString(it.Text, f, Brushes.Black, it.X1 * k, it.Y1 * k)
+                    ' on the printer drawn ten times as large and scaled down, as small letters are
+                    ' spaced in whole pixels; the underline, which Mono would not scale, drawn apart
+                    Dim style As FontStyle = If(preview, it.Font.Style, it.Font.Style And Not FontStyle.Underline)
+                    Using f As New Font(it.Font.FontFamily, it.Font.SizeInPoints * fontScale * big, style, GraphicsUnit.Point)
+                        g.ScaleTransform(1 / big, 1 / big)
+                        g.DrawString(it.Text, f, Brushes.Black, it.X1 * k * big, it.Y1 * k * big)
+                        g.ResetTransform()
                     End Using
+                    If style <> it.Font.Style Then
+                        Dim em As Single = it.Font.SizeInPoints * 100 / 72 ' hundredths of an inch
+                        Using pen As New Pen(Color.Black, em * 0.07F * k)
+                            g.DrawLine(pen, it.X1 * k, (it.Y1 + em * 0.93F) * k, (it.X1 + Width(it.Text, it.Font)) * k, (it.Y1 + em * 0.93F) * k)
+                        End Using
+                    End If
                     Continue For
                 End If
                 Using pen As New Pen(it.Color, it.PenWidth * k)
@@ -304,10 +324,10 @@ Namespace Microsoft.VisualBasic.PowerPacks.Printing.Compatibility.VB6
         End Sub
     End Class
 
-    ' Mono's print preview draws a landscape page on a portrait sheet: the preview gets the paper
-    ' turned instead.
+    ' Under Mono a landscape page comes out wrong (a portrait sheet in the preview; on the printer
+    ' every page after the first turned again): the paper is turned instead.
     Friend Module PageTurn
-        Friend Sub ForPreview(ps As PageSettings)
+        Friend Sub Turn(ps As PageSettings)
             If Not ps.Landscape Then Return
             Dim paper As PaperSize = ps.PaperSize
             ps.PaperSize = New PaperSize(paper.PaperName, paper.Height, paper.Width)
