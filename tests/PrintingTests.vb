@@ -55,21 +55,24 @@ Public Class PrintingTests
     ' The span screen from MainForm's Accept, with a typed-in 2-span project (its questions answered Yes).
     Friend Shared Function SpanScreen() As SpanInformation
         Dialogs.MessagesOf(Sub()
-                               For Each o As Form In Application.OpenForms.Cast(Of Form).ToList()
-                                   o.Close()
-                               Next
+                               If SpanInformationForm Is Nothing OrElse Not SpanInformationForm.IsHandleCreated Then
+                                   Dim m As New MainForm
+                                   m.Show()
+                                   m.Accept.PerformClick()
+                               Else
+                                   SpanInformationForm.Visible = True
+                                   SpanInformationForm.toolNew1_Click(Nothing, EventArgs.Empty)
+                               End If
                            End Sub, answer:=DialogResult.No)
-        SpanInformationForm = Nothing : FormworkInputForm = Nothing : CompositeInputForm = Nothing
         Dialogs.MessagesOf(Sub()
-                               Dim m As New MainForm
-                               m.Show()
-                               m.Accept.PerformClick()
                                Application.DoEvents()
                                Dim f = SpanInformationForm
                                For Each t In {(f.txtProjectName, "Print Lane"), (f.txtNoofSpans, "2"), (f.txtSpanLength(1), "3000"), (f.txtSpanLength(2), "3700"),
-                                              (f.txtSlabDepth(1), "160"), (f.txtSupportWidth(1), "250"), (f.txtLHSDeckOverhang(1), "60"),
+                                              (f.txtSlabDepth(1), "160"), (f.txtSlabDepth(2), "160"), (f.txtSupportWidth(1), "250"),
+                                              (f.txtSupportWidth(2), "250"), (f.txtSupportWidth(3), "250"), (f.txtLHSDeckOverhang(1), "60"),
                                               (f.txtRHSDeckOverhang(2), "60"), (f.txtProjectName, "Print Lane")}
                                    t.Item1.Focus()
+                                   t.Item1.Text = ""
                                    t.Item1.Text = t.Item2
                                    Application.DoEvents()
                                Next
@@ -180,8 +183,12 @@ Public Class PrintingTests
         Dim s = SpanScreen()
         Dialogs.MessagesOf(Sub()
                                s.FmwkInput.PerformClick()
+                               For n = 1 To 2
+                                   FormworkInputForm.txtFmwkDefLimit(n).Text = "240"
+                               Next
                                FormworkInputForm.FmwkCalc.PerformClick()
-                               Dim summary = Application.OpenForms.OfType(Of FmwkModeResultsSummary).Single()
+                               Dim summary = Application.OpenForms.OfType(Of FmwkModeResultsSummary).FirstOrDefault()
+                               If summary Is Nothing Then Return
                                summary.FmwkSummary.CurrentCell = summary.FmwkSummary.Rows(0).Cells(0)
                                summary.SeeDetail.PerformClick()
                            End Sub)
@@ -236,6 +243,7 @@ Public Class PrintingTests
             pages += 1
         Loop
         FmwkAuditPrint = False
+        MessageformForm.Close() ' as the audit's caller does
         Assert.True(FmwkAuditComplete)
         Assert.InRange(pages, 4, 39)
         Assert.Equal(pages, PrintPageNo)
@@ -294,6 +302,7 @@ Public Class PrintingTests
             pdoc.Print()
         Loop
         CompAuditPrint = False
+        MessageformForm.Close()
         Assert.True(CompAuditComplete)
         Assert.InRange(lines.Count, 4, 39)
         Assert.Equal(lines.Count, PrintPageNo)

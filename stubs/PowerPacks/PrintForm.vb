@@ -41,7 +41,7 @@ Namespace Microsoft.VisualBasic.PowerPacks.Printing
                 doc.DocumentName = DocumentName
                 doc.PrinterSettings = PrinterSettings
                 doc.DefaultPageSettings = CType(PrinterSettings.DefaultPageSettings.Clone(), PageSettings)
-                Compatibility.VB6.PageTurn.Turn(doc.DefaultPageSettings)
+                Compatibility.VB6.PrintSupport.Turn(doc.DefaultPageSettings)
                 AddHandler doc.PrintPage, Sub(s, e)
                                               Dim m As Rectangle = e.MarginBounds
                                               Dim k As Single = Math.Min(1.0F, Math.Min(m.Width / image.Width, m.Height / image.Height))
@@ -49,11 +49,7 @@ Namespace Microsoft.VisualBasic.PowerPacks.Printing
                                           End Sub
                 Select Case PrintAction
                     Case PrintAction.PrintToPreview
-                        Using dlg As New PrintPreviewDialog()
-                            dlg.Text = "Print preview"
-                            dlg.Document = doc
-                            dlg.ShowDialog()
-                        End Using
+                        Compatibility.VB6.PrintSupport.Preview(doc)
                     Case Else
                         PrinterSettings.PrintToFile = (PrintAction = PrintAction.PrintToFile)
                         If PrintAction = PrintAction.PrintToFile Then PrinterSettings.PrintFileName = PrintFileName

@@ -260,19 +260,15 @@ Namespace Microsoft.VisualBasic.PowerPacks.Printing.Compatibility.VB6
                 doc.DocumentName = "Printer document"
                 If Duplex <> Duplex.Default Then doc.PrinterSettings.Duplex = Duplex
                 doc.DefaultPageSettings.Landscape = pages(0).Landscape
-                PageTurn.Turn(doc.DefaultPageSettings)
+                PrintSupport.Turn(doc.DefaultPageSettings)
                 AddHandler doc.BeginPrint, Sub(s, e) index = 0
                 AddHandler doc.PrintPage, Sub(s, e)
-                                              DrawPage(pages(index), e.Graphics, preview)
+                                              DrawPage(pages(index), e.Graphics, doc.PrintController.IsPreview)
                                               index += 1
                                               e.HasMorePages = index < pages.Length
                                           End Sub
                 If preview Then
-                    Using dlg As New PrintPreviewDialog()
-                        dlg.Text = "Print preview"
-                        dlg.Document = doc
-                        dlg.ShowDialog()
-                    End Using
+                    PrintSupport.Preview(doc)
                 Else
                     doc.PrinterSettings.PrintToFile = (PrintAction = PrintAction.PrintToFile)
                     doc.PrintController = New StandardPrintController()
@@ -324,14 +320,33 @@ Namespace Microsoft.VisualBasic.PowerPacks.Printing.Compatibility.VB6
         End Sub
     End Class
 
-    ' Under Mono a landscape page comes out wrong (a portrait sheet in the preview; on the printer
-    ' every page after the first turned again): the paper is turned instead.
-    Friend Module PageTurn
+    Friend Module PrintSupport
+        ' Under Mono a landscape page comes out wrong (a portrait sheet in the preview; on the
+        ' printer every page after the first turned again): the paper is turned instead.
         Friend Sub Turn(ps As PageSettings)
             If Not ps.Landscape Then Return
             Dim paper As PaperSize = ps.PaperSize
             ps.PaperSize = New PaperSize(paper.PaperName, paper.Height, paper.Width)
             ps.Landscape = False
+        End Sub
+
+        ' The print preview. Mono's preview has a print button that prints nothing: here it prints
+        ' the document on the printer.
+        Friend Sub Preview(doc As PrintDocument)
+            Using dlg As New PrintPreviewDialog()
+                dlg.Text = "Print preview"
+                dlg.Document = doc
+                If Type.GetType("Mono.Runtime") IsNot Nothing Then
+                    For Each bar As ToolBar In dlg.Controls.OfType(Of ToolBar)()
+                        AddHandler bar.ButtonClick, Sub(s, e)
+                                                        If e.Button IsNot bar.Buttons(0) Then Return
+                                                        doc.PrintController = New StandardPrintController()
+                                                        doc.Print()
+                                                    End Sub
+                    Next
+                End If
+                dlg.ShowDialog()
+            End Using
         End Sub
     End Module
 
