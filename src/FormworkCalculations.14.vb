@@ -118,7 +118,12 @@ Partial Module FormworkCalculations
             Next n
 
             For n = 1 To S + 1
-                If SupportOK(n) = 0 Then DesignOK(XCount) = 0
+                'A failing support fails the block and the spans either side of it (AddProp props those)
+                If SupportOK(n) = 0 Then
+                    DesignOK(XCount) = 0
+                    FmwkOK(XCount, n - 1) = 0
+                    If n <= S Then FmwkOK(XCount, n) = 0
+                End If
                 .lblBlockSupportNo(n).Text = n
                 If n <= S Then
                     .lblSpanNo(n).Text = OriginalSpanNo(XCount, n) & " (" & NoofProps(OriginalSpanNo(XCount, n)) & ")"

@@ -2,21 +2,23 @@
 Public Class FormworkTests
     Implements IDisposable
 
-    ' Open forms close (a disabled one is enabled first), questions answered No.
+    ' Open forms close, as in SeeDetail (questions answered No): no state is left.
     Public Sub Dispose() Implements IDisposable.Dispose
         MessagesOf(Sub()
                        For Each f As Form In Application.OpenForms.Cast(Of Form).Reverse().ToList()
                            f.Enabled = True
+                           For Each c As Control In f.Controls : c.CausesValidation = False : Next
                            f.Close()
                        Next
                    End Sub, answer:=DialogResult.No)
+        SpanInformationForm = Nothing : InitializeSpanInformation = False
     End Sub
 
     ' A 3-span project as the span screen leaves it: 3000, 3600 and 3000 mm on 200 mm supports,
     ' the decking ending (70 mm past the centre line each side) at support 3: two blocks.
     Private Sub NewProject()
         Dispose()
-        InitializeSpanInformation = False : InitializeFormworkInput = False
+        InitializeFormworkInput = False
         SpanInformationForm = New SpanInformation
         SpanInformationForm.Show()
         NoofSpans = 3 : ProjectName = "Job5" : DesignStandard = "AS" : BMT = 1 : FrameType = "Steel"
@@ -121,6 +123,20 @@ Public Class FormworkTests
         Assert.Equal(1S, NoofProps(1))
         Assert.Equal(50.0F, BlockBearing(1, 1))
         Assert.Equal(3000.0 - 10 - 100 + 55, BlockSpan(1, 1))
+    End Sub
+
+    <Fact>
+    Public Sub AutoPropsSplitTheFailingSpansUntilTheBlockPasses()
+        NewProject()
+        For n = 1 To 3
+            SpanLength(n) = 6000 : RHSDeckEnd(n) = 0 : RHSDeckOverhang(n) = 0 : LHSDeckOverhang(n) = 0
+        Next
+        MessagesOf(Sub() FormworkInputForm.cmbAddProp.SelectedIndex = 0)
+        Calc()
+        ' Each 6000 span gets two props and every piece keeps its own span's deflection limit
+        Assert.Equal({1, 1, 1, 2, 2, 2, 3, 3, 3}, Enumerable.Range(1, SpansInBlock(1)).Select(Function(i) OriginalSpanNo(1, i)))
+        Assert.Equal(1S, DesignOK(1))
+        Assert.Equal("Design is OK", Summary().lblResult.Text)
     End Sub
 
     <Fact>
