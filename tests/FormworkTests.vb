@@ -18,7 +18,7 @@ Public Class FormworkTests
     ' the decking ending (70 mm past the centre line each side) at support 3: two blocks.
     Private Sub NewProject()
         Dispose()
-        InitializeFormworkInput = False
+        InitializeFormworkInput = False : ProvProp = 0
         SpanInformationForm = New SpanInformation
         SpanInformationForm.Show()
         NoofSpans = 3 : ProjectName = "Job5" : DesignStandard = "AS" : BMT = 1 : FrameType = "Steel"
