@@ -80,9 +80,8 @@ PROC_ERR:
         DrawOutputFmwk()
         Me.Close()
         If FormworkInputForm IsNot Nothing Then
-            ' Mono closes no disabled form, and validates every box of a form it closes.
+            ' Mono closes no disabled form.
             FormworkInputForm.Enabled = True
-            For Each c As Control In FormworkInputForm.Controls : c.CausesValidation = False : Next
             FormworkInputForm.Close()
             FormworkInputForm = Nothing
         End If

@@ -68,6 +68,12 @@ Error1:
 
     End Sub
 
+    ' Closing validates the active box only, as on Windows; Mono's close would otherwise validate
+    ' every box, hidden ones too, and ask each span-1 question again.
+    Public Overrides Function ValidateChildren() As Boolean
+        Return Validate(True)
+    End Function
+
     Private Sub FormPointload_FormClosing(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
 
         ' Size and maximised state are recorded while the form still exists, so the next opening

@@ -159,6 +159,12 @@ cmdReturnSpan_Click_Error:
         End If
     End Sub
 
+    ' Closing validates the active box only, as on Windows; Mono's close would otherwise validate
+    ' every box, hidden ones too, and ask each span-1 question again.
+    Public Overrides Function ValidateChildren() As Boolean
+        Return Validate(True)
+    End Function
+
     Private Sub FormworkInput_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
 
         ' Size and maximised state are stored so the form can reopen as it was left.

@@ -112,6 +112,12 @@ ErrHandler:
         Exit Sub
     End Sub
 
+    ' Closing validates the active box only, as on Windows; Mono's close would otherwise validate
+    ' every box, hidden ones too, and ask each span-1 question again.
+    Public Overrides Function ValidateChildren() As Boolean
+        Return Validate(True)
+    End Function
+
     Private Sub ReoInput_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
         ' The size is stored even when maximised, in which case it is the maximised size.
         ' ReoInputMaximised records that state separately.
