@@ -94,11 +94,4 @@ Partial Public Class CompositeInput
     ''' into lparam by the caller.
     ''' </summary>
     Private Const WM_LBUTTONUP As Short = &H202    'Message to simulate a left click of a mouse
-    ''' <summary>
-    ''' PostMessage only queues the message on the target window's thread and returns at once, so
-    ''' the click is handled after the current handler finishes, not during this call. A nonzero
-    ''' result means the message was queued; it does not mean it was processed. The Ansi alias and
-    ''' the Integer parameters must match how every caller passes the handle and the two parameter
-    ''' words.
-    ''' </summary>
 End Class

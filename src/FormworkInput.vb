@@ -56,10 +56,5 @@ Partial Public Class FormworkInput
     ''' Short, which widens to the Integer wmsg parameter without loss.
     ''' </summary>
     Const WM_LBUTTONUP As Short = &H202S
-    ''' <summary>
-    ''' PostMessageA only queues the message on the target window's thread and returns at once, so
-    ''' whatever the message triggers runs after the calling code has finished. It returns nonzero
-    ''' when the message was queued and zero when it was not.
-    ''' </summary>
 
 End Class

@@ -14,10 +14,6 @@ Partial Module PrintingFormsReqd
 #Region "Printing Reqd"
 
 
-    ''' <summary>
-    ''' These handle declarations are 32-bit Integers and must match what the GDI and USER32 calls
-    ''' are passed and return.
-    ''' </summary>
 
 
     ''' <summary>

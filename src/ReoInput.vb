@@ -57,11 +57,5 @@ Partial Public Class ReoInput
     Dim formWidth As Integer
     Dim toolItemClosed As Boolean
 
-    ''' <summary>
-    ''' PostMessage queues the message on the target window's thread and returns at once, without
-    ''' waiting for it to be handled. It returns nonzero when the message was queued. Under
-    ''' WM_LBUTTONUP the lparam carries the cursor position, with x in the low word and y in the
-    ''' high word.
-    ''' </summary>
 
 End Class

@@ -123,9 +123,4 @@ Partial Public Class SpanInformation
 
     Private Const WM_LBUTTONUP As Short = &H202s 'Indicates that the left mouse button is released
 
-    ''' <summary>
-    ''' PostMessage only queues the message and returns at once, so code after this call runs before
-    ''' the target window has handled the click. A nonzero result means the message was queued, not
-    ''' that it was processed.
-    ''' </summary>
 End Class
