@@ -1,6 +1,5 @@
 Option Strict Off
 Option Explicit On
-Imports System.Math
 Partial Module CompositeCalculations
 
     'Building location (ThisLocation): 1 Sydney/Brisbane, 2 Melbourne, 3 other

@@ -1,5 +1,3 @@
-Imports Microsoft.Win32
-
 ''' <summary>Job 1 (start, registration, change user, exit) and job 14 (help).</summary>
 Public Class MainTests
     Private Const Key As String = "Software\JalroLia\CHP Slab V3.0"

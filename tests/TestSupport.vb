@@ -1,5 +1,3 @@
-Imports System.Reflection
-
 ''' <summary>
 ''' Runs an action of the program while a timer answers the message boxes it shows and keeps their
 ''' texts; a modal form of the program's own is handed to onForm (posted, so that the timer goes on

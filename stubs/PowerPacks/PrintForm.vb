@@ -1,6 +1,5 @@
 ' Stand-in for Microsoft.VisualBasic.PowerPacks.Printing.PrintForm (not to be had here): prints the
 ' form's image through System.Drawing.Printing.
-Imports System.Drawing.Printing
 
 Namespace Microsoft.VisualBasic.PowerPacks.Printing
 

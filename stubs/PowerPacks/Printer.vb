@@ -2,7 +2,6 @@
 ' keeps what is put on each page and prints the pages through a PrintDocument.
 ' Positions are user units of the Scale* frame (twips until Scale* is set); the pages keep them in
 ' hundredths of an inch, the unit of a PrintPage's Graphics.
-Imports System.Drawing.Printing
 
 Namespace Microsoft.VisualBasic.PowerPacks.Printing.Compatibility.VB6
 

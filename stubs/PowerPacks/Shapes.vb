@@ -1,6 +1,5 @@
 ' Stand-in for Microsoft.VisualBasic.PowerPacks LineShape, Shape and ShapeContainer (not to be had here):
 ' a ShapeContainer is a control that draws the lines it holds, with only the members the program calls.
-Imports System.Collections.ObjectModel
 
 Namespace Microsoft.VisualBasic.PowerPacks
 
