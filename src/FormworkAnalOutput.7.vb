@@ -123,6 +123,8 @@ Err_BackToFmwk_Click:
         End If
         ' Modal, so this window cannot step blocks or redesign while props are being moved.
         ChangePropPosForm.ShowDialog()
+        ' The dialog may have stepped to another block; Mono does not activate this window again.
+        FormworkAnalOutput_Activated(Me, e)
 
         Exit Sub
 

@@ -374,6 +374,8 @@ TryAgain:
                         SpanInformationForm.SpanInformationFormClosing()
                     Else
                         If TooManySpans = 1 Then
+                            ' Mono closes no disabled form.
+                            Me.Enabled = True
                             Me.Close()
                             SpanInformationForm.Visible = True
                         End If

@@ -34,7 +34,8 @@ Public Class ChangePropPosTests
     End Sub
 
     ' Two spans of 6000 mm: the formwork run with props added automatically gives each two props.
-    Private Shared Sub Analyse()
+    ' With the decking ending at support 2 each span is a block of its own.
+    Private Shared Sub Analyse(Optional deckEnd As Short = 0)
         CloseAll()
         SpanInformationForm = New SpanInformation
         SpanInformationForm.Show()
@@ -42,7 +43,7 @@ Public Class ChangePropPosTests
         RibAttach = 0 : HPPlusEnds = 0 : HPPlusExtra = 0 : IntEndContinuity = 0 : BandBeam = 0 : PropWidth = 0
         ExistingProject = 0 : NewFmwkInfo = 1 : FormstartFmwkInfo = 0 : MoveProps = False : SavedProps = False
         For n = 0 To 3
-            SupportWidth(n) = 200 : IntEndSup(n) = 0 : RHSDeckEnd(n) = 0 : RHSDeckOverhang(n) = 0 : LHSDeckOverhang(n) = 0
+            SupportWidth(n) = 200 : IntEndSup(n) = 0 : RHSDeckEnd(n) = If(n = 1, deckEnd, 0) : RHSDeckOverhang(n) = 0 : LHSDeckOverhang(n) = 0
             SpanLength(n) = 6000 : SlabDepth(n) = 150
         Next
         FormworkInputForm = New FormworkInput
@@ -112,6 +113,22 @@ Public Class ChangePropPosTests
         Assert.Equal(first, Spans())
         Assert.Equal(2S, NoofProps(1))
         Assert.Equal(firstDef, MaxDef(1, 1), 6)
+        CloseAll()
+    End Sub
+
+    ' The dialog steps to block 2 and cancels: the analysis screen shows block 2 and offers only
+    ' the previous block.
+    <Fact>
+    Public Sub CancelAfterNextBlockLeavesTheButtonsOfTheBlockShown()
+        Analyse(deckEnd:=1)
+        Dim o = FormworkAnalOutputForm
+        Assert.Empty(MessagesOf(Sub() o.ChangePropPos.PerformClick(),
+            Sub(frm)
+                CType(frm, ChangePropPos).NextBlock.PerformClick()
+                CType(frm, ChangePropPos).CancelChanges.PerformClick()
+            End Sub))
+        Assert.Equal("Current Block: 2 of (2)", o.lblCurrentSpan.Text)
+        Assert.True(o.PreviousBlock.Visible And Not o.NextBlock.Visible)
         CloseAll()
     End Sub
 

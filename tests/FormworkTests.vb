@@ -16,7 +16,7 @@ Public Class FormworkTests
 
     ' A 3-span project as the span screen leaves it: 3000, 3600 and 3000 mm on 200 mm supports,
     ' the decking ending (70 mm past the centre line each side) at support 3: two blocks.
-    Private Sub NewProject()
+    Private Sub NewProject(Optional spans As Action = Nothing)
         Dispose()
         InitializeFormworkInput = False : ProvProp = 0
         SpanInformationForm = New SpanInformation
@@ -29,6 +29,7 @@ Public Class FormworkTests
             RHSDeckEnd(n) = If(n = 2, 1, 0) : RHSDeckOverhang(n) = If(n = 2, 70, 0) : LHSDeckOverhang(n) = If(n = 3, 70, 0)
             SpanLength(n) = If(n = 2, 3600, 3000) : SlabDepth(n) = 150
         Next
+        If spans IsNot Nothing Then spans()
         FormworkInputForm = New FormworkInput
         FormworkInputForm.Show()
     End Sub
@@ -152,6 +153,24 @@ Public Class FormworkTests
         Assert.Equal(0S, ConcDens(3))
         Assert.Equal({"Check concrete density"}, Calc())
         Assert.Equal(1, CheckedFmwk)
+        Assert.Empty(Application.OpenForms.OfType(Of FmwkModeResultsSummary))
+    End Sub
+
+    ' Job 15: six spans of 3600 in one block pass ten spans once propped; the run stops there.
+    <Fact>
+    Public Sub TooManySpansAfterProppingGoBackToTheSpanScreen()
+        NewProject(Sub()
+                       NoofSpans = 6
+                       For n = 0 To 7
+                           SupportWidth(n) = 300 : SpanLength(n) = 3600 : SlabDepth(n) = 160
+                           RHSDeckEnd(n) = 0 : RHSDeckOverhang(n) = 0 : LHSDeckOverhang(n) = 0
+                       Next
+                   End Sub)
+        Dim f = FormworkInputForm
+        MessagesOf(Sub() f.cmbAddProp.SelectedIndex = 0)
+        Assert.Equal({"Error - number of spans after propping exceeds 10. Please check span lengths and terminate decking if possible."}, Calc())
+        Assert.True(f.IsDisposed And FormworkInputForm Is Nothing)
+        Assert.True(SpanInformationForm.Visible)
         Assert.Empty(Application.OpenForms.OfType(Of FmwkModeResultsSummary))
     End Sub
 End Class
