@@ -30,7 +30,7 @@ Public Class ChangePropPosTests
                            f.Close()
                        Next
                    End Sub, answer:=DialogResult.No)
-        ProvProp = 0 : PropType = 1 : MoveProps = False : MovePropsThisTime = False
+        ProvProp = 0 : PropType = 1 : MoveProps = False : MovePropsThisTime = False : InitializeSpanInformation = False
     End Sub
 
     ' Two spans of 6000 mm: the formwork run with props added automatically gives each two props.
