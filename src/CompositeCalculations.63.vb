@@ -272,9 +272,9 @@ Err_Handler:
     Public Sub SlabDesignAS()
         'Slab design calculations - Australian Standard AS3600, built as SlabDesignBS is:
         'capacities at midspan and supports, shear, deflection, then the design checks
-        Dim B1, Dn, Fyd, Tf, Dt, D, C, a, Mu, Phi, Alpha2Fac, Gamma, Fsy, AsMin, Beta1 As Double
-        Dim MStar, AsProv, AsMesh As Double
-        Dim J As Short
+        Dim B1, Dn, Fyd, D, C, a, Mu, Phi, Alpha2Fac, Gamma, Fsy, AsMin, Beta1 As Double
+        Dim MStar, AsProv, AsMesh, Lhs, Rhs, ML, VL, M, W, VR, x, Tsh, Tysh, Tyst, Tysec, T, KFac, Worst As Double
+        Dim J, S, B As Short
         Dim TotalLength As Single
 
         On Error GoTo Err_Handler
@@ -309,23 +309,81 @@ Err_Handler:
             If Alpha2Fac > 0.85 Then Alpha2Fac = 0.85
             If Alpha2Fac < 0.67 Then Alpha2Fac = 0.67
             alpha2(n) = Alpha2Fac
+        Next n
 
-            '*****Positive Moment Capacity: decking, effective bottom bars and ductile mesh in tension
-            Tf = B1 * Fyd
-            Dt = Tf * (SlabDepth(n) - Dn)
-            If PosReoArea(n) > 0 And PosReoEffLHS(n) <= SpanLength(n) / 2 And SpanLength(n) - PosReoEffRHS(n) >= SpanLength(n) / 2 Then
-                Tf = Tf + PosReoArea(n) * PosReoStrength(n)
-                Dt = Dt + PosReoArea(n) * PosReoStrength(n) * PosReoEffDepth(n)
+        '*****Positive Moment Capacity by partial shear connection: the tension in the sheeting
+        'grows from the sheet ends by the mechanical resistance Hr over the length of sheet and
+        'the friction Mew on the reaction of the support where the sheet ends, up to its yield
+        'force; the sheeting keeps K times its own moment capacity (11.6 kNm/m per mm BMT),
+        'K = 1.25 (1 - Tsh / Tysh) up to 1. Effective bottom bars and ductile mesh add their
+        'yield forces. Checked at 101 sections of the span; stations 0, L/5 .. L in 1 to 6 and
+        'the critical cross section (the highest ratio of moment to capacity) in 7. k = 1 design
+        'loads, k = 2 service loads for the deck slip check (phi 1). The moment between the
+        'supports is the parabola of the uniform load giving the pattern's LHS moment and shear
+        'and the span's maximum moment.
+        Tysh = B1 * Fyd / 1000
+        For n = 1 To NoofSpans
+            If n = 1 Then
+                Lhs = LHSDeckOverhang(1)
+            ElseIf RHSDeckEnd(n - 1) = 1 Then
+                Lhs = LHSDeckOverhang(n)
+            Else
+                Lhs = Lhs + SpanLength(n - 1)
             End If
-            If ASecPos(n) > 0 And DuctileMesh <> "Low" Then
-                Tf = Tf + ASecPos(n) * 500
-                Dt = Dt + ASecPos(n) * 500 * (SlabDepth(n) - 50)
-            End If
-            D = Dt / Tf
-            a = Tf / (Alpha2Fac * ConcStrength(n) * 1000)
+            Rhs = 0
+            For J = n To NoofSpans
+                If J > n Then Rhs = Rhs + SpanLength(J)
+                If RHSDeckEnd(J) = 1 Or J = NoofSpans Then Rhs = Rhs + RHSDeckOverhang(J) : Exit For
+            Next J
+            MewLeft(n) = IIf(n = 1 OrElse RHSDeckEnd(n - 1) = 1, Mew, 0)
+            MewRight(n) = IIf(n = NoofSpans OrElse RHSDeckEnd(n) = 1, Mew, 0)
             PhiPosMom(n) = 0.8
-            PosMomCapCCS(n) = PhiPosMom(n) * Tf * (D - a / 2) / 1000 / 1000
-            PosMomCCS(n) = MaxSlabPosMom(n)
+            For k As Short = 1 To 2
+                If k = 1 Then
+                    ML = NegMomLHSPosMom(n) : VL = ShearSlabLHSPosMom(n) : M = MaxSlabPosMom(n) : Phi = PhiPosMom(n)
+                Else
+                    ML = MaxSlabPosMomShortTermNegMomLHS(n) : VL = MaxSlabPosMomShortTermShearLHS(n) : M = MaxSlabPosMomShortTerm(n) : Phi = 1
+                End If
+                W = 0
+                If M > ML And VL > 0 Then W = VL ^ 2 / 2 / (M - ML) Else VL = 0 : ML = M
+                VR = W * SpanLength(n) / 1000 - VL
+                Worst = -1.0E+30
+                For S = 0 To 100
+                    x = SpanLength(n) * S / 100
+                    Tsh = Min(Hr * (Lhs + x) / 1000 + MewLeft(n) * VL, Hr * (SpanLength(n) - x + Rhs) / 1000 + MewRight(n) * VR)
+                    Tsh = Max(0, Min(Tysh, Tsh))
+                    Tyst = 0
+                    If PosReoArea(n) > 0 And PosReoEffLHS(n) <= x And SpanLength(n) - PosReoEffRHS(n) >= x Then Tyst = PosReoArea(n) * PosReoStrength(n) / 1000
+                    Tysec = 0
+                    If DuctileMesh <> "Low" Then Tysec = ASecPos(n) * 500 / 1000
+                    T = Tsh + Tyst + Tysec
+                    KFac = Min(1, 1.25 * (1 - Tsh / Tysh))
+                    C = Dn
+                    If T > 0 Then C = (Tsh * Dn + Tyst * (SlabDepth(n) - PosReoEffDepth(n)) + Tysec * 50) / T
+                    a = T / (alpha2(n) * ConcStrength(n))
+                    Mu = Phi * (T * (SlabDepth(n) - C - a / 2) / 1000 + KFac * 11.6 * BMT)
+                    M = ML + VL * x / 1000 - W * (x / 1000) ^ 2 / 2
+                    For J = 1 To 2
+                        B = 0
+                        If J = 1 And S Mod 20 = 0 Then B = S / 20 + 1
+                        If J = 2 And M / Mu > Worst Then B = 7
+                        If B > 0 And k = 2 Then SaveMposSlabDef(n, B) = M
+                        If B > 0 And k = 1 Then
+                            SaveTsh(n, B) = Tsh : SaveTysh(n, B) = Tysh : SaveTyst(n, B) = Tyst : SaveTysec(n, B) = Tysec : SaveT(n, B) = T
+                            SaveBeta1(n, B) = Tsh / Tysh : SaveK(n, B) = KFac : Saveysh(n, B) = Dn : Saveycst(n, B) = C
+                            SavePhimuo(n, B) = Mu : SaveMposSlab(n, B) = M
+                        End If
+                    Next J
+                    If M / Mu > Worst Then
+                        Worst = M / Mu
+                        If k = 1 Then
+                            CCSPosMom(n) = x : PosMomCCS(n) = M : PosMomCapCCS(n) = Mu
+                        Else
+                            CCSPosMomDef(n) = x : PosMomDefCCS(n) = M : PosMomDefCapCCS(n) = Mu
+                        End If
+                    End If
+                Next S
+            Next k
         Next n
 
         '*****Negative moments at the supports (LHS of spans 2.., RHS of spans ..NoofSpans-1)
@@ -464,7 +522,7 @@ Err_Handler:
             .lblProjectName.Text = ProjectName
             'a column for each span and each support
             For J As Short = 1 To 11
-                For Each Cell As String In {"_txtPosMom_", "_txtPosMomCap_", "_txtPosMomOK_", "_txtShortTermMom_", "_txtDef_", "_txtMaxDef1_", "_txtCompositeDefOK_", "_txtAsec_"}
+                For Each Cell As String In {"_txtPosMom_", "_txtPosMomCap_", "_txtPosMomOK_", "_txtShortTermMom_", "_txtPosMomCapDef_", "_txtDef_", "_txtMaxDef1_", "_txtCompositeDefOK_", "_txtAsec_"}
                     If J <= 10 Then .Controls(Cell & J).Visible = J <= NoofSpans
                 Next Cell
                 For Each Cell As String In {"_lblSupportNo_", "_txtNegMom_", "_txtNegReo_", "_txtNegMomCap_", "_txtNegMomOK_", "_txtShear_", "_txtShearCap_", "_txtShearOK_"}
@@ -475,17 +533,18 @@ Err_Handler:
                 .Controls("_lblSpanNo_" & n).Text = n
                 .Controls("_lblSpan_" & n).Text = SpanLength(n)
                 .Controls("_lblSlabDepth_" & n).Text = SlabDepth(n)
-                .Controls("_txtPosMom_" & n).Text = Round(PosMomCCS(n), 2)
-                .Controls("_txtPosMomCap_" & n).Text = Round(PosMomCapCCS(n), 2)
+                .Controls("_txtPosMom_" & n).Text = Int(PosMomCCS(n) * 100 + 0.5) / 100
+                .Controls("_txtPosMomCap_" & n).Text = Int(PosMomCapCCS(n) * 100 + 0.5) / 100
                 .Controls("_txtPosMomOK_" & n).Text = IIf(PosMomCCS(n) <= PosMomCapCCS(n) + 0.001, "OK", "NOT OK")
-                .Controls("_txtShortTermMom_" & n).Text = Round(MaxSlabPosMomShortTerm(n), 2)
-                .Controls("_txtDef_" & n).Text = Round(Max(Abs(MaxSlabDef(n)), Abs(MinSlabDef(n))), 2)
-                .Controls("_txtMaxDef1_" & n).Text = Round(SpanLength(n) / SlabDefLimit(n), 2)
-                Ok = Max(Abs(MaxSlabDef(n)), Max(Abs(MinSlabDef(n)), Abs(SlabDeflection(n)))) <= SpanLength(n) / SlabDefLimit(n) + 0.000001
+                .Controls("_txtShortTermMom_" & n).Text = Int(PosMomDefCCS(n) * 100 + 0.5) / 100
+                .Controls("_txtPosMomCapDef_" & n).Text = Int(PosMomDefCapCCS(n) * 100 + 0.5) / 100
+                .Controls("_txtDef_" & n).Text = Int(Max(Abs(MaxSlabDef(n)), Abs(MinSlabDef(n))) * 100 + 0.5) / 100
+                .Controls("_txtMaxDef1_" & n).Text = Int(SpanLength(n) / SlabDefLimit(n) * 100 + 0.5) / 100
+                Ok = Max(Abs(MaxSlabDef(n)), Max(Abs(MinSlabDef(n)), Abs(SlabDeflection(n)))) <= SpanLength(n) / SlabDefLimit(n) + 0.000001 And PosMomDefCCS(n) <= PosMomDefCapCCS(n) + 0.000001
                 .Controls("_txtCompositeDefOK_" & n).Text = IIf(Ok, "OK", "NOT OK")
-                .Controls("_txtAsec_" & n).Text = Round(ASecPos(n) + ASecNeg(n))
+                .Controls("_txtAsec_" & n).Text = Int(ASecPos(n) + ASecNeg(n) + 0.5)
                 If FireResPeriod > 0 Then
-                    .Controls("_txtFERReqd_" & n).Text = Round(AstPosFire(n))
+                    .Controls("_txtFERReqd_" & n).Text = Int(AstPosFire(n) + 0.5)
                     .Controls("_txtFireDesOK_" & n).Text = IIf(FERArea(n) = 0 Or AstPosFire(n) <= FERArea(n), "OK", "NOT OK")
                 End If
             Next n
@@ -497,9 +556,9 @@ Err_Handler:
                     A = Max(-MaxSlabDesNegMomLHS(J), MaxSlabDesNegMomRHS(J - 1))
                     If MomRedist = 1 Then A = Max(-MaxSlabDesNegMomRedistLHS(J), MaxSlabDesNegMomRedistRHS(J - 1))
                     Cap = Min(MNegLHS(J), MNegRHS(J - 1))
-                    .Controls("_txtNegMom_" & J).Text = Round(A, 2)
-                    .Controls("_txtNegReo_" & J).Text = Round(Max(NegReoArea(J), Max(AstnegLHS(J), AstnegRHS(J - 1))))
-                    .Controls("_txtNegMomCap_" & J).Text = Round(Cap, 2)
+                    .Controls("_txtNegMom_" & J).Text = Int(A * 100 + 0.5) / 100
+                    .Controls("_txtNegReo_" & J).Text = Int(Max(NegReoArea(J), Max(AstnegLHS(J), AstnegRHS(J - 1))) + 0.5)
+                    .Controls("_txtNegMomCap_" & J).Text = Int(Cap * 100 + 0.5) / 100
                     .Controls("_txtNegMomOK_" & J).Text = IIf(NegReoArea(J) = 0 Or A <= Cap + 0.000001, "OK", "NOT OK")
                 End If
                 If J <= NoofSpans Then
@@ -513,9 +572,20 @@ Err_Handler:
                         A = A2 : Cap = Cap2
                     End If
                 End If
-                .Controls("_txtShear_" & J).Text = Round(A, 2)
-                .Controls("_txtShearCap_" & J).Text = Round(Cap, 2)
+                .Controls("_txtShear_" & J).Text = Int(A * 100 + 0.5) / 100
+                .Controls("_txtShearCap_" & J).Text = Int(Cap * 100 + 0.5) / 100
                 .Controls("_txtShearOK_" & J).Text = IIf(Cap + 0.000001 > A, "OK", "NOT OK")
+                'flexural crack control bars: the heavier of the two sides of the support
+                If FlexCrackControl = 1 Then
+                    msg = "N/A"
+                    If J <= NoofSpans Then If FlexBarDiaLHS(J) > 0 Then msg = Int(FlexBarDiaLHS(J)) & "@" & Int(FlexBarSpacingLHS(J) / 5) * 5
+                    If J > 1 Then
+                        If FlexBarDiaRHS(J - 1) > 0 Then
+                            If msg = "N/A" OrElse FlexBarDiaLHS(J) ^ 2 / FlexBarSpacingLHS(J) < FlexBarDiaRHS(J - 1) ^ 2 / FlexBarSpacingRHS(J - 1) Then msg = Int(FlexBarDiaRHS(J - 1)) & "@" & Int(FlexBarSpacingRHS(J - 1) / 5) * 5
+                        End If
+                    End If
+                    .Controls("_txtSlabFlexCrack_" & J).Text = msg
+                End If
             Next J
             For Ln = 1 To NoofPointloads
                 .Controls("_txtSecReo_" & Ln).Text = SecReoPtLd(Ln)

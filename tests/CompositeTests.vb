@@ -42,7 +42,7 @@ Public Class CompositeTests
         NoofSpans = 3 : ProjectName = "Job10" : DesignStandard = "AS" : Standard = "Amended" : BMT = 1
         Formwork = 1 : RibAttach = 0 : HPPlusEnds = 0 : BandBeam = 0 : MomRedist = 0 : FireResPeriod = 0 : ZoomSpan = ""
         CrackControl = "Minor" : Exposure = "Interior" : CompDesMtd = "Unrestrained" : CrackControlReoPos = "Bottom"
-        DuctileMesh = "Normal" : FlexCrackControl = 0 : ChosenMeshSize = "" : ThisLocation = 3
+        DuctileMesh = "Normal" : FlexCrackControl = 0 : ChosenMeshSize = "" : ThisLocation = 3 : Hr = 140 : Mew = 0.36
         For n = 1 To 4
             SupportWidth(n) = 200 : NegReoArea(n) = 0 : NegReoStrength(n) = 500 : NegReoDuctility(n) = "Normal"
             NegReoCentre(n) = 30 : NegReoEffLHS(n) = 1000 : NegReoEffRHS(n) = 1000
@@ -107,6 +107,7 @@ Public Class CompositeTests
     <Fact>
     Public Sub DesignButtonAndTabShowCapacitiesAgainstActions()
         NewProject()
+        FlexCrackControl = 1
         Calculate()
         CompAnalOutputForm.CompDesignButton.PerformClick()
         Application.DoEvents()
@@ -120,7 +121,11 @@ Public Class CompositeTests
                 Assert.True(CDbl(.Controls("_txtPosMom_" & n).Text) < CDbl(.Controls("_txtPosMomCap_" & n).Text))
                 Assert.Equal("OK", .Controls("_txtPosMomOK_" & n).Text)
                 Assert.Equal("OK", .Controls("_txtCompositeDefOK_" & n).Text)
+                Assert.InRange(CDbl(.Controls("_txtShortTermMom_" & n).Text), 1.0, CDbl(.Controls("_txtPosMomCapDef_" & n).Text))
             Next
+            ' partial shear: the sheets end on the end supports, so the end spans carry less
+            Assert.True(CDbl(.Controls("_txtPosMomCap_1").Text) < CDbl(.Controls("_txtPosMomCap_2").Text) / 2)
+            Assert.Matches("^\d+@\d+$", .Controls("_txtSlabFlexCrack_2").Text)
             For j = 1 To 4
                 Assert.Equal("OK", .Controls("_txtShearOK_" & j).Text)
                 Assert.True(.Controls("_txtShearOK_" & j).Visible And .Controls("_txtPosMom_" & Math.Min(j, 3)).Visible)
@@ -129,6 +134,14 @@ Public Class CompositeTests
             Assert.True(CDbl(.Controls("_txtNegMomCap_2").Text) > CDbl(.Controls("_txtNegMom_2").Text))
         End With
         Assert.Empty(Msgs)
+        ' a thinner slab: less capacity against deck slip, other crack control bars
+        Dim cap = CompDesignForm.Controls("_txtPosMomCapDef_1").Text, bars = CompDesignForm.Controls("_txtSlabFlexCrack_2").Text
+        For n = 0 To 3 : SlabDepth(n) = 110 : Next
+        Calculate()
+        CompAnalOutputForm.CompDesignButton.PerformClick()
+        TabulatedOutput()
+        Assert.True(CDbl(CompDesignForm.Controls("_txtPosMomCapDef_1").Text) < CDbl(cap) - 1)
+        Assert.NotEqual(bars, CompDesignForm.Controls("_txtSlabFlexCrack_2").Text)
     End Sub
 
     <Fact>
@@ -198,5 +211,7 @@ Public Class CompositeTests
         Assert.Equal("NOT OK", CompDesignForm.Controls("_txtNegMomOK_2").Text)
         Assert.Equal("0", CompDesignForm.Controls("_txtNegMomCap_3").Text)
         Assert.Equal("OK", CompDesignForm.Controls("_txtPosMomOK_2").Text)
+        ' the end spans, where the sheets end, fail by partial shear
+        Assert.Equal("NOT OK", CompDesignForm.Controls("_txtPosMomOK_1").Text)
     End Sub
 End Class
