@@ -272,7 +272,7 @@ Err_Handler:
     Public Sub SlabDesignAS()
         'Slab design calculations - Australian Standard AS3600, built as SlabDesignBS is:
         'capacities at midspan and supports, shear, deflection, then the design checks
-        Dim B1, Dn, Fyd, D, C, a, Mu, Phi, Alpha2Fac, Gamma, Fsy, AsMin, Beta1 As Double
+        Dim B1, Dn, D, C, a, Mu, Phi, Alpha2Fac, Gamma, Fsy, AsMin, Beta1 As Double
         Dim MStar, AsProv, AsMesh, Lhs, Rhs, ML, VL, M, W, VR, x, Tsh, Tysh, Tyst, Tysec, T, KFac, Worst As Double
         Dim J, S, B As Short
         Dim TotalLength As Single
@@ -284,15 +284,15 @@ Err_Handler:
         CompAnalOutputForm.LinePosMom.BorderColor = Color.Magenta
         CompAnalOutputForm.lblPosMom.Text = "BM for Short Term Loads"
 
-        '***** Decking cross-section properties (area, centroid height, design yield stress)
+        '***** Decking cross-section properties (area, centroid height)
         If BMT = 0.6 Then
-            B1 = 968.8 : Dn = 15.2 : Fyd = 412.5
+            B1 = 968.8 : Dn = 15.2
         ElseIf BMT = 0.75 Then
-            B1 = 1211 : Dn = 15.29 : Fyd = 412.5
+            B1 = 1211 : Dn = 15.29
         ElseIf BMT = 0.9 Then
-            B1 = 1456 : Dn = 15.36 : Fyd = 511.5
+            B1 = 1456 : Dn = 15.36
         ElseIf BMT = 1 Then
-            B1 = 1620 : Dn = 15.41 : Fyd = 511.5
+            B1 = 1620 : Dn = 15.41
         End If
 
         For n = 1 To NoofSpans
@@ -314,14 +314,16 @@ Err_Handler:
         '*****Positive Moment Capacity by partial shear connection: the tension in the sheeting
         'grows from the sheet ends by the mechanical resistance Hr over the length of sheet and
         'the friction Mew on the reaction of the support where the sheet ends, up to its yield
-        'force; the sheeting keeps K times its own moment capacity (11.6 kNm/m per mm BMT),
-        'K = 1.25 (1 - Tsh / Tysh) up to 1. Effective bottom bars and ductile mesh add their
-        'yield forces. Checked at 101 sections of the span; stations 0, L/5 .. L in 1 to 6 and
-        'the critical cross section (the highest ratio of moment to capacity) in 7. k = 1 design
-        'loads, k = 2 service loads for the deck slip check (phi 1). The moment between the
-        'supports is the parabola of the uniform load giving the pattern's LHS moment and shear
-        'and the span's maximum moment.
-        Tysh = B1 * Fyd / 1000
+        'force (1620 mm2/m per mm BMT at 550 MPa); the sheeting keeps K times its own moment
+        'capacity (11.6 kNm/m per mm BMT), K = 1.25 (1 - Tsh / Tysh) up to 1. Effective bottom
+        'bars and ductile mesh add their yield forces. Checked at 101 sections of the span;
+        'stations 0, L/5 .. L in 1 to 6 and the critical cross section (the highest ratio of
+        'moment to capacity) in 7. k = 1 design loads, k = 2 service loads for the deck slip
+        'check (phi 1). The moment between the supports is the parabola of the uniform load
+        'giving the pattern's LHS moment and shear and the span's maximum moment. Hr (kPa) and
+        'Mew follow the decking's coating as the span input's coating options set them.
+        Hr = IIf(Coating = 1, 140, 210) : Mew = IIf(Coating = 1, 0.36, 0.5)
+        Tysh = 1620 * BMT * 550 / 1000
         For n = 1 To NoofSpans
             If n = 1 Then
                 Lhs = LHSDeckOverhang(1)

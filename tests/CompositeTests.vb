@@ -26,7 +26,7 @@ Public Class CompositeTests
 
     ' A typed-in 3-span AS project: 3000, 3600, 3000 mm, 150 mm slab on 200 mm supports, composite
     ' input (1 kPa superimposed, 3 kPa imposed, 32 MPa), N12@200 top bars over the inner supports
-    ' and a 10 kN live point load in span 2.
+    ' and a 10 kN live point load in span 2; decking of the first coating.
     Private Shared Sub NewProject(Optional pointLoad As Boolean = True)
         If Closer Is Nothing Then
             Closer = New Timer With {.Interval = 50}
@@ -42,7 +42,7 @@ Public Class CompositeTests
         NoofSpans = 3 : ProjectName = "Job10" : DesignStandard = "AS" : Standard = "Amended" : BMT = 1
         Formwork = 1 : RibAttach = 0 : HPPlusEnds = 0 : BandBeam = 0 : MomRedist = 0 : FireResPeriod = 0 : ZoomSpan = ""
         CrackControl = "Minor" : Exposure = "Interior" : CompDesMtd = "Unrestrained" : CrackControlReoPos = "Bottom"
-        DuctileMesh = "Normal" : FlexCrackControl = 0 : ChosenMeshSize = "" : ThisLocation = 3 : Hr = 140 : Mew = 0.36
+        DuctileMesh = "Normal" : FlexCrackControl = 0 : ChosenMeshSize = "" : ThisLocation = 3 : Coating = 1
         For n = 1 To 4
             SupportWidth(n) = 200 : NegReoArea(n) = 0 : NegReoStrength(n) = 500 : NegReoDuctility(n) = "Normal"
             NegReoCentre(n) = 30 : NegReoEffLHS(n) = 1000 : NegReoEffRHS(n) = 1000
