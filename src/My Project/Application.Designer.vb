@@ -18,5 +18,11 @@ Namespace My
         Protected Overrides Sub OnCreateMainForm()
             Me.MainForm = Global.JalroLia.MainForm
         End Sub
+
+        Protected Shared Shadows ReadOnly Property UseCompatibleTextRendering() As Boolean
+            Get
+                Return True
+            End Get
+        End Property
     End Class
 End Namespace
