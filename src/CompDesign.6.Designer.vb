@@ -643,7 +643,6 @@ Partial Class CompDesign
         Me.lblFireDesign.Font = New System.Drawing.Font("Arial", 8.25!)
         Me.lblFireDesign.ForeColor = System.Drawing.Color.Black
         Me.lblFireDesign.Location = New System.Drawing.Point(8, 622)
-        Me.lblFireDesign.MinimumSize = New System.Drawing.Size(30, 17)
         Me.lblFireDesign.Name = "lblFireDesign"
         Me.lblFireDesign.RightToLeft = System.Windows.Forms.RightToLeft.No
         Me.lblFireDesign.Size = New System.Drawing.Size(156, 17)
@@ -668,7 +667,6 @@ Partial Class CompDesign
         Me.lblNegMomComposite.Font = New System.Drawing.Font("Arial", 8.25!)
         Me.lblNegMomComposite.ForeColor = System.Drawing.Color.Black
         Me.lblNegMomComposite.Location = New System.Drawing.Point(8, 185)
-        Me.lblNegMomComposite.MinimumSize = New System.Drawing.Size(30, 17)
         Me.lblNegMomComposite.Name = "lblNegMomComposite"
         Me.lblNegMomComposite.RightToLeft = System.Windows.Forms.RightToLeft.No
         Me.lblNegMomComposite.Size = New System.Drawing.Size(180, 17)
@@ -726,7 +724,6 @@ Partial Class CompDesign
         Me.lblStageIIa.Font = New System.Drawing.Font("Arial", 8.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.lblStageIIa.ForeColor = System.Drawing.Color.Black
         Me.lblStageIIa.Location = New System.Drawing.Point(8, 108)
-        Me.lblStageIIa.MinimumSize = New System.Drawing.Size(458, 16)
         Me.lblStageIIa.Name = "lblStageIIa"
         Me.lblStageIIa.RightToLeft = System.Windows.Forms.RightToLeft.No
         Me.lblStageIIa.Size = New System.Drawing.Size(508, 16)

@@ -127,6 +127,8 @@ Public Class CompositeTests
             Next
             Assert.Equal("OK", .Controls("_txtNegMomOK_2").Text)
             Assert.True(CDbl(.Controls("_txtNegMomCap_2").Text) > CDbl(.Controls("_txtNegMom_2").Text))
+            ' the headings keep to one line
+            Assert.True(.lblStageIIa.Height < 25 And .lblNegMomComposite.Height < 25 And .lblFireDesign.Height < 25)
         End With
         Assert.Empty(Msgs)
     End Sub
