@@ -63,7 +63,6 @@ Module Common
         ByVal ScaleHeight As Double)
         Dim ctrl As Control
 
-        Application.DoEvents()
         If TypeOf sender Is Form Then
 
             If sender.WindowState = FormWindowState.Minimized Then

@@ -7,6 +7,10 @@ Module Printing
         Dim HeaderTextBox As New TextBox
         Dim TextBox2 As New TextBox
         Dim TextBox3 As New TextBox
+        ' The place, size and font of every control, put back after the print: scaling to the
+        ' print size and back again would not give them back exactly.
+        Dim Layout As New Dictionary(Of Control, Object())
+        KeepLayout(sender, Layout, False)
 
         ' Header boxes sit in a strip at the top of the form. Their x positions and widths are
         ' sized to the 1076-pixel print width set below.
@@ -120,6 +124,7 @@ Module Printing
         RemoveTextBoxesForPrinting("printTitle", sender)
         RemoveTextBoxesForPrinting("printDateTime", sender)
         RemoveTextBoxesForPrinting("printVersion", sender)
+        KeepLayout(sender, Layout, True)
 
         If HasUnshorColumn Then
             For i = 1 To NoofSpans
@@ -150,6 +155,22 @@ Err_Handler:
         MsgBox("Please contact Obsatra Building Products for advice. The project data will now be saved.")
         SaveProject()
 
+    End Sub
+
+    ''' <summary>
+    ''' Keeps in Layout (PutBack False) or puts back from it (PutBack True) the bounds and font of
+    ''' each control on Parent and on the controls within them.
+    ''' </summary>
+    Private Sub KeepLayout(Parent As Control, Layout As Dictionary(Of Control, Object()), PutBack As Boolean)
+        For Each ctrl As Control In Parent.Controls
+            If PutBack Then
+                ctrl.Font = Layout(ctrl)(1)
+                ctrl.Bounds = Layout(ctrl)(0)
+            Else
+                Layout(ctrl) = {ctrl.Bounds, ctrl.Font}
+            End If
+            KeepLayout(ctrl, Layout, PutBack)
+        Next
     End Sub
 
     ''' <summary>

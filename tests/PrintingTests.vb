@@ -78,14 +78,34 @@ Public Class PrintingTests
         Return SpanInformationForm
     End Function
 
+    ' The place, size and font size of a screen and of each of its controls, all the way down.
+    Private Shared Function Sizes(c As Control) As List(Of String)
+        Dim l As New List(Of String) From {c.Name & " " & c.Bounds.ToString() & " " & c.Font.Size}
+        For Each k As Control In c.Controls
+            l.AddRange(Sizes(k))
+        Next
+        Return l
+    End Function
+
     <Fact>
     Public Sub Job12_PrintScreen_PreviewsTheSpanScreenAndPutsItBack()
         Dim f = SpanScreen()
-        Dim size = f.Size
-        Assert.True(ClosePreviewWhenShown(Sub() Dialogs.MessagesOf(Sub() f.PrintToolStripMenuItem.PerformClick())))
-        Assert.Equal(size, f.Size)
+        Dim before = Sizes(f)
+        For n = 1 To 2
+            Assert.True(ClosePreviewWhenShown(Sub() Dialogs.MessagesOf(Sub() f.PrintToolStripMenuItem.PerformClick())))
+        Next
+        Assert.Equal(before, Sizes(f))
         Assert.True(f.ToolStrip1.Visible)
         Assert.Null(f.Controls("printTitle"))
+
+        ' the formwork input screen, whose controls grew by each print
+        Dialogs.MessagesOf(Sub() f.FmwkInput.PerformClick())
+        Dim fi As Form = FormworkInputForm
+        before = Sizes(fi)
+        For n = 1 To 2
+            Assert.True(ClosePreviewWhenShown(Sub() Dialogs.MessagesOf(Sub() FormworkInputForm.toolPrint.PerformClick())))
+        Next
+        Assert.Equal(before, Sizes(fi))
     End Sub
 
     <Fact>
