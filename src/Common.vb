@@ -91,6 +91,9 @@ Module Common
                             ctrl.Size = New System.Drawing.Size(CInt(ctrl.Size.Width * ScaleWidth), CInt(ctrl.Size.Height * ScaleHeight))
 
                             ctrl.font = New System.Drawing.Font(ctrl.Font.FontFamily, IIf(CInt(Int(ctrl.Font.Size * (ScaleHeight + ScaleWidth) / 2)) < 8, 8, CInt(Int(ctrl.Font.Size * (ScaleHeight + ScaleWidth) / 2))))
+                            ' The font grows by the mean of both ratios, the height by its own: Mono draws no
+                            ' text at all in a label left shorter than a line of its font (Windows clips it).
+                            If TypeOf ctrl Is Label And ctrl.ClientSize.Height < ctrl.Font.Height - 2 Then ctrl.Height = ctrl.Height + ctrl.Font.Height - 2 - ctrl.ClientSize.Height
                             If ThisForm = "yes" And ScaleWidth < 1 Then
                             End If
                         End If
