@@ -108,6 +108,28 @@ Public Class PrintingTests
         Assert.Equal(before, Sizes(fi))
     End Sub
 
+    ' The reinforcement screen at the print size (wider than high, so its fonts grow more than its
+    ' rows): the top span table and the heading above the support table still show their text.
+    <Fact>
+    Public Sub Job12_ReoScreenAtThePrintSize_ShowsItsTopTableAndHeading()
+        Dim t = GetType(ReoPointLoadTests)
+        Dim flags = Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Static
+        t.GetMethod("NewProject", flags).Invoke(Nothing, Nothing)
+        Dim f = CType(t.GetMethod("OpenReo", flags).Invoke(Nothing, Nothing), ReoInput)
+        f.Width = 1076 : f.Height = 750
+        For Each lab As Label In {f.lblSpanNo(1), f.lblSpanLength(1), f.lblNegReo}
+            Dim b As New Drawing.Bitmap(lab.Width, lab.Height)
+            lab.DrawToBitmap(b, New Drawing.Rectangle(0, 0, lab.Width, lab.Height))
+            Dim ink = 0
+            For x = 0 To b.Width - 1
+                For y = 0 To b.Height - 1
+                    If b.GetPixel(x, y).GetBrightness() < 0.3 Then ink += 1
+                Next
+            Next
+            Assert.True(ink > 0, lab.Name & " shows no text")
+        Next
+    End Sub
+
     <Fact>
     Public Sub Job12_PrintOptions_KeepsTheChoicesAndCancelPrintsNothing()
         PrinterOptions = New PrinterOptionsClass
