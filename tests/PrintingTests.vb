@@ -78,14 +78,56 @@ Public Class PrintingTests
         Return SpanInformationForm
     End Function
 
+    ' The place, size and font size of a screen and of each of its controls, all the way down.
+    Private Shared Function Sizes(c As Control) As List(Of String)
+        Dim l As New List(Of String) From {c.Name & " " & c.Bounds.ToString() & " " & c.Font.Size}
+        For Each k As Control In c.Controls
+            l.AddRange(Sizes(k))
+        Next
+        Return l
+    End Function
+
     <Fact>
     Public Sub Job12_PrintScreen_PreviewsTheSpanScreenAndPutsItBack()
         Dim f = SpanScreen()
-        Dim size = f.Size
-        Assert.True(ClosePreviewWhenShown(Sub() Dialogs.MessagesOf(Sub() f.PrintToolStripMenuItem.PerformClick())))
-        Assert.Equal(size, f.Size)
+        Dim before = Sizes(f)
+        For n = 1 To 2
+            Assert.True(ClosePreviewWhenShown(Sub() Dialogs.MessagesOf(Sub() f.PrintToolStripMenuItem.PerformClick())))
+        Next
+        Assert.Equal(before, Sizes(f))
         Assert.True(f.ToolStrip1.Visible)
         Assert.Null(f.Controls("printTitle"))
+
+        ' the formwork input screen, whose controls grew by each print
+        Dialogs.MessagesOf(Sub() f.FmwkInput.PerformClick())
+        Dim fi As Form = FormworkInputForm
+        before = Sizes(fi)
+        For n = 1 To 2
+            Assert.True(ClosePreviewWhenShown(Sub() Dialogs.MessagesOf(Sub() FormworkInputForm.toolPrint.PerformClick())))
+        Next
+        Assert.Equal(before, Sizes(fi))
+    End Sub
+
+    ' The reinforcement screen at the print size (wider than high, so its fonts grow more than its
+    ' rows): the top span table and the heading above the support table still show their text.
+    <Fact>
+    Public Sub Job12_ReoScreenAtThePrintSize_ShowsItsTopTableAndHeading()
+        Dim t = GetType(ReoPointLoadTests)
+        Dim flags = Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Static
+        t.GetMethod("NewProject", flags).Invoke(Nothing, Nothing)
+        Dim f = CType(t.GetMethod("OpenReo", flags).Invoke(Nothing, Nothing), ReoInput)
+        f.Width = 1076 : f.Height = 750
+        For Each lab As Label In {f.lblSpanNo(1), f.lblSpanLength(1), f.lblNegReo}
+            Dim b As New Drawing.Bitmap(lab.Width, lab.Height)
+            lab.DrawToBitmap(b, New Drawing.Rectangle(0, 0, lab.Width, lab.Height))
+            Dim ink = 0
+            For x = 0 To b.Width - 1
+                For y = 0 To b.Height - 1
+                    If b.GetPixel(x, y).GetBrightness() < 0.3 Then ink += 1
+                Next
+            Next
+            Assert.True(ink > 0, lab.Name & " shows no text")
+        Next
     End Sub
 
     <Fact>
