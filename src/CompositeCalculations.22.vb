@@ -105,7 +105,9 @@ Partial Module CompositeCalculations
             heightfac = (Common.CompAnalOutputForm.picDeflection.Height / 1395) / 1.7
             widthfac = Common.CompAnalOutputForm.picDeflection.Width / 10035
 
-            If TryBendingShear = 1 Then
+            ' The deflected shape is that of the last load position of the deflection run, so it
+            ' is drawn with the last load position only.
+            If TryBendingShear = 1 And EndMoving Then
                 DrawSlabDef()
             End If
 

@@ -25,7 +25,7 @@ Partial Module CompositeCalculations
     Public Sub AnalyseSlab()
         'Composite slab analysis: loads, unit load analyses, patterned load rows, design actions,
         'deflections and the drawing of the analysis results
-        Dim J, k, Pat, NoofPasses As Short
+        Dim J, k, Pat, NoofPasses, Step_Renamed, w, MovPositions As Short
         Dim ConcWt, LiveFac, ShortFac As Double
         Dim Dd(4), Ll(4), Ss(4) As Double
 
@@ -94,6 +94,8 @@ Partial Module CompositeCalculations
             ChangeDist2(n) = SpanLength(n) - SupportWidth(n + 1) / 2
             IeffSlab(n) = ISlab2(n)
             Asup(n) = SupportWidth(n) / 2
+            'no design yet: the deflection takes no support bars from an earlier design
+            AstnegLHS(n) = 0 : AstnegRHS(n) = 0 : AstNegMidspan(n) = 0
         Next n
         Asup(NoofSpans + 1) = SupportWidth(NoofSpans + 1) / 2
 
@@ -109,20 +111,51 @@ Partial Module CompositeCalculations
             Next J
         Next Pat
 
-        StartMoving = True
-        EndMoving = True
         MaximumSaved = True
         MaxDefSaved = False
         NoofMovLds = 0
+        MovPositions = 0
+        For Ln = 1 To NoofPointloads
+            If MovingLoad(Ln) Then
+                'a wheel load is moved in both orientations, MovLdAnalPos + 1 positions each
+                NoofMovLds = NoofMovLds + 1
+                MovPositions = MovLdAnalPos(Ln)
+                If Wheel(Ln) Then MovPositions = MovLdAnalPos(Ln) * 2 + 1
+            End If
+            MaxPunchShear(Ln) = 0
+            MaxPunchShear(Ln + 1) = 0
+        Next Ln
         NoofPasses = 1
         If PointLoadExists Then NoofPasses = 2
-        'Pass 1 gives the bending actions (point loads over their bending widths), pass 2 the shears
-        For TryBendingShear = 1 To NoofPasses
-            Analyse1kPa()
-            AnalyseDeadLoad()
+        'Pass 1 gives the bending actions (point loads over their bending widths), pass 2 the shears.
+        'Each pass moves the moving load from StartPoint to EndPoint twice: the first time keeps the
+        'envelopes, the second draws each position to the scale of the whole envelope
+        For Step_Renamed = 0 To NoofPasses * (2 * MovPositions + 2) - 1
+            TryBendingShear = Step_Renamed \ (2 * MovPositions + 2) + 1
+            w = Step_Renamed Mod (2 * MovPositions + 2)
+            StartMoving = w = 0
+            EndMoving = w = 2 * MovPositions + 1
+            If w Mod (MovPositions + 1) = 0 Then
+                Analyse1kPa()
+                AnalyseDeadLoad()
+            End If
             If PointLoadExists Then
                 For Ln = 1 To NoofPointloads
-                    If MovingLoad(Ln) Then PA(Ln) = StartPoint(Ln)
+                    If MovingLoad(Ln) Then
+                        ThisWheelSpacing = 0
+                        ThisWheelLength = 0
+                        k = w Mod (MovPositions + 1)
+                        If Wheel(Ln) Then
+                            ThisWheelSpacing = WheelWidth(Ln)
+                            ThisWheelLength = WheelLength(Ln)
+                            If k > MovLdAnalPos(Ln) Then
+                                ThisWheelSpacing = WheelLength(Ln)
+                                ThisWheelLength = WheelWidth(Ln)
+                                k = k - MovLdAnalPos(Ln) - 1
+                            End If
+                        End If
+                        PA(Ln) = StartPoint(Ln) + (EndPoint(Ln) - StartPoint(Ln) - ThisWheelSpacing) / MovLdAnalPos(Ln) * k
+                    End If
                 Next Ln
                 TRY_Renamed = 1
                 PTLocation()
@@ -208,22 +241,50 @@ Partial Module CompositeCalculations
                     ShortTerm1ShearLHS(Pat, n) = Dd(3) + Ll(3)
                     ShortTerm1ShearRHS(Pat, n) = Dd(4) + Ll(4)
                 Next Pat
-                'Row 3 + NoofSpans + 1: all spans under service loads
-                k = 3 + NoofSpans + 1
-                NegMomSlabLHS(k, n) = ShortTermNegMomLHS(1, n)
-                NegMomSlabRHS(k, n) = ShortTermNegMomRHS(1, n)
-                ShearSlabLHS(k, n) = ShortTermShearLHS(1, n)
-                ShearSlabRHS(k, n) = ShortTermShearRHS(1, n)
-                'Row 3 + NoofSpans: all spans under dead and imposed loads (deflection)
-                NegMomSlabLHS(k - 1, n) = ShortTerm1NegMomLHS(1, n)
-                NegMomSlabRHS(k - 1, n) = ShortTerm1NegMomRHS(1, n)
-                ShearSlabLHS(k - 1, n) = ShortTerm1ShearLHS(1, n)
-                ShearSlabRHS(k - 1, n) = ShortTerm1ShearRHS(1, n)
+                If w <= MovPositions Then
+                    'Row 3 + NoofSpans + 1: all spans under service loads
+                    k = 3 + NoofSpans + 1
+                    NegMomSlabLHS(k, n) = ShortTermNegMomLHS(1, n)
+                    NegMomSlabRHS(k, n) = ShortTermNegMomRHS(1, n)
+                    ShearSlabLHS(k, n) = ShortTermShearLHS(1, n)
+                    ShearSlabRHS(k, n) = ShortTermShearRHS(1, n)
+                    'Row 3 + NoofSpans: all spans under dead and imposed loads (deflection)
+                    NegMomSlabLHS(k - 1, n) = ShortTerm1NegMomLHS(1, n)
+                    NegMomSlabRHS(k - 1, n) = ShortTerm1NegMomRHS(1, n)
+                    ShearSlabLHS(k - 1, n) = ShortTerm1ShearLHS(1, n)
+                    ShearSlabRHS(k - 1, n) = ShortTerm1ShearRHS(1, n)
+                End If
             Next n
 
-            MaxBMShear()
+            If w <= MovPositions Then MaxBMShear()
+            If TryBendingShear = 2 And w <= MovPositions Then
+                'Punching shear at each point load in each load pattern (FindPunchShearMom): the
+                'largest shear with its moment, on the critical perimeter at half the effective
+                'depth (the concrete above the ribs) from the load
+                For n = 1 To NoofSpans
+                    For J = 1 To NoofPtloadonSpan(n)
+                        k = PtLdNo(n, J)
+                        x1 = PtLPosOnSpan(n, J) / 1000
+                        For TRY_Renamed = 1 To 3 + NoofSpans - 1
+                            W1C = SlabDeadLoad1(n) * DeadLoadFacMax + ImposedLoad(n) * LiveLoadFac * SlabLoad(TRY_Renamed, n)
+                            W2C = SlabDeadLoad2(n) * DeadLoadFacMax + ImposedLoad(n) * LiveLoadFac * SlabLoad(TRY_Renamed, n)
+                            W3C = SlabDeadLoad3(n) * DeadLoadFacMax + ImposedLoad(n) * LiveLoadFac * SlabLoad(TRY_Renamed, n)
+                            FindPunchShearMom()
+                            If Abs(PunchShear) > MaxPunchShear(k) Then
+                                MaxPunchShear(k) = Abs(PunchShear)
+                                MaxCorrMomPunchShear(k) = Abs(PosMomPunchShear)
+                                MaxEffDepPunchShear(k) = SlabDepth(n) - 55
+                                MaxWidthPunchShear(k) = IIf(LineLoad(k), LineLoadWidth(k), LoadWidth(k)) + MaxEffDepPunchShear(k)
+                                MaxPerPunchShear(k) = 2 * (MaxWidthPunchShear(k) + IIf(LineLoad(k), 1000, LoadLength(k)) + MaxEffDepPunchShear(k))
+                                MaxEffDepMomPunchShear(k) = MaxEffDepPunchShear(k)
+                                MaxPerMomPunchShear(k) = MaxPerPunchShear(k)
+                            End If
+                        Next TRY_Renamed
+                    Next J
+                Next n
+            End If
 
-            If TryBendingShear = 1 Then
+            If TryBendingShear = 1 And w = MovPositions Then
                 ProgressformForm.ProgressBar.Value = 50
                 ProgressformForm.Refresh()
                 If DesignStandard = "AS" Then
@@ -240,19 +301,14 @@ Partial Module CompositeCalculations
                             ISlab3(n) = ISlab2(n) * (BandBeamDepth(n + 1) / SlabDepth(n)) ^ 3
                         End If
                     Next n
-                    TryBendingShear = 1
-                    If PointLoadExists Then
-                        TRY_Renamed = 1
-                        PTLocation()
-                    End If
                 Else
                     CalcSlabDef()
                 End If
                 ProgressformForm.ProgressBar.Value = 80
                 ProgressformForm.Refresh()
             End If
-            DrawOutputSlab(DrawOutputSlabPictureType)
-        Next TryBendingShear
+            If w > MovPositions Then DrawOutputSlab(DrawOutputSlabPictureType)
+        Next Step_Renamed
         TryBendingShear = 1
         CompAnalOutputForm.Refresh()
 
@@ -517,8 +573,10 @@ Err_Handler:
                 .Controls("_txtShearCap_" & J).Text = Round(Cap, 2)
                 .Controls("_txtShearOK_" & J).Text = IIf(Cap + 0.000001 > A, "OK", "NOT OK")
             Next J
-            For Ln = 1 To NoofPointloads
+            For Ln = 1 To NewNoofPointLoads
                 .Controls("_txtSecReo_" & Ln).Text = SecReoPtLd(Ln)
+                .Controls("_txtPunchShear_" & Ln).Text = Int(MaxPunchShear(Ln) * 100 + 0.5) / 100
+                .Controls("_txtPunchShearCap_" & Ln).Text = Int(VuPunchShear(Ln) * 100 + 0.5) / 100
             Next Ln
             .panelCover.Visible = False
             .Refresh()
