@@ -646,6 +646,7 @@ Err_Handler:
                 End If
             Next J
             For Ln = 1 To NewNoofPointLoads
+                .Controls("_lblPointLoadNo_" & Ln + 1).Text = Ln
                 .Controls("_txtSecReo_" & Ln).Text = SecReoPtLd(Ln)
                 .Controls("_txtPunchShear_" & Ln).Text = Int(MaxPunchShear(Ln) * 100 + 0.5) / 100
                 .Controls("_txtPunchShearCap_" & Ln).Text = Int(VuPunchShear(Ln) * 100 + 0.5) / 100
