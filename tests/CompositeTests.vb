@@ -33,6 +33,7 @@ Public Class CompositeTests
             AddHandler Closer.Tick, AddressOf CloseBoxes
             Closer.Start()
         End If
+        NoofSpans = 0
         For Each f As Form In Application.OpenForms.Cast(Of Form).ToList()
             f.Close()
         Next
@@ -59,21 +60,30 @@ Public Class CompositeTests
         PointLoadValue(1) = 10 : LoadClass(1) = "Live" : LoadWidth(1) = 200 : LoadLength(1) = 200 : xcoordinate(1) = 4800
         StaticLoad(1) = True : MovingLoad(1) = False : LineLoad(1) = False : Wheel(1) = False
         SpanInformationForm = New SpanInformation
+        SpanInformationForm.Show()
     End Sub
 
-    ' What Calculate on the composite input screen does once its input checks pass.
+    ' Calculate on the composite input screen, clicked.
     Private Shared Sub Calculate()
-        If CompAnalOutputForm Is Nothing Then
-            InitializeCompAnalOutput = False
-            CompAnalOutputForm = New CompAnalOutput
-        End If
-        ShowCompositeinput = 0
-        CALCkcs()
-        BendingDesign = False
-        PreparePictureTypes()
-        PrepareImages()
-        AnalyseSlab()
+        InitializeCompositeInput = False
+        CompositeInputForm = New CompositeInput
+        CompositeInputForm.Show()
+        CompositeInputForm.CompositeCalc.PerformClick()
         Application.DoEvents()
+    End Sub
+
+    ' Each factored row of span n closes at its right support: the left end moment, shear, line
+    ' load and the point loads where they stand give the right end moment.
+    Private Shared Sub AssertRowsClose(n As Integer)
+        Dim ml = Arr("NegMomSlabLHS"), mr = Arr("NegMomSlabRHS"), vl = Arr("ShearSlabLHS"), sl = Arr("SlabLoad")
+        Dim l = SpanLength(n) / 1000
+        For row = 1 To NoofSpans + 2
+            Dim m = CDbl(ml(row, n)) + CDbl(vl(row, n)) * l - (1.25 * SlabDeadLoad2(n) + 1.5 * ImposedLoad(n) * CInt(sl(row, n))) * l ^ 2 / 2 + CDbl(mr(row, n))
+            For j = 1 To NoofPtloadonSpan(n)
+                m -= 1.5 * CInt(sl(row, n)) * PTLOnSpan(n, j) * (l - PtLPosOnSpan(n, j) / 1000)
+            Next
+            Assert.Equal(0, m, 3)
+        Next
     End Sub
 
     Private Shared Function Ink(b As Drawing.Bitmap) As Integer
@@ -102,6 +112,23 @@ Public Class CompositeTests
             Assert.True(Ink(.picStageI.Image) > 500 And Ink(.picDeflection.Image) > 200)
         End With
         Assert.Null(ProgressformForm)
+
+        ' The load made an 8 kN wheel pair (1000 mm apart, both ways) moving over span 3 in 10
+        ' steps: both turns are stepped to the end point, every row closes, and the envelope
+        ' follows the end point.
+        MovingLoad(1) = True : StaticLoad(1) = False : Wheel(1) = True : PointLoadValue(1) = 8
+        StartPoint(1) = 6700 : EndPoint(1) = 7700 : MovLdAnalPos(1) = 10 : WheelWidth(1) = 1000 : WheelLength(1) = 1000
+        Calculate()
+        Dim near = CDbl(Arr("MaxSlabPosMom")(3))
+        EndPoint(1) = 9400
+        Calculate()
+        Assert.Empty(Msgs)
+        Assert.Equal(9400 - 1000, PA(1), 3)
+        Assert.Equal(2, NoofPtloadonSpan(3))
+        For n = 1 To 3
+            AssertRowsClose(n)
+        Next
+        Assert.True(CDbl(Arr("MaxSlabPosMom")(3)) > near + 0.5)
     End Sub
 
     <Fact>
@@ -127,8 +154,21 @@ Public Class CompositeTests
             Next
             Assert.Equal("OK", .Controls("_txtNegMomOK_2").Text)
             Assert.True(CDbl(.Controls("_txtNegMomCap_2").Text) > CDbl(.Controls("_txtNegMom_2").Text))
+            ' punching shear of the point load: its shear and capacity, the capacity the larger
+            Assert.InRange(CDbl(.Controls("_txtPunchShear_1").Text), 1.0, CDbl(.Controls("_txtPunchShearCap_1").Text) - 1)
         End With
         Assert.Empty(Msgs)
+
+        ' A bigger load over a thinner slab fails in punching.
+        Dim shear = CDbl(CompDesignForm.Controls("_txtPunchShear_1").Text)
+        PointLoadValue(1) = 150 : SlabDepth(2) = 110 : xcoordinate(1) = 3600
+        Calculate()
+        CompAnalOutputForm.CompDesignButton.PerformClick()
+        Application.DoEvents()
+        TabulatedOutput()
+        Assert.True(CDbl(CompDesignForm.Controls("_txtPunchShear_1").Text) > shear)
+        Assert.True(CDbl(CompDesignForm.Controls("_txtPunchShear_1").Text) > CDbl(CompDesignForm.Controls("_txtPunchShearCap_1").Text))
+        Assert.Equal("Design not OK", CompAnalOutputForm.LblDesignResult.Text)
     End Sub
 
     <Fact>
@@ -157,6 +197,12 @@ Public Class CompositeTests
         NewProject(False)
         Calculate()
         Dim before = CDbl(Arr("MaxSlabPosMom")(2))
+        Dim first = {MaxSlabDef(1), MaxSlabDef(2), MaxSlabDef(3), CDbl(Arr("MaxSlabNegMomRHS")(1)), CDbl(Arr("MaxSlabNegMomRHS")(2))}
+        ' after a design, the same input gives the same figures
+        CompAnalOutputForm.CompDesignButton.PerformClick()
+        Application.DoEvents()
+        Calculate()
+        Assert.Equal(first, {MaxSlabDef(1), MaxSlabDef(2), MaxSlabDef(3), CDbl(Arr("MaxSlabNegMomRHS")(1)), CDbl(Arr("MaxSlabNegMomRHS")(2))})
         ImposedLoad(2) = 6
         Calculate()
         Assert.True(CDbl(Arr("MaxSlabPosMom")(2)) > before + 1)
