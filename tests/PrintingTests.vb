@@ -303,6 +303,9 @@ Public Class PrintingTests
         t.GetMethod("Calculate", flags).Invoke(Nothing, Nothing)
         Dialogs.MessagesOf(Sub() CompAnalOutputForm.CompDesignButton.PerformClick())
         Application.DoEvents()
+        ' the next span screen is the main screen's own again
+        SpanInformationForm.Dispose()
+        SpanInformationForm = JalroLia.My.MyProject.Forms.SpanInformation
         Return CompAnalOutputForm
     End Function
 
