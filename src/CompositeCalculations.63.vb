@@ -329,7 +329,7 @@ Err_Handler:
         'Slab design calculations - Australian Standard AS3600, built as SlabDesignBS is:
         'capacities at midspan and supports, shear, deflection, then the design checks
         Dim B1, Dn, D, C, a, Mu, Phi, Alpha2Fac, Gamma, Fsy, AsMin, Beta1 As Double
-        Dim MStar, AsProv, AsMesh, Lhs, Rhs, ML, VL, M, W, VR, x, Tsh, Tysh, Tyst, Tysec, T, KFac, Worst As Double
+        Dim MStar, AsProv, AsMesh, Lhs, Rhs, ML, VL, M, VR, x, Tsh, Tysh, Tyst, Tysec, T, KFac, Worst, DF, LF, Xz(3), Wz(3) As Double
         Dim J, S, B As Short
         Dim TotalLength As Single
 
@@ -375,9 +375,10 @@ Err_Handler:
         'bars and ductile mesh add their yield forces. Checked at 101 sections of the span;
         'stations 0, L/5 .. L in 1 to 6 and the critical cross section (the highest ratio of
         'moment to capacity) in 7. k = 1 design loads, k = 2 service loads for the deck slip
-        'check (phi 1). The moment between the supports is the parabola of the uniform load
-        'giving the pattern's LHS moment and shear and the span's maximum moment. Hr (kPa) and
-        'Mew follow the decking's coating as the span input's coating options set them.
+        'check (phi 1). The moment at each section is taken by statics from the governing
+        'pattern's LHS moment and shear, its three line load zones and the point loads where that
+        'pattern put them, as FindPunchShearMom does. Hr (kPa) and Mew follow the decking's
+        'coating as the span input's coating options set them.
         Hr = IIf(Coating = 1, 140, 210) : Mew = IIf(Coating = 1, 0.36, 0.5)
         Tysh = 1620 * BMT * 550 / 1000
         For n = 1 To NoofSpans
@@ -396,15 +397,35 @@ Err_Handler:
             MewLeft(n) = IIf(n = 1 OrElse RHSDeckEnd(n - 1) = 1, Mew, 0)
             MewRight(n) = IIf(n = NoofSpans OrElse RHSDeckEnd(n) = 1, Mew, 0)
             PhiPosMom(n) = 0.8
+            Xz(1) = ChangeDist1(n) : Xz(2) = ChangeDist2(n) : Xz(3) = SpanLength(n)
             For k As Short = 1 To 2
-                If k = 1 Then
-                    ML = NegMomLHSPosMom(n) : VL = ShearSlabLHSPosMom(n) : M = MaxSlabPosMom(n) : Phi = PhiPosMom(n)
-                Else
-                    ML = MaxSlabPosMomShortTermNegMomLHS(n) : VL = MaxSlabPosMomShortTermShearLHS(n) : M = MaxSlabPosMomShortTerm(n) : Phi = 1
+                If PointLoadExists Then
+                    For Ln = 1 To NoofPointloads
+                        PA(Ln) = IIf(k = 1, SavePosMomMaxPA(n, Ln), SavePosMomMaxShortPA(n, Ln))
+                        If Wheel(Ln) Then
+                            ThisWheelLength = IIf(k = 1, SavePosMomMaxPA(n, NoofPointloads + 1), SavePosMomMaxShortPA(n, NoofPointloads + 1))
+                            ThisWheelSpacing = IIf(k = 1, SavePosMomMaxPA(n, NoofPointloads + 2), SavePosMomMaxShortPA(n, NoofPointloads + 2))
+                        End If
+                    Next Ln
+                    PTLocation()
                 End If
-                W = 0
-                If M > ML And VL > 0 Then W = VL ^ 2 / 2 / (M - ML) Else VL = 0 : ML = M
-                VR = W * SpanLength(n) / 1000 - VL
+                If k = 1 Then
+                    ML = NegMomLHSPosMom(n) : VL = ShearSlabLHSPosMom(n) : Phi = PhiPosMom(n)
+                    DF = IIf(DeadLdFacMaxPosMom(n) = 1, DeadLoadFacMax, DeadLoadFacMin) : LF = LiveLoadFac * MaxLoadSpanPosMom(n)
+                Else
+                    ML = MaxSlabPosMomShortTermNegMomLHS(n) : VL = MaxSlabPosMomShortTermShearLHS(n) : Phi = 1
+                    DF = 1 : LF = ShortTermFac(n) * MaxMaxShortTermLiveLoad(n)
+                End If
+                Wz(1) = SlabDeadLoad1(n) * DF + ImposedLoad(n) * LF
+                Wz(2) = SlabDeadLoad2(n) * DF + ImposedLoad(n) * LF
+                Wz(3) = SlabDeadLoad3(n) * DF + ImposedLoad(n) * LF
+                VR = -VL
+                For J = 1 To 3
+                    VR = VR + Wz(J) * (Xz(J) - Xz(J - 1)) / 1000
+                Next J
+                For J = 1 To NoofPtloadonSpan(n)
+                    VR = VR + IIf(LoadClass(PtLdNo(n, J)) = "Dead", DF, LF) * PTLOnSpan(n, J)
+                Next J
                 Worst = -1.0E+30
                 For S = 0 To 100
                     x = SpanLength(n) * S / 100
@@ -420,7 +441,13 @@ Err_Handler:
                     If T > 0 Then C = (Tsh * Dn + Tyst * (SlabDepth(n) - PosReoEffDepth(n)) + Tysec * 50) / T
                     a = T / (alpha2(n) * ConcStrength(n))
                     Mu = Phi * (T * (SlabDepth(n) - C - a / 2) / 1000 + KFac * 11.6 * BMT)
-                    M = ML + VL * x / 1000 - W * (x / 1000) ^ 2 / 2
+                    M = ML + VL * x / 1000
+                    For J = 1 To 3
+                        If x > Xz(J - 1) Then M = M - Wz(J) * (Min(x, Xz(J)) - Xz(J - 1)) / 1000 * (x - (Min(x, Xz(J)) + Xz(J - 1)) / 2) / 1000
+                    Next J
+                    For J = 1 To NoofPtloadonSpan(n)
+                        If PtLPosOnSpan(n, J) < x Then M = M - IIf(LoadClass(PtLdNo(n, J)) = "Dead", DF, LF) * PTLOnSpan(n, J) * (x - PtLPosOnSpan(n, J)) / 1000
+                    Next J
                     For J = 1 To 2
                         B = 0
                         If J = 1 And S Mod 20 = 0 Then B = S / 20 + 1

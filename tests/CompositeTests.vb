@@ -167,6 +167,13 @@ Public Class CompositeTests
             Assert.InRange(CDbl(.Controls("_txtPunchShear_1").Text), 1.0, CDbl(.Controls("_txtPunchShearCap_1").Text) - 1)
         End With
         Assert.Empty(Msgs)
+        ' the moments at the stations close at the right support: minus the pattern's right end
+        ' moment, 0 at the end support
+        Dim stations = Arr("SaveMposSlab"), right = Arr("NegMomRHSPosMom")
+        For n = 1 To 3
+            Assert.Equal(-CDbl(right(n)), CDbl(stations(n, 6)), 2)
+        Next
+        Assert.Equal(0, CDbl(stations(3, 6)), 3)
         Dim shear = CDbl(CompDesignForm.Controls("_txtPunchShear_1").Text)
         ' a thinner slab: less capacity against deck slip, other crack control bars
         Dim cap = CompDesignForm.Controls("_txtPosMomCapDef_1").Text, bars = CompDesignForm.Controls("_txtSlabFlexCrack_2").Text
@@ -186,6 +193,17 @@ Public Class CompositeTests
         Assert.True(CDbl(CompDesignForm.Controls("_txtPunchShear_1").Text) > shear)
         Assert.True(CDbl(CompDesignForm.Controls("_txtPunchShear_1").Text) > CDbl(CompDesignForm.Controls("_txtPunchShearCap_1").Text))
         Assert.Equal("Design not OK", CompAnalOutputForm.LblDesignResult.Text)
+
+        ' A load near the sheet end of span 1: the section under it governs, with the analysis's
+        ' moment there, and fails where the capacity is still low.
+        For n = 0 To 3 : SlabDepth(n) = 150 : Next
+        PointLoadValue(1) = 30 : xcoordinate(1) = 600
+        Calculate()
+        CompAnalOutputForm.CompDesignButton.PerformClick()
+        TabulatedOutput()
+        Assert.Equal(600, CDbl(Arr("CCSPosMom")(1)), 3)
+        Assert.Equal(CDbl(Arr("MaxSlabPosMom")(1)), CDbl(Arr("PosMomCCS")(1)), 2)
+        Assert.Equal("NOT OK", CompDesignForm.Controls("_txtPosMomOK_1").Text)
     End Sub
 
     <Fact>
