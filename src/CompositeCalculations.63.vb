@@ -329,7 +329,7 @@ Err_Handler:
         'Slab design calculations - Australian Standard AS3600, built as SlabDesignBS is:
         'capacities at midspan and supports, shear, deflection, then the design checks
         Dim B1, Dn, D, C, a, Mu, Phi, Alpha2Fac, Gamma, Fsy, AsMin, Beta1 As Double
-        Dim MStar, AsProv, AsMesh, Lhs, Rhs, ML, VL, M, VR, x, Tsh, Tysh, Tyst, Tysec, T, KFac, Worst, DF, LF, Xz(3), Wz(3) As Double
+        Dim MStar, AsProv, AsMesh, Lhs, Rhs, ML, VL, M, VR, x, Tsh, Tysh, Tyst, Tysec, T, KFac, Worst, Key, DF, LF, Xz(3), Wz(3) As Double
         Dim J, S, B As Short
         Dim TotalLength As Single
 
@@ -372,13 +372,13 @@ Err_Handler:
         'the friction Mew on the reaction of the support where the sheet ends, up to its yield
         'force (1620 mm2/m per mm BMT at 550 MPa); the sheeting keeps K times its own moment
         'capacity (11.6 kNm/m per mm BMT), K = 1.25 (1 - Tsh / Tysh) up to 1. Effective bottom
-        'bars and ductile mesh add their yield forces. Checked at 101 sections of the span;
-        'stations 0, L/5 .. L in 1 to 6 and the critical cross section (the highest ratio of
-        'moment to capacity) in 7. k = 1 design loads, k = 2 service loads for the deck slip
-        'check (phi 1). The moment at each section is taken by statics from the governing
-        'pattern's LHS moment and shear, its three line load zones and the point loads where that
-        'pattern put them, as FindPunchShearMom does. Hr (kPa) and Mew follow the decking's
-        'coating as the span input's coating options set them.
+        'bars and ductile mesh add their yield forces. Checked at 101 sections of the span and
+        'under each point load; stations 0, L/5 .. L in 1 to 6 and the critical cross section in 7:
+        'where the moment exceeds the capacity the most, else the highest ratio of moment to
+        'capacity. k = 1 design loads, k = 2 service loads for the deck slip check (phi 1). The moment at each section is taken by statics from the
+        'governing pattern's LHS moment and shear, its three line load zones and the point loads
+        'where that pattern put them, as FindPunchShearMom does. Hr (kPa) and Mew follow the
+        'decking's coating as the span input's coating options set them.
         Hr = IIf(Coating = 1, 140, 210) : Mew = IIf(Coating = 1, 0.36, 0.5)
         Tysh = 1620 * BMT * 550 / 1000
         For n = 1 To NoofSpans
@@ -427,8 +427,9 @@ Err_Handler:
                     VR = VR + IIf(LoadClass(PtLdNo(n, J)) = "Dead", DF, LF) * PTLOnSpan(n, J)
                 Next J
                 Worst = -1.0E+30
-                For S = 0 To 100
+                For S = 0 To 100 + NoofPtloadonSpan(n)
                     x = SpanLength(n) * S / 100
+                    If S > 100 Then x = PtLPosOnSpan(n, S - 100)
                     Tsh = Min(Hr * (Lhs + x) / 1000 + MewLeft(n) * VL, Hr * (SpanLength(n) - x + Rhs) / 1000 + MewRight(n) * VR)
                     Tsh = Max(0, Min(Tysh, Tsh))
                     Tyst = 0
@@ -448,10 +449,11 @@ Err_Handler:
                     For J = 1 To NoofPtloadonSpan(n)
                         If PtLPosOnSpan(n, J) < x Then M = M - IIf(LoadClass(PtLdNo(n, J)) = "Dead", DF, LF) * PTLOnSpan(n, J) * (x - PtLPosOnSpan(n, J)) / 1000
                     Next J
+                    Key = IIf(M > Mu, 1000 + M - Mu, M / Mu)
                     For J = 1 To 2
                         B = 0
-                        If J = 1 And S Mod 20 = 0 Then B = S / 20 + 1
-                        If J = 2 And M / Mu > Worst Then B = 7
+                        If J = 1 And S Mod 20 = 0 And S <= 100 Then B = S / 20 + 1
+                        If J = 2 And Key > Worst Then B = 7
                         If B > 0 And k = 2 Then SaveMposSlabDef(n, B) = M
                         If B > 0 And k = 1 Then
                             SaveTsh(n, B) = Tsh : SaveTysh(n, B) = Tysh : SaveTyst(n, B) = Tyst : SaveTysec(n, B) = Tysec : SaveT(n, B) = T
@@ -459,8 +461,8 @@ Err_Handler:
                             SavePhimuo(n, B) = Mu : SaveMposSlab(n, B) = M
                         End If
                     Next J
-                    If M / Mu > Worst Then
-                        Worst = M / Mu
+                    If Key > Worst Then
+                        Worst = Key
                         If k = 1 Then
                             CCSPosMom(n) = x : PosMomCCS(n) = M : PosMomCapCCS(n) = Mu
                         Else

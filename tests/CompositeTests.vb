@@ -194,14 +194,14 @@ Public Class CompositeTests
         Assert.True(CDbl(CompDesignForm.Controls("_txtPunchShear_1").Text) > CDbl(CompDesignForm.Controls("_txtPunchShearCap_1").Text))
         Assert.Equal("Design not OK", CompAnalOutputForm.LblDesignResult.Text)
 
-        ' A load near the sheet end of span 1: the section under it governs, with the analysis's
-        ' moment there, and fails where the capacity is still low.
+        ' A load near the sheet end of span 1, between two stations: the section under it governs,
+        ' with the analysis's moment there, and fails where the capacity is still low.
         For n = 0 To 3 : SlabDepth(n) = 150 : Next
-        PointLoadValue(1) = 30 : xcoordinate(1) = 600
+        PointLoadValue(1) = 30 : xcoordinate(1) = 620
         Calculate()
         CompAnalOutputForm.CompDesignButton.PerformClick()
         TabulatedOutput()
-        Assert.Equal(600, CDbl(Arr("CCSPosMom")(1)), 3)
+        Assert.Equal(620, CDbl(Arr("CCSPosMom")(1)), 3)
         Assert.Equal(CDbl(Arr("MaxSlabPosMom")(1)), CDbl(Arr("PosMomCCS")(1)), 2)
         Assert.Equal("NOT OK", CompDesignForm.Controls("_txtPosMomOK_1").Text)
     End Sub
