@@ -332,6 +332,7 @@ Err_Handler:
         Dim MStar, AsProv, AsMesh, Lhs, Rhs, ML, VL, M, VR, x, Tsh, Tysh, Tyst, Tysec, T, KFac, Worst, Key, DF, LF, Xz(3), Wz(3) As Double
         Dim J, S, B As Short
         Dim TotalLength As Single
+        Dim Saved(,) As Single
 
         On Error GoTo Err_Handler
         CompAnalOutputForm.CompDesignButton.Visible = False
@@ -400,12 +401,10 @@ Err_Handler:
             Xz(1) = ChangeDist1(n) : Xz(2) = ChangeDist2(n) : Xz(3) = SpanLength(n)
             For k As Short = 1 To 2
                 If PointLoadExists Then
+                    Saved = IIf(k = 1, SavePosMomMaxPA, SavePosMomMaxShortPA)
                     For Ln = 1 To NoofPointloads
-                        PA(Ln) = IIf(k = 1, SavePosMomMaxPA(n, Ln), SavePosMomMaxShortPA(n, Ln))
-                        If Wheel(Ln) Then
-                            ThisWheelLength = IIf(k = 1, SavePosMomMaxPA(n, NoofPointloads + 1), SavePosMomMaxShortPA(n, NoofPointloads + 1))
-                            ThisWheelSpacing = IIf(k = 1, SavePosMomMaxPA(n, NoofPointloads + 2), SavePosMomMaxShortPA(n, NoofPointloads + 2))
-                        End If
+                        PA(Ln) = Saved(n, Ln)
+                        If Wheel(Ln) Then ThisWheelLength = Saved(n, NoofPointloads + 1) : ThisWheelSpacing = Saved(n, NoofPointloads + 2)
                     Next Ln
                     PTLocation()
                 End If
