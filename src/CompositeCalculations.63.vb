@@ -96,6 +96,7 @@ Partial Module CompositeCalculations
             Asup(n) = SupportWidth(n) / 2
             'no design yet: the deflection takes no support bars from an earlier design
             AstnegLHS(n) = 0 : AstnegRHS(n) = 0 : AstNegMidspan(n) = 0
+            AstNegBandBeamLHS(n) = 0 : AstNegBandBeamRHS(n) = 0
         Next n
         Asup(NoofSpans + 1) = SupportWidth(NoofSpans + 1) / 2
 
@@ -111,7 +112,6 @@ Partial Module CompositeCalculations
             Next J
         Next Pat
 
-        MaximumSaved = True
         MaxDefSaved = False
         NoofMovLds = 0
         MovPositions = 0
@@ -135,6 +135,9 @@ Partial Module CompositeCalculations
             w = Step_Renamed Mod (2 * MovPositions + 2)
             StartMoving = w = 0
             EndMoving = w = 2 * MovPositions + 1
+            'with a moving load, MomentRE redistributes the support moments of the whole envelope over
+            'pass 1's first sweep, then searches the redistributed positive moments over its second
+            MaximumSaved = NoofMovLds = 0 Or w > MovPositions
             If w Mod (MovPositions + 1) = 0 Then
                 Analyse1kPa()
                 AnalyseDeadLoad()
@@ -163,6 +166,21 @@ Partial Module CompositeCalculations
                 AnalysePointLoad()
                 AnalyseDead = False
                 AnalysePointLoad()
+                'the moving load's figures at this position, where the audit reads them: row w + 1, or
+                'w * 2 + 1 for a wheel and w * 2 + 2 for its partner (the turned wheels' rows follow)
+                k = w Mod (MovPositions + 1) + 1
+                If LinkedLoad(2) > 0 Then k = 2 * k - 1
+                If NoofMovLds > 0 And k + Sign(LinkedLoad(2)) <= UBound(SaveNegMomPtMovLHS, 1) Then
+                    For J = 0 To Sign(LinkedLoad(2))
+                        Pat = IIf(J = 0, MovingLoad1, MovingLoad2)
+                        For n = 1 To NoofSpans
+                            SaveNegMomPtMovLHS(k + J, n, TryBendingShear) = NegativeMomentPtLHS(Pat, n)
+                            SaveNegMomPtMovRHS(k + J, n, TryBendingShear) = NegativeMomentPtRHS(Pat, n)
+                            SaveShearPtMovLHS(k + J, n, TryBendingShear) = ShearForcePtLHS(Pat, n)
+                            SaveShearPtMovRHS(k + J, n, TryBendingShear) = ShearForcePtRHS(Pat, n)
+                        Next n
+                    Next J
+                End If
             End If
             ProgressformForm.ProgressBar.Value = 20 + 20 * (TryBendingShear - 1)
             ProgressformForm.Refresh()
@@ -256,7 +274,18 @@ Partial Module CompositeCalculations
                 End If
             Next n
 
-            If w <= MovPositions Then MaxBMShear()
+            If w <= MovPositions Then
+                MaxBMShear()
+            ElseIf MomRedist = 1 And TryBendingShear = 1 And NoofMovLds > 0 Then
+                If w = MovPositions + 1 Then
+                    'the redistributed search starts from the elastic maxima of the whole envelope
+                    For n = 1 To NoofSpans
+                        MaxSlabPosMomRedist(n) = MaxSlabPosMom(n) : MinSlabPosMomRedist(n) = MaxSlabPosMom(n)
+                        NegMomLHSPosMomRedist(n) = NegMomLHSPosMom(n) : ShearSlabLHSPosMomRedist(n) = ShearSlabLHSPosMom(n)
+                    Next n
+                End If
+                MomentRE()
+            End If
             If TryBendingShear = 2 And w <= MovPositions Then
                 'Punching shear at each point load in each load pattern (FindPunchShearMom): the
                 'largest shear with its moment, on the critical perimeter at half the effective
@@ -284,7 +313,10 @@ Partial Module CompositeCalculations
                 Next n
             End If
 
-            If TryBendingShear = 1 And w = MovPositions Then
+            'the cracked deflection after the last analysis of pass 1: with redistribution and a moving
+            'load, after the redistributed search of the second sweep (MomentRE's deflection loads
+            'would overwrite it), then the drawing goes on at the last position
+            If TryBendingShear = 1 And w = IIf(MomRedist = 1 And NoofMovLds > 0, 2 * MovPositions + 1, MovPositions) Then
                 ProgressformForm.ProgressBar.Value = 50
                 ProgressformForm.Refresh()
                 If DesignStandard = "AS" Then
@@ -306,6 +338,10 @@ Partial Module CompositeCalculations
                 End If
                 ProgressformForm.ProgressBar.Value = 80
                 ProgressformForm.Refresh()
+                If w > MovPositions Then
+                    TryBendingShear = 1 : StartMoving = False : EndMoving = True : TRY_Renamed = 1
+                    PTLocation()
+                End If
             End If
             If w > MovPositions Then DrawOutputSlab(DrawOutputSlabPictureType)
         Next Step_Renamed
@@ -329,7 +365,7 @@ Err_Handler:
         'Slab design calculations - Australian Standard AS3600, built as SlabDesignBS is:
         'capacities at midspan and supports, shear, deflection, then the design checks
         Dim B1, Dn, D, C, a, Mu, Phi, Alpha2Fac, Gamma, Fsy, AsMin, Beta1 As Double
-        Dim MStar, AsProv, AsMesh, Lhs, Rhs, ML, VL, M, VR, x, Tsh, Tysh, Tyst, Tysec, T, KFac, Worst, Key, DF, LF, Xz(3), Wz(3) As Double
+        Dim Dp, MStar, AsProv, AsMesh, Lhs, Rhs, ML, VL, M, VR, x, Tsh, Tysh, Tyst, Tysec, T, KFac, Worst, Key, DF, LF, Gt, Qt, Xz(3), Wz(3) As Double
         Dim J, S, B As Short
         Dim TotalLength As Single
         Dim Saved(,) As Single
@@ -411,6 +447,19 @@ Err_Handler:
                 If k = 1 Then
                     ML = NegMomLHSPosMom(n) : VL = ShearSlabLHSPosMom(n) : Phi = PhiPosMom(n)
                     DF = IIf(DeadLdFacMaxPosMom(n) = 1, DeadLoadFacMax, DeadLoadFacMin) : LF = LiveLoadFac * MaxLoadSpanPosMom(n)
+                    'with redistribution, the pattern MomentRE kept for the redistributed positive moment
+                    '(where it did not keep its elastic seed): its LHS moment and shear and its loads; its
+                    'rows carry DeadLoadFacMax or DeadLoadFacMin, and its end shears tell which
+                    If MomRedist = 1 And MaxSlabPosMomRedist(n) <> MaxSlabPosMom(n) Then
+                        ML = NegMomLHSPosMomRedist(n) : VL = ShearSlabLHSPosMomRedist(n)
+                        DF = DeadLoadFacMax : LF = LiveLoadFac * LoadSpanPosMom(n)
+                        Gt = (SlabDeadLoad1(n) * Xz(1) + SlabDeadLoad2(n) * (Xz(2) - Xz(1)) + SlabDeadLoad3(n) * (Xz(3) - Xz(2))) / 1000
+                        Qt = ImposedLoad(n) * LF * SpanLength(n) / 1000
+                        For J = 1 To NoofPtloadonSpan(n)
+                            If LoadClass(PtLdNo(n, J)) = "Dead" Then Gt = Gt + PTLOnSpan(n, J) Else Qt = Qt + LF * PTLOnSpan(n, J)
+                        Next J
+                        If Abs(VL + ShearSlabRHSPosMomRedist(n) - Qt - DeadLoadFacMin * Gt) < Abs(VL + ShearSlabRHSPosMomRedist(n) - Qt - DeadLoadFacMax * Gt) Then DF = DeadLoadFacMin
+                    End If
                 Else
                     ML = MaxSlabPosMomShortTermNegMomLHS(n) : VL = MaxSlabPosMomShortTermShearLHS(n) : Phi = 1
                     DF = 1 : LF = ShortTermFac(n) * MaxMaxShortTermLiveLoad(n)
@@ -472,48 +521,68 @@ Err_Handler:
             Next k
         Next n
 
-        '*****Negative moments at the supports (LHS of spans 2.., RHS of spans ..NoofSpans-1)
+        '*****Negative moments at the supports (LHS of spans 2.., RHS of spans ..NoofSpans-1): the
+        'slab section (Sect = 0) with the slab depth, and with band beams the band section (Sect = 1)
+        'with the band depth at the support centreline under the centreline support moment
         For n = 1 To NoofSpans
             Gamma = Min(0.85, Max(0.67, 1.05 - 0.007 * ConcStrength(n)))
             For k As Short = 1 To 2
                 If (k = 1 And n > 1) Or (k = 2 And n < NoofSpans) Then
                     J = n + k - 1
-                    C = SlabDepth(n) - NegReoCentre(J)
-                    Fsy = NegReoStrength(J)
-                    If Fsy = 0 Then Fsy = 500
-                    Phi = 0.8
-                    If NegReoDuctility(J) = "Low" Then Phi = 0.64
-                    If k = 1 Then MStar = -MaxSlabDesNegMomLHS(n) Else MStar = MaxSlabDesNegMomRHS(n)
-                    If MomRedist = 1 Then
-                        If k = 1 Then MStar = -MaxSlabDesNegMomRedistLHS(n) Else MStar = MaxSlabDesNegMomRedistRHS(n)
-                    End If
-                    If MStar < 0 Then MStar = 0
-                    'required area from the rectangular stress block, at least the minimum
-                    AsMin = 0.24 * (SlabDepth(n) / C) ^ 2 * 0.6 * Sqrt(ConcStrength(n)) / Fsy * 1000 * C
-                    Beta1 = C * C - 2 * MStar * 1000000.0# / Phi / (alpha2(n) * ConcStrength(n) * 1000)
-                    If Beta1 >= 0 Then
-                        a = C - Sqrt(Beta1)
-                        AsProv = alpha2(n) * ConcStrength(n) * 1000 * a / Fsy
-                        If AsProv < AsMin Then AsProv = AsMin
-                    Else
-                        msg = MsgBox("Compression reinforcement needed at support " & J & ". Increase slab depth/concrete strength or reduce span/load and try again.", , "Obsatra JalroLia® Slab Designer™")
-                        AsProv = 0
-                    End If
-                    Mu = 0
-                    If NegReoArea(J) > 0 Then
-                        If (k = 1 And Asup(n) <= NegReoEffRHS(J)) Or (k = 2 And Asup(J) <= NegReoEffLHS(J)) Then
-                            a = NegReoArea(J) * Fsy / (alpha2(n) * ConcStrength(n) * 1000)
-                            Mu = Phi * NegReoArea(J) * Fsy * (C - a / 2) / 1000 / 1000
-                            If NegReoArea(J) > AsProv Then AsProv = NegReoArea(J)
+                    For Sect As Short = 0 To If(BandBeam = clsBandBeam.Yes, 1S, 0S)
+                        Dp = If(Sect = 0, SlabDepth(n), BandBeamDepth(J))
+                        C = Dp - NegReoCentre(J)
+                        Fsy = NegReoStrength(J)
+                        If Fsy = 0 Then Fsy = 500
+                        Phi = 0.8
+                        If NegReoDuctility(J) = "Low" Then Phi = 0.64
+                        If Sect = 0 Then
+                            If k = 1 Then MStar = -MaxSlabDesNegMomLHS(n) Else MStar = MaxSlabDesNegMomRHS(n)
+                            If MomRedist = 1 Then
+                                If k = 1 Then MStar = -MaxSlabDesNegMomRedistLHS(n) Else MStar = MaxSlabDesNegMomRedistRHS(n)
+                            End If
+                        ElseIf k = 1 Then
+                            MaxBeamDesNegMomLHS(n) = MaxSlabNegMomLHS(n) : MaxBeamDesNegMomRedistLHS(n) = MaxSlabNegMomRedistLHS(n)
+                            MStar = -If(MomRedist = 1, MaxBeamDesNegMomRedistLHS(n), MaxBeamDesNegMomLHS(n))
                         Else
-                            msg = MsgBox("Negative reinforcement ineffective where needed. Increase length of reinforcement.", , "Obsatra JalroLia® Slab Designer™")
+                            MaxBeamDesNegMomRHS(n) = MaxSlabNegMomRHS(n) : MaxBeamDesNegMomRedistRHS(n) = MaxSlabNegMomRedistRHS(n)
+                            MStar = If(MomRedist = 1, MaxBeamDesNegMomRedistRHS(n), MaxBeamDesNegMomRHS(n))
                         End If
-                    End If
-                    If k = 1 Then
-                        AstnegLHS(n) = AsProv : MNegLHS(n) = Mu : SaveKuNegLHS(n) = a / Gamma / C
-                    Else
-                        AstnegRHS(n) = AsProv : MNegRHS(n) = Mu : SaveKuNegRHS(n) = a / Gamma / C
-                    End If
+                        If MStar < 0 Then MStar = 0
+                        'required area from the rectangular stress block, at least the minimum
+                        AsMin = 0.24 * (Dp / C) ^ 2 * 0.6 * Sqrt(ConcStrength(n)) / Fsy * 1000 * C
+                        Beta1 = C * C - 2 * MStar * 1000000.0# / Phi / (alpha2(n) * ConcStrength(n) * 1000)
+                        If Beta1 >= 0 Then
+                            a = C - Sqrt(Beta1)
+                            AsProv = alpha2(n) * ConcStrength(n) * 1000 * a / Fsy
+                            If AsProv < AsMin Then AsProv = AsMin
+                        Else
+                            msg = MsgBox("Compression reinforcement needed at support " & J & ". Increase slab depth/concrete strength or reduce span/load and try again.", , "Obsatra JalroLia® Slab Designer™")
+                            AsProv = 0
+                        End If
+                        Mu = 0
+                        If NegReoArea(J) > 0 Then
+                            'the band section lies on the support centreline, which the bars cover
+                            If Sect = 1 OrElse ((k = 1 And Asup(n) <= NegReoEffRHS(J)) Or (k = 2 And Asup(J) <= NegReoEffLHS(J))) Then
+                                a = NegReoArea(J) * Fsy / (alpha2(n) * ConcStrength(n) * 1000)
+                                Mu = Phi * NegReoArea(J) * Fsy * (C - a / 2) / 1000 / 1000
+                                If NegReoArea(J) > AsProv Then AsProv = NegReoArea(J)
+                            Else
+                                msg = MsgBox("Negative reinforcement ineffective where needed. Increase length of reinforcement.", , "Obsatra JalroLia® Slab Designer™")
+                            End If
+                        End If
+                        If Sect = 1 Then
+                            If k = 1 Then
+                                AstNegBandBeamLHS(n) = AsProv : MNegBandBeamLHS(n) = Mu
+                            Else
+                                AstNegBandBeamRHS(n) = AsProv : MNegBandBeamRHS(n) = Mu
+                            End If
+                        ElseIf k = 1 Then
+                            AstnegLHS(n) = AsProv : MNegLHS(n) = Mu : SaveKuNegLHS(n) = a / Gamma / C
+                        Else
+                            AstnegRHS(n) = AsProv : MNegRHS(n) = Mu : SaveKuNegRHS(n) = a / Gamma / C
+                        End If
+                    Next Sect
                 End If
             Next k
             'sagging under the minimum load pattern needs top steel in the span
@@ -528,17 +597,30 @@ Err_Handler:
         'interior supports, the decking at the slab ends
         For n = 1 To NoofSpans
             For k As Short = 1 To 2
-                If k = 1 And n > 1 Then
-                    D = SlabDepth(n) - NegReoCentre(n) : AsProv = AstnegLHS(n)
-                ElseIf k = 2 And n < NoofSpans Then
-                    D = SlabDepth(n) - NegReoCentre(n + 1) : AsProv = AstnegRHS(n)
-                Else
-                    D = SlabDepth(n) - Dn : AsProv = B1
-                End If
-                Beta1 = 1.1 * (1.6 - D / 1000)
-                If Beta1 < 1.1 Then Beta1 = 1.1
-                Mu = 0.7 * Beta1 * D * (AsProv * ConcStrength(n) / (1000 * D)) ^ (1 / 3)
-                If k = 1 Then VucLHS(n) = Mu Else VucRHS(n) = Mu
+                J = n + k - 1
+                'with band beams, the band section at an inner support (Sect = 1): the band depth and
+                'the band's top bar area
+                For Sect As Short = 0 To If(BandBeam = clsBandBeam.Yes And J > 1 And J <= NoofSpans, 1S, 0S)
+                    If Sect = 1 Then
+                        D = BandBeamDepth(J) - NegReoCentre(J) : AsProv = If(k = 1, AstNegBandBeamLHS(n), AstNegBandBeamRHS(n))
+                    ElseIf k = 1 And n > 1 Then
+                        D = SlabDepth(n) - NegReoCentre(n) : AsProv = AstnegLHS(n)
+                    ElseIf k = 2 And n < NoofSpans Then
+                        D = SlabDepth(n) - NegReoCentre(n + 1) : AsProv = AstnegRHS(n)
+                    Else
+                        D = SlabDepth(n) - Dn : AsProv = B1
+                    End If
+                    Beta1 = 1.1 * (1.6 - D / 1000)
+                    If Beta1 < 1.1 Then Beta1 = 1.1
+                    Mu = 0.7 * Beta1 * D * (AsProv * ConcStrength(n) / (1000 * D)) ^ (1 / 3)
+                    If Sect = 1 Then
+                        If k = 1 Then VucBandBeamLHS(n) = Mu Else VucBandBeamRHS(n) = Mu
+                    ElseIf k = 1 Then
+                        VucLHS(n) = Mu
+                    Else
+                        VucRHS(n) = Mu
+                    End If
+                Next Sect
             Next k
             PhiVucPos(n) = 0.7
         Next n
@@ -611,6 +693,9 @@ Err_Handler:
                 For Each Cell As String In {"_txtPosMom_", "_txtPosMomCap_", "_txtPosMomOK_", "_txtShortTermMom_", "_txtPosMomCapDef_", "_txtDef_", "_txtMaxDef1_", "_txtCompositeDefOK_", "_txtAsec_"}
                     If J <= 10 Then .Controls(Cell & J).Visible = J <= NoofSpans
                 Next Cell
+                For Each Cell As String In {"_txtFERReqd_", "_txtFireDesOK_"}
+                    If J <= 10 Then .Controls(Cell & J).Visible = J <= NoofSpans And FireResPeriod > 0
+                Next Cell
                 For Each Cell As String In {"_lblSupportNo_", "_txtNegMom_", "_txtNegReo_", "_txtNegMomCap_", "_txtNegMomOK_", "_txtShear_", "_txtShearCap_", "_txtShearOK_"}
                     .Controls(Cell & J).Visible = J <= NoofSpans + 1
                 Next Cell
@@ -634,7 +719,10 @@ Err_Handler:
                     .Controls("_txtFireDesOK_" & n).Text = IIf(FERArea(n) = 0 Or AstPosFire(n) <= FERArea(n), "OK", "NOT OK")
                 End If
             Next n
-            'supports: the critical side of each support (both sides at the inner ones)
+            'supports: the critical side of each support (both sides at the inner ones); with band
+            'beams the band section's values follow in brackets
+            Dim Band As Boolean = BandBeam = clsBandBeam.Yes
+            Dim AB, CapB, AB2, CapB2 As Double
             For J As Short = 1 To NoofSpans + 1
                 .Controls("_lblSupportNo_" & J).Text = J
                 A = 0 : Cap = 0 : A2 = 0 : Cap2 = 0
@@ -642,10 +730,19 @@ Err_Handler:
                     A = Max(-MaxSlabDesNegMomLHS(J), MaxSlabDesNegMomRHS(J - 1))
                     If MomRedist = 1 Then A = Max(-MaxSlabDesNegMomRedistLHS(J), MaxSlabDesNegMomRedistRHS(J - 1))
                     Cap = Min(MNegLHS(J), MNegRHS(J - 1))
+                    Ok = A <= Cap + 0.000001
+                    msg = Int(Cap * 100 + 0.5) / 100
+                    If Band Then
+                        AB = Max(-MaxBeamDesNegMomLHS(J), MaxBeamDesNegMomRHS(J - 1))
+                        If MomRedist = 1 Then AB = Max(-MaxBeamDesNegMomRedistLHS(J), MaxBeamDesNegMomRedistRHS(J - 1))
+                        CapB = Min(MNegBandBeamLHS(J), MNegBandBeamRHS(J - 1))
+                        Ok = Ok And AB <= CapB + 0.000001
+                        msg = msg & " (" & Int(CapB * 100 + 0.5) / 100 & ")"
+                    End If
                     .Controls("_txtNegMom_" & J).Text = Int(A * 100 + 0.5) / 100
                     .Controls("_txtNegReo_" & J).Text = Int(Max(NegReoArea(J), Max(AstnegLHS(J), AstnegRHS(J - 1))) + 0.5)
-                    .Controls("_txtNegMomCap_" & J).Text = Int(Cap * 100 + 0.5) / 100
-                    .Controls("_txtNegMomOK_" & J).Text = IIf(NegReoArea(J) = 0 Or A <= Cap + 0.000001, "OK", "NOT OK")
+                    .Controls("_txtNegMomCap_" & J).Text = msg
+                    .Controls("_txtNegMomOK_" & J).Text = IIf(NegReoArea(J) = 0 Or Ok, "OK", "NOT OK")
                 End If
                 If J <= NoofSpans Then
                     A = MaxSlabDesShearLHS(J) : Cap = VucLHS(J)
@@ -658,19 +755,38 @@ Err_Handler:
                         A = A2 : Cap = Cap2
                     End If
                 End If
+                Ok = Cap + 0.000001 > A
                 .Controls("_txtShear_" & J).Text = Int(A * 100 + 0.5) / 100
                 .Controls("_txtShearCap_" & J).Text = Int(Cap * 100 + 0.5) / 100
-                .Controls("_txtShearOK_" & J).Text = IIf(Cap + 0.000001 > A, "OK", "NOT OK")
-                'flexural crack control bars: the heavier of the two sides of the support
-                If FlexCrackControl = 1 Then
-                    msg = "N/A"
-                    If J <= NoofSpans Then If FlexBarDiaLHS(J) > 0 Then msg = Int(FlexBarDiaLHS(J)) & "@" & Int(FlexBarSpacingLHS(J) / 5) * 5
-                    If J > 1 Then
-                        If FlexBarDiaRHS(J - 1) > 0 Then
-                            If msg = "N/A" OrElse FlexBarDiaLHS(J) ^ 2 / FlexBarSpacingLHS(J) < FlexBarDiaRHS(J - 1) ^ 2 / FlexBarSpacingRHS(J - 1) Then msg = Int(FlexBarDiaRHS(J - 1)) & "@" & Int(FlexBarSpacingRHS(J - 1) / 5) * 5
-                        End If
+                'band section at an inner support: the centreline shear against the band capacity,
+                'the side with the smaller margin
+                If Band And J > 1 And J <= NoofSpans Then
+                    AB = MaxSlabShearLHS(J) : CapB = VucBandBeamLHS(J)
+                    AB2 = MaxSlabShearRHS(J - 1) : CapB2 = VucBandBeamRHS(J - 1)
+                    If MomRedist = 1 Then AB = MaxSlabShearRedistLHS(J) : AB2 = MaxSlabShearRedistRHS(J - 1)
+                    If CapB2 - AB2 < CapB - AB Then
+                        AB = AB2 : CapB = CapB2
                     End If
-                    .Controls("_txtSlabFlexCrack_" & J).Text = msg
+                    Ok = Ok And CapB + 0.000001 > AB
+                    .Controls("_txtShear_" & J).Text &= " (" & Int(AB * 100 + 0.5) / 100 & ")"
+                    .Controls("_txtShearCap_" & J).Text &= " (" & Int(CapB * 100 + 0.5) / 100 & ")"
+                End If
+                .Controls("_txtShearOK_" & J).Text = IIf(Ok, "OK", "NOT OK")
+                'flexural crack control bars: the heavier of the two sides of the support, for the
+                'slab and (band beams) the band section
+                If FlexCrackControl = 1 Then
+                    For Sect As Short = 0 To If(Band, 1S, 0S)
+                        Dim DiaL() As Short = If(Sect = 0, FlexBarDiaLHS, FlexBarDiaBandBeamLHS), DiaR() As Short = If(Sect = 0, FlexBarDiaRHS, FlexBarDiaBandBeamRHS)
+                        Dim SpL() As Single = If(Sect = 0, FlexBarSpacingLHS, FlexBarSpacingBandBeamLHS), SpR() As Single = If(Sect = 0, FlexBarSpacingRHS, FlexBarSpacingBandBeamRHS)
+                        msg = "N/A"
+                        If J <= NoofSpans Then If DiaL(J) > 0 Then msg = Int(DiaL(J)) & "@" & Int(SpL(J) / 5) * 5
+                        If J > 1 Then
+                            If DiaR(J - 1) > 0 Then
+                                If msg = "N/A" OrElse DiaL(J) ^ 2 / SpL(J) < DiaR(J - 1) ^ 2 / SpR(J - 1) Then msg = Int(DiaR(J - 1)) & "@" & Int(SpR(J - 1) / 5) * 5
+                            End If
+                        End If
+                        .Controls(If(Sect = 0, "_txtSlabFlexCrack_", "_txtBeamFlexCrack_") & J).Text = msg
+                    Next Sect
                 End If
             Next J
             For Ln = 1 To NewNoofPointLoads
