@@ -54,7 +54,7 @@ Public Class CompositeTests
             SpanLength(n) = If(n = 2, 3600, 3000) : SlabDepth(n) = 150 : ConcDens(n) = 2400 : ReoAllow(n) = 0
             SuperDeadLoad(n) = 1 : ImposedLoad(n) = 3 : ConcStrength(n) = 32 : SlabDefCriterion(n) = "Total"
             SlabDefLimit(n) = 250 : ShortTermFac(n) = 0.7 : LongTermFac(n) = 0.4 : kcs(n) = 2 : CombFac(n) = 0.4
-            PosReoArea(n) = 0 : TopDefReoArea(n) = 0 : FERArea(n) = 0 : SpanMeshSize(n) = ""
+            PosReoArea(n) = 0 : TopDefReoArea(n) = 0 : FERArea(n) = 0 : SpanMeshSize(n) = "" : FERStrength(n) = 500
         Next
         NoofPointloads = If(pointLoad, 1, 0) : PointLoadExists = pointLoad
         PointLoadValue(1) = 10 : LoadClass(1) = "Live" : LoadWidth(1) = 200 : LoadLength(1) = 200 : xcoordinate(1) = 4800
@@ -64,12 +64,13 @@ Public Class CompositeTests
         SpanInformationForm.Show()
     End Sub
 
-    ' Calculate on the composite input screen, clicked.
-    Private Shared Sub Calculate()
+    ' Calculate on the composite input screen, clicked; redistribution chosen there first if asked.
+    Private Shared Sub Calculate(Optional redist As Boolean = False)
         InitializeCompositeInput = False
         Dim screen As New CompositeInput
         CompositeInputForm = screen
         screen.Show()
+        If redist Then screen.cmbRedist.SelectedIndex = 0
         screen.CompositeCalc.PerformClick()
         Application.DoEvents()
     End Sub
@@ -281,5 +282,105 @@ Public Class CompositeTests
         Assert.Equal("OK", CompDesignForm.Controls("_txtPosMomOK_2").Text)
         ' the end spans, where the sheets end, fail by partial shear
         Assert.Equal("NOT OK", CompDesignForm.Controls("_txtPosMomOK_1").Text)
+    End Sub
+
+    ' Redistribution chosen on the composite input screen: the design takes the pattern that gave the
+    ' redistributed positive moment, its stations closing at that pattern's right end moment.
+    <Fact>
+    Public Sub RedistributionDesignsTheRedistributedPositiveMoment()
+        NewProject()
+        Calculate(True)
+        Assert.Equal(1, MomRedist)
+        CompAnalOutputForm.CompDesignButton.PerformClick()
+        TabulatedOutput()
+        Dim redist = CDbl(Arr("MaxSlabPosMomRedist")(2))
+        Assert.True(redist > CDbl(Arr("MaxSlabPosMom")(2)) + 1)
+        Assert.Equal(Math.Round(redist, 2), CDbl(CompDesignForm.Controls("_txtPosMom_2").Text), 2)
+        Assert.Equal(-CDbl(Arr("NegMomRHSPosMomRedist")(2)), CDbl(Arr("SaveMposSlab")(2, 6)), 2)
+    End Sub
+
+    ' Under a moving load the support moments are redistributed too, by at most 30 %, and the design
+    ' checks the redistributed ones; the deflections stay those without redistribution.
+    <Fact>
+    Public Sub RedistributionUnderAMovingLoad()
+        NewProject()
+        MovingLoad(1) = True : StaticLoad(1) = False : Wheel(1) = True : PointLoadValue(1) = 8
+        StartPoint(1) = 6700 : EndPoint(1) = 9400 : MovLdAnalPos(1) = 10 : WheelWidth(1) = 1000 : WheelLength(1) = 1000
+        Calculate()
+        Dim deflections = {MaxSlabDef(1), MaxSlabDef(2), MaxSlabDef(3)}
+        Calculate(True)
+        Assert.Equal(deflections, {MaxSlabDef(1), MaxSlabDef(2), MaxSlabDef(3)})
+        Dim before = Arr("MaxSlabDesNegMomRHS"), after = Arr("MaxSlabDesNegMomRedistRHS")
+        For j = 1 To 2
+            Assert.InRange(CDbl(after(j)) / CDbl(before(j)), 0.7, 1.0)
+        Next
+        CompAnalOutputForm.CompDesignButton.PerformClick()
+        TabulatedOutput()
+        Assert.Equal(Math.Max(-CDbl(Arr("MaxSlabDesNegMomRedistLHS")(3)), CDbl(after(2))), CDbl(CompDesignForm.Controls("_txtNegMom_3").Text), 2)
+    End Sub
+
+    ' Band beams: the band section at the supports has its own capacities, shown in brackets, and the
+    ' verdict follows them; too few top bars fail on the band row.
+    <Fact>
+    Public Sub BandBeamSectionIsDesigned()
+        NewProject()
+        BandBeam = 1
+        For n = 1 To 4 : BandBeamDepth(n) = 300 : SupportWidth(n) = 1200 : Next
+        Calculate()
+        CompAnalOutputForm.CompDesignButton.PerformClick()
+        TabulatedOutput()
+        Assert.Equal("Design OK", CompAnalOutputForm.LblDesignResult.Text)
+        Dim cap = Text.RegularExpressions.Regex.Match(CompDesignForm.Controls("_txtNegMomCap_2").Text, "^[\d.]+ \(([\d.]+)\)$")
+        Assert.True(cap.Success)
+        Assert.Equal(Math.Round(CDbl(Arr("MNegBandBeamLHS")(2)), 2), CDbl(cap.Groups(1).Value), 2)
+        Assert.Matches("^[\d.]+ \([\d.]+\)$", CompDesignForm.Controls("_txtShearCap_3").Text)
+        NegReoArea(2) = 190 : NegReoArea(3) = 190
+        Calculate()
+        CompAnalOutputForm.CompDesignButton.PerformClick()
+        TabulatedOutput()
+        Assert.Equal("Design not OK", CompAnalOutputForm.LblDesignResult.Text)
+        Assert.True(CDbl(CompDesignForm.Controls("_txtNegMom_2").Text) <= CDbl(CompDesignForm.Controls("_txtNegMomCap_2").Text.Split(" "c)(0)))
+        Assert.Equal("NOT OK", CompDesignForm.Controls("_txtNegMomOK_2").Text)
+    End Sub
+
+    ' A fire period shows every span's fire row, and none without one.
+    <Fact>
+    Public Sub FireRowsShowForEverySpan()
+        NewProject(False)
+        FireResPeriod = 240
+        For n = 1 To 3 : SpanLength(n) = 6000 : Next
+        Calculate()
+        CompAnalOutputForm.CompDesignButton.PerformClick()
+        TabulatedOutput()
+        For n = 1 To 4
+            Assert.Equal(n <= 3, CompDesignForm.Controls("_txtFERReqd_" & n).Visible And CompDesignForm.Controls("_txtFireDesOK_" & n).Visible)
+        Next
+        Assert.True(CInt(CompDesignForm.Controls("_txtFERReqd_3").Text) > 0)
+        FireResPeriod = 0
+        TabulatedOutput()
+        Assert.False(CompDesignForm.Controls("_txtFERReqd_1").Visible Or CompDesignForm.Controls("_txtFireDesOK_2").Visible)
+    End Sub
+
+    ' A moving load keeps each position's support moments and shears for the audit: where it stands
+    ' on a fixed load of the same value, they are the fixed load's, in both passes.
+    <Fact>
+    Public Sub MovingLoadKeepsEachPositionsFiguresForTheAudit()
+        NewProject()
+        NoofPointloads = 2
+        PointLoadValue(2) = 10 : LoadClass(2) = "Live" : LoadWidth(2) = 200 : LoadLength(2) = 200
+        StaticLoad(2) = False : MovingLoad(2) = True : LineLoad(2) = False : Wheel(2) = False
+        StartPoint(2) = 4000 : EndPoint(2) = 5600 : MovLdAnalPos(2) = 4
+        Calculate()
+        Assert.Empty(Msgs)
+        For Each name In {"SaveNegMomPtMovLHS", "SaveNegMomPtMovRHS", "SaveShearPtMovLHS", "SaveShearPtMovRHS"}
+            Dim moving = Arr(name), fixedLoad = Arr(name.Replace("PtMov", "LivePt"))
+            For pass = 1 To 2
+                For n = 1 To 3
+                    ' position 2 of 0 to 4 stands at 4800, on load 1
+                    Assert.Equal(CSng(fixedLoad(1, n, pass)), CSng(moving(3, n, pass)))
+                Next
+                Assert.NotEqual(CSng(moving(1, 2, pass)), CSng(moving(3, 2, pass)))
+            Next
+        Next
     End Sub
 End Class

@@ -300,7 +300,7 @@ Public Class PrintingTests
         Dim t = GetType(CompositeTests)
         Dim flags = Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Static
         t.GetMethod("NewProject", flags).Invoke(Nothing, {False})
-        t.GetMethod("Calculate", flags).Invoke(Nothing, Nothing)
+        t.GetMethod("Calculate", flags).Invoke(Nothing, {False})
         Dialogs.MessagesOf(Sub() CompAnalOutputForm.CompDesignButton.PerformClick())
         Application.DoEvents()
         ' the next span screen is the main screen's own again
