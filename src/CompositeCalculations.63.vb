@@ -313,10 +313,10 @@ Partial Module CompositeCalculations
                 Next n
             End If
 
-            'the cracked deflection after the last analysis of pass 1: with redistribution and a moving
-            'load, after the redistributed search of the second sweep (MomentRE's deflection loads
-            'would overwrite it), then the drawing goes on at the last position
-            If TryBendingShear = 1 And w = IIf(MomRedist = 1 And NoofMovLds > 0, 2 * MovPositions + 1, MovPositions) Then
+            'the cracked deflection after the first sweep of pass 1, and with redistribution and a moving
+            'load again after the redistributed search of the second (MomentRE's deflection loads
+            'overwrite it), before the drawing goes on at the last position
+            If TryBendingShear = 1 And (w = MovPositions Or w = 2 * MovPositions + 1 And MomRedist = 1 And NoofMovLds > 0) Then
                 ProgressformForm.ProgressBar.Value = 50
                 ProgressformForm.Refresh()
                 If DesignStandard = "AS" Then
@@ -737,7 +737,7 @@ Err_Handler:
                         If MomRedist = 1 Then AB = Max(-MaxBeamDesNegMomRedistLHS(J), MaxBeamDesNegMomRedistRHS(J - 1))
                         CapB = Min(MNegBandBeamLHS(J), MNegBandBeamRHS(J - 1))
                         Ok = Ok And AB <= CapB + 0.000001
-                        msg = msg & " (" & Int(CapB * 100 + 0.5) / 100 & ")"
+                        msg = msg & " (" & Int(CapB * 10 + 0.5) / 10 & ")"
                     End If
                     .Controls("_txtNegMom_" & J).Text = Int(A * 100 + 0.5) / 100
                     .Controls("_txtNegReo_" & J).Text = Int(Max(NegReoArea(J), Max(AstnegLHS(J), AstnegRHS(J - 1))) + 0.5)
@@ -768,8 +768,8 @@ Err_Handler:
                         AB = AB2 : CapB = CapB2
                     End If
                     Ok = Ok And CapB + 0.000001 > AB
-                    .Controls("_txtShear_" & J).Text &= " (" & Int(AB * 100 + 0.5) / 100 & ")"
-                    .Controls("_txtShearCap_" & J).Text &= " (" & Int(CapB * 100 + 0.5) / 100 & ")"
+                    .Controls("_txtShear_" & J).Text &= " (" & Int(AB * 10 + 0.5) / 10 & ")"
+                    .Controls("_txtShearCap_" & J).Text &= " (" & Int(CapB * 10 + 0.5) / 10 & ")"
                 End If
                 .Controls("_txtShearOK_" & J).Text = IIf(Ok, "OK", "NOT OK")
                 'flexural crack control bars: the heavier of the two sides of the support, for the

@@ -306,10 +306,14 @@ Public Class CompositeTests
         NewProject()
         MovingLoad(1) = True : StaticLoad(1) = False : Wheel(1) = True : PointLoadValue(1) = 8
         StartPoint(1) = 6700 : EndPoint(1) = 9400 : MovLdAnalPos(1) = 10 : WheelWidth(1) = 1000 : WheelLength(1) = 1000
-        Calculate()
-        Dim deflections = {MaxSlabDef(1), MaxSlabDef(2), MaxSlabDef(3)}
+        ' as in a new session: no drawing length from an earlier run
+        GetType(CompositeCalculations).GetField("TotalLength", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Static).SetValue(Nothing, 0.0F)
         Calculate(True)
+        Assert.Empty(Msgs)
+        Dim deflections = {MaxSlabDef(1), MaxSlabDef(2), MaxSlabDef(3)}
+        Calculate()
         Assert.Equal(deflections, {MaxSlabDef(1), MaxSlabDef(2), MaxSlabDef(3)})
+        Calculate(True)
         Dim before = Arr("MaxSlabDesNegMomRHS"), after = Arr("MaxSlabDesNegMomRedistRHS")
         For j = 1 To 2
             Assert.InRange(CDbl(after(j)) / CDbl(before(j)), 0.7, 1.0)
@@ -332,7 +336,7 @@ Public Class CompositeTests
         Assert.Equal("Design OK", CompAnalOutputForm.LblDesignResult.Text)
         Dim cap = Text.RegularExpressions.Regex.Match(CompDesignForm.Controls("_txtNegMomCap_2").Text, "^[\d.]+ \(([\d.]+)\)$")
         Assert.True(cap.Success)
-        Assert.Equal(Math.Round(CDbl(Arr("MNegBandBeamLHS")(2)), 2), CDbl(cap.Groups(1).Value), 2)
+        Assert.InRange(CDbl(cap.Groups(1).Value) - CDbl(Arr("MNegBandBeamLHS")(2)), -0.05, 0.05)
         Assert.Matches("^[\d.]+ \([\d.]+\)$", CompDesignForm.Controls("_txtShearCap_3").Text)
         NegReoArea(2) = 190 : NegReoArea(3) = 190
         Calculate()
