@@ -419,6 +419,7 @@ Err_Handler:
         Hr = IIf(Coating = 1, 140, 210) : Mew = IIf(Coating = 1, 0.36, 0.5)
         Tysh = 1620 * BMT * 550 / 1000
         For n = 1 To NoofSpans
+            If Not PointLoadExists Then NoofPtloadonSpan(n) = 0 'PTLocation ran for the last project with point loads
             If n = 1 Then
                 Lhs = LHSDeckOverhang(1)
             ElseIf RHSDeckEnd(n - 1) = 1 Then

@@ -387,4 +387,22 @@ Public Class CompositeTests
             Next
         Next
     End Sub
+
+    ' A project without point loads after one with a point load off midspan is designed as from a
+    ' fresh start: span 2's positive design moment and its last station.
+    <Fact>
+    Public Sub NoPointLoadsAfterAProjectWithThem()
+        Dim figures As New List(Of String)
+        For Each pointLoad As Boolean In {False, True, False}
+            If figures.Count = 0 Then Array.Clear(NoofPtloadonSpan, 0, NoofPtloadonSpan.Length) 'as in a new session
+            NewProject(pointLoad)
+            PointLoadValue(1) = 30 : xcoordinate(1) = 3500
+            Calculate()
+            CompAnalOutputForm.CompDesignButton.PerformClick()
+            TabulatedOutput()
+            figures.Add(CompDesignForm.Controls("_txtPosMom_2").Text & " " & Arr("SaveMposSlab")(2, 6))
+        Next
+        Assert.Equal(figures(0), figures(2))
+        Assert.NotEqual(figures(0), figures(1))
+    End Sub
 End Class
