@@ -22,6 +22,7 @@ Partial Public Class ChangePropPos
         Dim p As Pen = New Pen(Brushes.Blue, 1)
         Dim rect As Rectangle = New Rectangle(0, 0, bm.Width - 1, bm.Height - 1)
         DrawGraphicArea(gr, rect)
+        If PicSpans.Image IsNot Nothing Then PicSpans.Image.Dispose()
         PicSpans.Image = bm
 
         ' Coordinates are Integer, so each scaled value is rounded to a whole pixel when assigned.
@@ -250,7 +251,7 @@ Partial Public Class ChangePropPos
         If NoofBlocks > 1 Then
             msg = msg & " for Block of spans " & XCount & " of " & NoofBlocks
         End If
-        DrawStringMethod(gr, msg, New Font("MS Sans Serif", 8, FontStyle.Bold), Brushes.Red, msgX, msgY)
+        DrawStringMethod(gr, msg, drawFont, Brushes.Red, msgX, msgY)
 
         ' The deck line is drawn 700 units down, from the left margin to the end of the last
         ' scaled span.
@@ -514,6 +515,7 @@ Partial Public Class ChangePropPos
                             DrawGraphicArea(PropGr(n), recprop(n))
 
                             ' Set the PictureBox to display the image.
+                            If picprop(n).Image IsNot Nothing Then picprop(n).Image.Dispose()
                             picprop(n).Image = PropBM(n)
 
                             ' The head box is 200 by 30 units with a 2 px outline, and a 1 px post
@@ -572,6 +574,7 @@ Partial Public Class ChangePropPos
                                 DrawGraphicArea(PropGr(n), recprop(n))
 
                                 ' Set the PictureBox to display the image.
+                                If picprop(n).Image IsNot Nothing Then picprop(n).Image.Dispose()
                                 picprop(n).Image = PropBM(n)
 
                                 PropPen(n).Color = Color.Red
@@ -688,6 +691,7 @@ Partial Public Class ChangePropPos
                                 DrawGraphicArea(PropGr(n), recprop(n))
 
                                 ' Set the PictureBox to display the image.
+                                If picprop(n).Image IsNot Nothing Then picprop(n).Image.Dispose()
                                 picprop(n).Image = PropBM(n)
 
                                 PropPen(n).Color = Color.Red
@@ -832,6 +836,13 @@ Partial Public Class ChangePropPos
 
         Next
         Me.Refresh()
+        gr.Dispose()
+        p.Dispose()
+        drawFont.Dispose()
+        For k As Integer = 0 To UBound(PropGr)
+            If PropGr(k) IsNot Nothing Then PropGr(k).Dispose()
+            If PropPen(k) IsNot Nothing Then PropPen(k).Dispose()
+        Next
 
         Exit Sub
 
