@@ -1,6 +1,8 @@
 Partial Public Class ChangePropPos
     Inherits System.Windows.Forms.Form
 
+    Private SpanCheckFailed As Boolean
+
     Private Sub picProp_MouseDown(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.MouseEventArgs) Handles _picProp_1.MouseDown, _picProp_2.MouseDown, _picProp_3.MouseDown, _picProp_4.MouseDown, _picProp_5.MouseDown, _picProp_6.MouseDown, _picProp_7.MouseDown, _picProp_8.MouseDown, _picProp_9.MouseDown, _picProp_10.MouseDown, _picProp_11.MouseDown
         On Error GoTo err_Renamed
         Dim picprop_Name As String
@@ -98,6 +100,9 @@ err_Renamed:
         ' block flagged in MustReanalyseBlock (indexed 1 to NoofBlocks).
         CurrentX = XCount
         ReAnalyseProps()
+        If SpanCheckFailed Then
+            Exit Sub
+        End If
 
         ' ReAnalyseProps resets XCount to CurrentX when it finishes. XCount must therefore be set
         ' again before each call, because the span check reads it first.
@@ -120,15 +125,18 @@ err_Renamed:
 
         ' Only the spans of block XCount are checked, and any failure stops before analysis. Spans
         ' of 100 or less are rejected, and zero or negative spans get their own message.
+        SpanCheckFailed = False
         For X As Short = 1 To SpansInBlock(XCount)
             If BlockSpan(XCount, X) <= 0 Then
                 msg = MsgBox("Error - Span cannot be zero or negative", , "Obsatra JalroLia® Slab Designer™")
                 txtBlockSpan(X).Focus()
+                SpanCheckFailed = True
                 Exit Sub
             End If
             If BlockSpan(XCount, X) <= 100 Then
                 msg = MsgBox("Error - span is too small", , "Obsatra JalroLia® Slab Designer™")
                 txtBlockSpan(X).Focus()
+                SpanCheckFailed = True
                 Exit Sub
             End If
         Next X
@@ -296,6 +304,9 @@ Err_Hand:
             x1 = CInt(A * ScaleDrawLength + 100.0 * widthfac) : y1 = CInt(140.0 * heightfac) : x2 = CInt(A * ScaleDrawLength) : y2 = CInt(300.0 * heightfac)
             DrawLine(mGraphics(n), mPen(n), x1, y1, x2, y2) ' inner diagonal line
 
+            mPen(n).Dispose()
+            mGraphics(n).Dispose()
+
             picprop(n).ForeColor = Color.Red
 
         ElseIf PropType = 3 Then '"Frame2" Then
@@ -368,6 +379,9 @@ Err_Hand:
             DrawLine(mGraphics(n), mPen(n), x1, y1, x2, y2) ' inner line
             x1 = CInt(2 * A * ScaleDrawLength + 100.0 * widthfac) : y1 = CInt(140.0 * heightfac) : x2 = CInt(2 * A * ScaleDrawLength) : y2 = CInt(300.0 * heightfac)
             DrawLine(mGraphics(n), mPen(n), x1, y1, x2, y2) ' inner diagonal line
+
+            mPen(n).Dispose()
+            mGraphics(n).Dispose()
 
             picprop(n).ForeColor = Color.Red
 
