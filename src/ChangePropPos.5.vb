@@ -136,6 +136,7 @@ errhand:
         ' The local arrays are sized 0 to 11 so that they match the box indices used here.
         For j = 2 To 11
             If picprop(j).Visible = False Then
+                Dim oldImage As Image = picprop(j).Image
                 If PropType = PropTypes.PostProp Then
                     frmpropics(j) = New Bitmap(CInt(210 * widthfac), CInt(250 * heightfac))
                     gg(j) = Graphics.FromImage(frmpropics(j))
@@ -311,6 +312,9 @@ errhand:
                     x = 2 * A * ScaleDrawLength + 100 * widthfac : y = 140 * heightfac : xx = 2 * A * ScaleDrawLength : yy = 300 * heightfac
                     DrawLine(gg(j), mypen(j), x, y, xx, yy)
                 End If
+                If gg(j) IsNot Nothing Then gg(j).Dispose()
+                If mypen(j) IsNot Nothing Then mypen(j).Dispose()
+                If oldImage IsNot Nothing AndAlso oldImage IsNot picprop(j).Image Then oldImage.Dispose()
             End If
         Next
 
