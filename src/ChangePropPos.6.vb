@@ -132,6 +132,8 @@ Partial Public Class ChangePropPos
             X2 = FormworkCalculations.A * CompositeCalculations.ScaleDrawLength
             Y2 = 300 * heightfac
             DrawLine(g(n), penprop(n), X1, Y1, X2, Y2)
+            penprop(n).Dispose()
+            g(n).Dispose()
         ElseIf SpanInputCheck.PropType = 3 Then
             ' Only codes 7 and 8 set A. Any other code leaves A unchanged.
             Select Case SpanInputCheck.PropFrameWidth
@@ -265,6 +267,8 @@ Partial Public Class ChangePropPos
             X2 = 2 * FormworkCalculations.A * CompositeCalculations.ScaleDrawLength
             Y2 = 300 * heightfac
             DrawLine(g(n), penprop(n), X1, Y1, X2, Y2)
+            penprop(n).Dispose()
+            g(n).Dispose()
             picprop(n).ForeColor = Color.Red ' so new props show in input diagram
 
         End If 'type of prop
@@ -363,6 +367,9 @@ ErrorHandler:
         End If
         ' The current block is always analysed first, whether or not it was flagged.
         ReAnalyseProps()
+        If SpanCheckFailed Then
+            Exit Sub
+        End If
         For BlockNo As Integer = 1 To SpanInputCheck.NoofBlocks
             If CurrentX <> BlockNo Then
                 ' MustReanalyseBlock is indexed by block number from 1 and must cover NoofBlocks.
