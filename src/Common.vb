@@ -305,6 +305,7 @@ Module Common
 
 
     Public Sub PrepareZoomImage()
+        Dim oldPicture As PictureTypes = DrawOutputSlabPictureType
         DrawOutputSlabPictureType = New PictureTypes
         DrawOutputSlabPictureType.drawBitmap = New Bitmap(CompAnalOutputForm.picStageI.Width, CompAnalOutputForm.picStageI.Height)
         DrawOutputSlabPictureType.gr = Graphics.FromImage(DrawOutputSlabPictureType.drawBitmap)
@@ -312,6 +313,11 @@ Module Common
         DrawOutputSlabPictureType.rect = New Rectangle(0, 0, DrawOutputSlabPictureType.drawBitmap.Width - 1, DrawOutputSlabPictureType.drawBitmap.Height - 1)
         DrawGraphicArea(DrawOutputSlabPictureType.gr, DrawOutputSlabPictureType.rect)
         CompAnalOutputForm.picStageI.Image = DrawOutputSlabPictureType.drawBitmap
+        If oldPicture IsNot Nothing Then
+            If oldPicture.gr IsNot Nothing Then oldPicture.gr.Dispose()
+            If oldPicture.grPen IsNot Nothing Then oldPicture.grPen.Dispose()
+            If oldPicture.drawBitmap IsNot Nothing Then oldPicture.drawBitmap.Dispose()
+        End If
     End Sub
 
 
