@@ -11,6 +11,7 @@ Partial Public Class CompAnalOutput
     ' Any runtime error jumps to outer2, which saves the project unless the error text is the
     ' cancel message.
     On Error GoTo outer2
+    Dim StartDir As String = System.Environment.CurrentDirectory
 
     InitializePrintOptions = False
     Dim NewPrintOptions As PrintOptions
@@ -342,7 +343,7 @@ propres2f:
 
                 If response = vbYes Then  ' User chose Yes.
                   ' Deletes numbered pages upward from Pg1, stepping over gaps, until the deleted
-                  ' count equals FoundFile. For example, with Pg1, Pg2 and Pg5 present, FoundFile
+                  ' count reaches FoundFile. For example, with Pg1, Pg2 and Pg5 present, FoundFile
                   ' is 3, so Pg3 and Pg4 are skipped, Pg5 is deleted and the loop stops at Pg6.
                   Do While True 'DeleteFiles
                     FirstFilePath = ThisFolderName & "\" & MainFileName & "Pg" & FirstFile & ".bmp"
@@ -352,7 +353,7 @@ propres2f:
                       FileCount += 1
                     Else
                       FirstFile += 1
-                      If FileCount = FoundFile Then Exit Do
+                      If FileCount >= FoundFile Then Exit Do
                     End If
 
                   Loop
@@ -456,6 +457,10 @@ outer2:
 
     Dim ErrorReply As String
     ErrorReply = ErrorToString(Err.Number)
+    If MessageformForm IsNot Nothing Then MessageformForm.Close()
+    Me.Cursor = Cursors.Arrow
+    SummaryPrint = False
+    System.Environment.CurrentDirectory = StartDir
     ' "Cancel was selected." is treated as a user cancel and exits without saving.
     If ErrorReply = "Cancel was selected." Then
       Exit Sub

@@ -405,4 +405,54 @@ Public Class CompositeTests
         Assert.Equal(figures(0), figures(2))
         Assert.NotEqual(figures(0), figures(1))
     End Sub
+
+    ' Saving the summary as page images over an earlier run's 45 pages of the same name: the old
+    ' pages go and the new ones are written, rather than the delete loop going on for ever.
+    <Fact>
+    Public Sub SummaryToFileOverwritesMoreThanFortyOldPages()
+        NewProject(False)
+        Calculate()
+        Dialogs.MessagesOf(Sub() CompAnalOutputForm.CompDesignButton.PerformClick())
+        Dim f = CompAnalOutputForm
+        Dim path = ProjectPath
+        ' the box closer would close the save dialog too
+        Closer.Stop()
+        Dim dir = IO.Path.Combine(IO.Path.GetTempPath(), "jl" & Guid.NewGuid().ToString("N"))
+        IO.Directory.CreateDirectory(dir)
+        For n = 1 To 45
+            IO.File.WriteAllText(IO.Path.Combine(dir, "OldPg" & n & ".bmp"), "old")
+        Next
+        Dim ui = Threading.Thread.CurrentThread
+        Dim hung As Boolean
+        Dim dog As New Threading.Timer(Sub()
+                                           hung = True
+                                           ui.Abort()
+                                       End Sub, Nothing, 30000, Threading.Timeout.Infinite)
+        Dim seen As Date = Date.MaxValue
+        Try
+            Dialogs.MessagesOf(Sub() f.ToolSummaryNoInput.PerformClick(),
+                               Sub(m)
+                                   Dim o = TryCast(m, PrintOptions)
+                                   If o IsNot Nothing Then
+                                       o.rdbFile.Checked = True
+                                       o.buttonOk.PerformClick()
+                                       Return
+                                   End If
+                                   ' the save dialog, once settled: the name box takes the file
+                                   If seen = Date.MaxValue Then seen = Date.Now
+                                   If Date.Now < seen.AddSeconds(1) Then Return
+                                   m.Controls.OfType(Of ComboBox).First(Function(c) c.GetType() Is GetType(ComboBox) AndAlso Not c.Text.StartsWith("Results")).Text = IO.Path.Combine(dir, "Old.bmp")
+                                   m.Controls.OfType(Of Button).First(Function(b) b.Text = "Save").PerformClick()
+                               End Sub, answer:=DialogResult.Yes)
+        Catch ex As Threading.ThreadAbortException
+            Threading.Thread.ResetAbort()
+        End Try
+        dog.Dispose()
+        Closer.Start()
+        ProjectPath = path
+        Assert.False(hung)
+        Assert.False(IO.File.Exists(IO.Path.Combine(dir, "OldPg45.bmp")))
+        Assert.NotEqual("old", IO.File.ReadAllText(IO.Path.Combine(dir, "OldPg1.bmp")).Substring(0, 3))
+    End Sub
+
 End Class
