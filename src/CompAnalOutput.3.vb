@@ -11,6 +11,7 @@ Partial Public Class CompAnalOutput
     Private Sub toolsummarynoinput_Click(ByVal sender As Object, ByVal e As EventArgs) Handles ToolSummaryNoInput.Click
         'Prints Summary of results
         On Error GoTo Err_Handler
+        Dim StartDir As String = System.Environment.CurrentDirectory
         InitializePrintOptions = False
         Dim PrintOptionsForm1 As New PrintOptions()
         Me.Cursor = Cursors.WaitCursor
@@ -316,7 +317,7 @@ Partial Public Class CompAnalOutput
                                 If ReplaceInt = vbYes Then
                                     Dim contloop As Boolean = True
                                     ' Deletes from Pg1 upward and stops at the first missing page
-                                    ' number once as many pages are deleted as were counted. With
+                                    ' number once at least as many pages are deleted as were counted. With
                                     ' Pg1, Pg2 and Pg5 present, FilesDel is 3: it deletes 1 and 2,
                                     ' passes 3 and 4 with DelCount 2, deletes 5, and stops at 6.
                                     Do While contloop = True
@@ -327,7 +328,7 @@ Partial Public Class CompAnalOutput
                                             DelCount = DelCount + 1
                                         Else
                                             FileNo = FileNo + 1
-                                            If DelCount = FilesDel Then contloop = False
+                                            If DelCount >= FilesDel Then contloop = False
                                         End If
                                     Loop
                                     ProjectPath = ThisFolderName
@@ -352,8 +353,8 @@ Partial Public Class CompAnalOutput
                     System.Environment.CurrentDirectory = NowDir
                     If SpanInputCheck.ppc IsNot Nothing Then SpanInputCheck.ppc = Nothing
                     If pdoc IsNot Nothing Then
-                        pdoc = Nothing
                         pdoc.Dispose()
+                        pdoc = Nothing
                     End If
                     GC.Collect()
 
@@ -413,11 +414,15 @@ Partial Public Class CompAnalOutput
         Me.Cursor = Cursors.Arrow
         Application.DoEvents()
 
-        ' SummaryPrint is cleared only on a normal finish. The early returns and the error path
-        ' leave it set.
+        ' SummaryPrint is cleared on a normal finish and in Err_Handler. The early returns leave it
+        ' set.
         SummaryPrint = False
         Exit Sub
 Err_Handler:
+        If MessageformForm IsNot Nothing Then MessageformForm.Close()
+        Me.Cursor = Cursors.Arrow
+        SummaryPrint = False
+        System.Environment.CurrentDirectory = StartDir
         ' An error whose text is "Cancel was selected." ends the method quietly. Any other error
         ' is shown and the project is then saved.
         If ErrorToString(Err.Number) = "Cancel was selected." Then
