@@ -8,6 +8,7 @@ Partial Public Class CompAnalOutput
     ''' </summary>
     Private Sub toolAudit_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles toolAudit.Click
         On Error GoTo ErrorHandler
+        Dim StartDir As String = Environment.CurrentDirectory
 
         InitializePrintOptions = False
 
@@ -187,7 +188,7 @@ Partial Public Class CompAnalOutput
                                                     DelFileNo = DelFileNo + 1
                                                 Else
                                                     FirstNo = FirstNo + 1
-                                                    If DelFileNo = ExistNo Then
+                                                    If DelFileNo >= ExistNo Then
                                                         FirstTime2 = False
                                                     End If
                                                 End If
@@ -285,6 +286,10 @@ Partial Public Class CompAnalOutput
         Exit Sub
 
 ErrorHandler:
+        If MessageformForm IsNot Nothing Then MessageformForm.Close()
+        Me.Cursor = Cursors.Arrow
+        CompAuditPrint = False
+        Environment.CurrentDirectory = StartDir
         ' Errors whose message is "Cancel was selected." exit quietly; any other error is shown
         ' and the project is then saved.
         If ErrorToString(Err.Number) = "Cancel was selected." Then
