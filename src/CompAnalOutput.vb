@@ -33,7 +33,11 @@ Partial Public Class CompAnalOutput
             End If
             ' If the logo file is missing, an error is raised here. The handler then runs and
             ' CompAnalOutputStarted stays False.
-            PictLogo.Image = Drawing.Bitmap.FromFile(strFileName)
+            Dim imgLogoFile As Drawing.Image = Drawing.Bitmap.FromFile(strFileName)
+            Dim imgOldLogo As Drawing.Image = PictLogo.Image
+            PictLogo.Image = New Drawing.Bitmap(imgLogoFile)
+            imgLogoFile.Dispose()
+            If imgOldLogo IsNot Nothing Then imgOldLogo.Dispose()
 
             ''Set the StatusLabel
             strFileName = "Licensed to " & UserName & " of " & tCompanyName
@@ -568,7 +572,7 @@ ErrorHandler:
         End If
 
         ''Turn Buttons Off
-        If InStr(tstring, "1") > 0 Then
+        If InStr(tstring, "1") = 1 Then
             BacktoSpans.Visible = False
         End If
         If InStr(tstring, ",2") > 0 Then
@@ -617,6 +621,7 @@ ErrorHandler:
 
         Printing.Print(Me)
 
+RestoreButtons:
         If CurrentForm = CurrentFormEnum.FormworkAnalysisResults Then
             labelFormworkMode.Visible = True
         Else
@@ -627,7 +632,7 @@ ErrorHandler:
         Me.panelCover.Visible = False
 
         ''Turn Buttons On
-        If InStr(tstring, "1") > 0 Then
+        If InStr(tstring, "1") = 1 Then
             BacktoSpans.Visible = True
         End If
         If InStr(tstring, ",2") > 0 Then
@@ -663,11 +668,12 @@ ErrorHandler:
         Exit Sub
 ErrorHandler:
         If ErrorToString(Err.Number) = "Cancel was selected." Then
-            Exit Sub
+            Resume RestoreButtons
         Else
             MsgBox(ErrorToString(Err.Number))
             MsgBox("Please contact Fabrikam Supply for advice. The project data will now be saved.")
             SaveProject()
+            Resume RestoreButtons
         End If
     End Sub
 
