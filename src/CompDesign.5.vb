@@ -240,6 +240,7 @@ PROC_ERR:
 
     Private Sub toolAudit_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolAudit.Click
         On Error GoTo PROC_ERR
+        Dim StartDir As String = Environment.CurrentDirectory
 
         InitializePrintOptions = False
         Dim PrintOption As New PrintOptions
@@ -287,6 +288,7 @@ PROC_ERR:
 
             'sets and prints the audit
             PrintOption.ShowDialog()
+            PrintOption.Dispose()
 
             ' PrintOptionOK is read only after the modal options dialog closes. Any other value
             ' skips all output.
@@ -440,7 +442,7 @@ PROC_ERR:
                                                     FileCount = FileCount + 1
                                                 Else
                                                     FileExistsCount = FileExistsCount + 1
-                                                    If FileCount = AllFilesDeleted Then
+                                                    If FileCount >= AllFilesDeleted Then
                                                         Continue2 = False
                                                     End If
                                                 End If
@@ -590,6 +592,10 @@ PROC_ERR:
         Exit Sub
 
 PROC_ERR:
+        If MessageformForm IsNot Nothing Then MessageformForm.Close()
+        Me.Cursor = Cursors.Arrow
+        CompAuditPrint = False
+        Environment.CurrentDirectory = StartDir
         If ErrorToString(Err.Number) = "Cancel was selected." Then
             Exit Sub
         Else
