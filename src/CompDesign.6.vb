@@ -15,9 +15,10 @@ Partial Public Class CompDesign
     ''' project.
     ''' </summary>
     Private Sub toolsummaryinput_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolSummaryInput.Click
-        ' Any runtime error jumps to errorhandler. The cursor and the progress form are then left
-        ' as they are.
+        ' Any runtime error jumps to errorhandler. The cursor, the progress form and SummaryPrint
+        ' are then reset there.
         On Error GoTo errorhandler
+        Dim StartDir As String = System.Environment.CurrentDirectory
 
         InitializePrintOptions = False
 
@@ -313,7 +314,7 @@ Partial Public Class CompDesign
                                             filecount += 1
                                         Else
                                             pgno += 1
-                                            If filecount = MaxPages Then pagecontinue = False
+                                            If filecount >= MaxPages Then pagecontinue = False
                                         End If
                                     Loop
                                     FileManagement.ProjectPath = ThisFolderName
@@ -404,10 +405,16 @@ Partial Public Class CompDesign
         End If
         Me.Cursor = Cursors.Arrow
         Application.DoEvents()
-        ' SummaryPrint is reset only on this normal exit path.
+        ' SummaryPrint is reset on this normal exit path and in errorhandler.
         SummaryPrint = False
         Exit Sub
 errorhandler:
+        If Not MessageformForm Is Nothing Then
+            MessageformForm.Close()     'dispose the message form
+        End If
+        Me.Cursor = Cursors.Arrow
+        SummaryPrint = False
+        System.Environment.CurrentDirectory = StartDir
         ' A cancel is recognised by its message text and exits without a message or a save.
         If ErrorToString(Err.Number) = "Cancel was selected." Then
             Exit Sub
