@@ -12,6 +12,7 @@ Partial Public Class CompDesign
     ''' </summary>
     Private Sub toolsummarynoinput_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolSummaryNoInput.Click
         On Error GoTo Err_Handler
+        Dim SavedDir As String = Nothing
         InitializePrintOptions = False
         Dim FM As New PrintOptions
         Me.Cursor = Cursors.WaitCursor
@@ -226,6 +227,7 @@ Partial Public Class CompDesign
             ThisNewPage = False
             Dim CWD As String
             CWD = Environment.CurrentDirectory
+            SavedDir = CWD
             Dim AddonShowFileDialog As New SaveFileDialog
             AddonShowFileDialog.Filter = "Results Image File | *.bmp"
             AddonShowFileDialog.Title = "Choose the folder and file name"
@@ -326,7 +328,7 @@ Partial Public Class CompDesign
                                         NoDeleted = NoDeleted + 1
                                     Else
                                         FileNo = FileNo + 1
-                                        If NoDeleted = MaxNo Then ExitNow = False
+                                        If NoDeleted >= MaxNo Then ExitNow = False
                                     End If
                                 End While
                                 ProjectPath = ThisFolderName
@@ -416,6 +418,10 @@ L2:
         Exit Sub
 
 Err_Handler:
+        If Not MessageformForm Is Nothing AndAlso Not MessageformForm.IsDisposed Then MessageformForm.Close()
+        Me.Cursor = Cursors.Arrow
+        SummaryPrint = False
+        If Not SavedDir Is Nothing Then Environment.CurrentDirectory = SavedDir
         ' Errors reported as "Cancel was selected." end the handler silently. Any other error is
         ' shown and the project is saved.
         If ErrorToString(Err().Number) = "Cancel was selected." Then
