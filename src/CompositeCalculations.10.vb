@@ -222,7 +222,7 @@ Partial Module CompositeCalculations
 					
 					' For a cantilever first span with no candidate in the first segment,
 					' evaluation is forced at x = 0.
-					If IsCantilever = 1 And n = 1 And x1 = -1000 Then
+					If IsCantilever = 1 And n = 1 And i = 2 And x1 = -1000 Then
 						x1 = 0
 					End If
 					If x1 <> -1000 Then
@@ -245,6 +245,7 @@ Partial Module CompositeCalculations
 					' When every value in the segment is negative, the reported deflection becomes
 					' the one with the largest magnitude instead of the largest value.
 					If Deflection1 < 0 And Deflection2 < 0 And Deflection3 < 0 And m < 0 Then
+						If Abs(Deflection1) > Abs(SlabDeflection(n)) Then SlabDeflection(n) = Deflection1
 						If Abs(Deflection2) > Abs(SlabDeflection(n)) Then SlabDeflection(n) = Deflection2
 						If Abs(Deflection3) > Abs(SlabDeflection(n)) Then SlabDeflection(n) = Deflection3
 						If Abs(m) > Abs(SlabDeflection(n)) Then SlabDeflection(n) = m
@@ -530,8 +531,10 @@ Partial Module CompositeCalculations
 			SlabDeflection(n) = Deflection1
 		ElseIf x2 <> -1000 Then 
 			SlabDeflection(n) = Deflection2
-		Else
+		ElseIf x3 <> -1000 Then 
 			SlabDeflection(n) = Deflection3
+		Else
+			SlabDeflection(n) = 0
 		End If
 		If Deflection1 > SlabDeflection(n) And x1 <> -1000 Then SlabDeflection(n) = Deflection1
 		If Deflection2 > SlabDeflection(n) And x2 <> -1000 Then SlabDeflection(n) = Deflection2
@@ -553,9 +556,9 @@ Partial Module CompositeCalculations
 		If x2 <> -1000 And Abs(MaxSlabDef(n)) < Abs(Deflection2) Then MaxSlabDef(n) = Deflection2
 		If x3 <> -1000 And Abs(MaxSlabDef(n)) < Abs(Deflection3) Then MaxSlabDef(n) = Deflection3
 		If x3 <> -1000 And Abs(MaxSlabDef(n)) < Abs(Deflection4) Then MaxSlabDef(n) = Deflection4
-		' MinSlabDef resets whenever StartMoving is set, whatever MaxDefSaved holds. MaxSlabDef
-		' resets only when MaxDefSaved is also False.
-		If StartMoving = True Then
+		' MinSlabDef, like MaxSlabDef, resets only when StartMoving is set and MaxDefSaved is
+		' False.
+		If StartMoving = True And MaxDefSaved = False Then
 			MinSlabDef(n) = SlabDeflection(n)
 		Else
 			If SlabDeflection(n) < MinSlabDef(n) Then
