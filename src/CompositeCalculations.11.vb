@@ -291,7 +291,7 @@ Partial Module CompositeCalculations
                         P = -((ShearSlabLHS(3 + NoofSpans, n) - W1C * P1C - W2C * (P2C - P1C) + W3C * P2C - SumV) * N1 ^ 2 / 2 - W3C * N1 ^ 3 / 6 + (NegMomSlabLHS(3 + NoofSpans, n) + W1C * P1C ^ 2 / 2 + W2C * (P2C - P1C) * P1C + W2C * (P2C - P1C) * (P2C - P1C) / 2 - W3C * P2C ^ 2 / 2 + SumVx) * N1)
                         CC1DefLimit(n, PosNo) = -PPLast * IZ + P
 
-                        Deflection11 = -((ShearSlabLHS(3 + NoofSpans, n) - W1C * P1C - W2C * (P2C - P1C) + W3C * P2C - SumV) * N1 ^ 3 / 6 - W3C * N1 ^ 4 / 24 + (NegMomSlabLHS(3 + NoofSpans, n) + W1C * P1C ^ 2 / 2 + W2C * (P2C - P1C) * P1C + W2C * (P2C - P1C) * (P2C - P1C) / 2 - W3C * P2C ^ 2 / 2 + SumVx) * N1 ^ 2 / 2) + CC1DefLimit(n, PosNo) * N1
+                        Deflection11 = -((ShearSlabLHS(3 + NoofSpans, n) - W1C * P1C - W2C * (P2C - P1C) + W3C * P2C - SumV) * N1 ^ 3 / 6 - W3C * N1 ^ 4 / 24 + (NegMomSlabLHS(3 + NoofSpans, n) + W1C * P1C ^ 2 / 2 + W2C * (P2C - P1C) * P1C + W2C * (P2C - P1C) * (P2C - P1C) / 2 - W3C * P2C ^ 2 / 2 + SumVx) * N1 ^ 2 / 2 + CC1DefLimit(n, PosNo) * N1)
                         If PosNo = DefPosCount Then
                             CC2DefLimit(n, PosNo) = Deflection11
                         Else
@@ -320,7 +320,7 @@ Partial Module CompositeCalculations
                         P = -((ShearSlabLHS(3 + NoofSpans, n) - W1C * P1C + W2C * P1C - SumV) * N1 ^ 2 / 2 - W2C * N1 ^ 3 / 6 + (NegMomSlabLHS(3 + NoofSpans, n) + W1C * P1C ^ 2 / 2 - W2C * P1C ^ 2 / 2 + SumVx) * N1)
                         CC1DefLimit(n, PosNo) = -PPLast * IZ + P
 
-                        Deflection11 = -((ShearSlabLHS(3 + NoofSpans, n) - W1C * P1C + W2C * P1C - SumV) * N1 ^ 3 / 6 - W2C * N1 ^ 4 / 24 + (NegMomSlabLHS(3 + NoofSpans, n) + W1C * P1C ^ 2 / 2 - W2C * P1C ^ 2 / 2 + SumVx) * N1 ^ 2 / 2) + CC1DefLimit(n, PosNo) * N1
+                        Deflection11 = -((ShearSlabLHS(3 + NoofSpans, n) - W1C * P1C + W2C * P1C - SumV) * N1 ^ 3 / 6 - W2C * N1 ^ 4 / 24 + (NegMomSlabLHS(3 + NoofSpans, n) + W1C * P1C ^ 2 / 2 - W2C * P1C ^ 2 / 2 + SumVx) * N1 ^ 2 / 2 + CC1DefLimit(n, PosNo) * N1)
                         CC2DefLimit(n, PosNo) = Deflection11 - DefLast * IZ / 10 ^ 12
 
                         C1 = CC1DefLimit(n, PosNo)
@@ -343,7 +343,7 @@ Partial Module CompositeCalculations
                         P = -((ShearSlabLHS(3 + NoofSpans, n) - SumV) * N1 ^ 2 / 2 - W1C * N1 ^ 3 / 6 + (NegMomSlabLHS(3 + NoofSpans, n) + SumVx) * N1)
                         CC1DefLimit(n, PosNo) = -PPLast * IZ + P
 
-                        Deflection11 = -((ShearSlabLHS(3 + NoofSpans, n) - SumV) * N1 ^ 3 / 6 - W1C * N1 ^ 4 / 24 + (NegMomSlabLHS(3 + NoofSpans, n) + SumVx) * N1 ^ 2 / 2) + CC1DefLimit(n, PosNo) * N1
+                        Deflection11 = -((ShearSlabLHS(3 + NoofSpans, n) - SumV) * N1 ^ 3 / 6 - W1C * N1 ^ 4 / 24 + (NegMomSlabLHS(3 + NoofSpans, n) + SumVx) * N1 ^ 2 / 2 + CC1DefLimit(n, PosNo) * N1)
                         CC2DefLimit(n, PosNo) = Deflection11 - DefLast * IZ / 10 ^ 12
 
                         C1 = CC1DefLimit(n, PosNo)
@@ -469,6 +469,9 @@ Partial Module CompositeCalculations
                         SlabDeflection(n) = Deflection44
                     End If
                     If Deflection1 < 0 And Deflection2 < 0 And Deflection3 < 0 And Deflection44 < 0 Then
+                        If Math.Abs(Deflection1) > Math.Abs(SlabDeflection(n)) Then
+                            SlabDeflection(n) = Deflection1
+                        End If
                         If Math.Abs(Deflection2) > Math.Abs(SlabDeflection(n)) Then
                             SlabDeflection(n) = Deflection2
                         End If
@@ -953,8 +956,9 @@ Partial Module CompositeCalculations
                     MaxSlabDef(n) = Deflection4
                 End If
             End If
-            ' The minimum restarts on every StartMoving call, with no MaxDefSaved test.
-            If StartMoving Then
+            ' The minimum restarts only on the first call of a moving-load run that has not been
+            ' saved yet.
+            If StartMoving And MaxDefSaved = False Then
                 MinSlabDef(n) = SlabDeflection(n)
             Else
                 If SlabDeflection(n) < MinSlabDef(n) Then
