@@ -292,11 +292,12 @@ Partial Module CompositeCalculations
                         'The "Load(n) and Jc(n) will only be used to calculate the fem in the distribution of the applied loading live load
                         'the "Jb(n)" variable is used in the calculation of the LHS fem
 
-                        If n = NoofSpans - 1 And SupportWidth(n + 2) = 0 Then
+                        If (n = NoofSpans - 1 Or n = NoofSpans) And SupportWidth(NoofSpans + 1) = 0 Then
                             ' E.g. a loaded 2500 mm last span gives -3.125. Its Jc term is folded
                             ' into Load(n), and Exit For leaves the row for support NoofSpans
                             ' unbuilt.
                             FormworkCalculations.FEMLHS(NoofSpans) = -FormworkCalculations.SpanLoad(NoofSpans) * (SpanLength(NoofSpans) / 1000) ^ 2 / 2
+                            If n = NoofSpans Then FormworkCalculations.FEMLHS(NoofSpans) = FormworkCalculations.FEMLHS(NoofSpans) - FormworkCalculations.FEMRHS(1)
                             FormworkCalculations.FEMRHS(NoofSpans - 1) = -FormworkCalculations.FEMLHS(NoofSpans)
                             Load(n) = Load(n) - Jc(n) * FormworkCalculations.FEMRHS(n)
                             Jc(n) = 0

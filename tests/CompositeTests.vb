@@ -253,6 +253,23 @@ Public Class CompositeTests
         Assert.Equal("111101010110011", String.Join("", Enumerable.Range(1, 5).SelectMany(Function(r) Enumerable.Range(1, 3).Select(Function(c) CStr(dl(r, c))))))
     End Sub
 
+    ' Two spans that both end on zero-width supports are two cantilevers off support 2: a unit
+    ' load on either span gives support 2 that cantilever's moment, L²/2, and its whole load as shear.
+    <Fact>
+    Public Sub TwoCantileversTakeTheirLoadsToTheMiddleSupport()
+        NewProject(False)
+        NoofSpans = 2 : SupportWidth(1) = 0 : SupportWidth(3) = 0 : NegReoArea(3) = 0
+        SpanLength(1) = 1200 : SpanLength(2) = 1500
+        Calculate()
+        Dim ml = Arr("NegativeMomentLiveLoadLHS"), mr = Arr("NegativeMomentLiveLoadRHS"), vl = Arr("ShearForceLiveLoadLHS")
+        For k As Integer = 1 To 2
+            Dim l = SpanLength(k) / 1000
+            Assert.Equal(l ^ 2 / 2, CDbl(mr(k, 1)), 3)
+            Assert.Equal(-l ^ 2 / 2, CDbl(ml(k, 2)), 3)
+        Next
+        Assert.Equal(1.5, CDbl(vl(2, 2)), 3)
+    End Sub
+
     ' A single simply supported span takes wL²/8 under 1.25G + 1.5Q.
     <Fact>
     Public Sub SingleSpanTakesSimpleSpanMoment()
