@@ -12,7 +12,7 @@ Partial Module CompositeCalculations
 
 
         CompAnalOutputForm.CompDesignButton.Visible = False
-        ' Results stay hidden and the wait text shows until every calculation below has finished.
+        ' Results stay hidden and the wait text shows until the calculations below finish or stop on an error.
         CompAnalOutputForm.TabResults.Visible = False
         CompAnalOutputForm.txtWait.Visible = True
         Composite = 0
@@ -310,6 +310,8 @@ Partial Module CompositeCalculations
                 End If
                 If ConcStrength(n) > 25 And ConcStrength(n) <= 40 Then
                     VucLHS(n) = VucLHS(n) * ((ConcStrength(n) / 25) ^ (1 / 3))
+                ElseIf ConcStrength(n) > 40 Then
+                    VucLHS(n) = VucLHS(n) * ((40 / 25) ^ (1 / 3))
                 End If
             End If
             If n = NoofSpans Or CompDesMtd = "Single" Then
@@ -323,6 +325,8 @@ Partial Module CompositeCalculations
                 End If
                 If ConcStrength(n) > 25 And ConcStrength(n) <= 40 Then
                     VucRHS(n) = VucRHS(n) * ((ConcStrength(n) / 25) ^ (1 / 3))
+                ElseIf ConcStrength(n) > 40 Then
+                    VucRHS(n) = VucRHS(n) * ((40 / 25) ^ (1 / 3))
                 End If
             End If
             If n > 1 And CompDesMtd = "Continuous" Then
@@ -341,6 +345,8 @@ Partial Module CompositeCalculations
                 End If
                 If ConcStrength(n) > 25 And ConcStrength(n) <= 40 Then
                     VucLHS(n) = VucLHS(n) * ((ConcStrength(n) / 25) ^ (1 / 3))
+                ElseIf ConcStrength(n) > 40 Then
+                    VucLHS(n) = VucLHS(n) * ((40 / 25) ^ (1 / 3))
                 End If
             End If
             If n < NoofSpans And CompDesMtd = "Continuous" Then
@@ -355,6 +361,8 @@ Partial Module CompositeCalculations
                 End If
                 If ConcStrength(n) > 25 And ConcStrength(n) <= 40 Then
                     VucRHS(n) = VucRHS(n) * ((ConcStrength(n) / 25) ^ (1 / 3))
+                ElseIf ConcStrength(n) > 40 Then
+                    VucRHS(n) = VucRHS(n) * ((40 / 25) ^ (1 / 3))
                 End If
             End If
         Next n
@@ -631,6 +639,8 @@ Partial Module CompositeCalculations
 
         Exit Sub
 Err_Handler:
+        CompAnalOutputForm.txtWait.Visible = False
+        CompAnalOutputForm.CompDesignButton.Visible = True
         ' Cancel exits without a message or save. Any other error shows its text and then saves
         ' the project.
         If ErrorToString(Err.Number) = "Cancel was selected." Then
