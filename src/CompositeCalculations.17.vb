@@ -35,7 +35,7 @@ Partial Module CompositeCalculations
         If x2 <> -1000 Then Deflection2 = -((ShearSlabLHS(3 + NoofSpans + 1, n) * x2 ^ 3 / 6 - W1C * x2 ^ 4 / 24 + NegMomSlabLHS(3 + NoofSpans + 1, n) * x2 ^ 2 / 2) + C1 * x2 + C2) / I1C(n) * 10 ^ 12
         ' Deflection4 copies Deflection3 so the max/min checks below also see the last point.
         If x3 <> -1000 Then Deflection3 = -((ShearSlabLHS(3 + NoofSpans + 1, n) * x3 ^ 3 / 6 - W1C * x3 ^ 4 / 24 + NegMomSlabLHS(3 + NoofSpans + 1, n) * x3 ^ 2 / 2) + C1 * x3 + C2) / I1C(n) * 10 ^ 12 : Deflection4 = Deflection3
-        If x1 <> -1000 Then SlabDeflectionImpLd(n) = Deflection1 Else If x2 <> -1000 Then SlabDeflectionImpLd(n) = Deflection2 Else SlabDeflectionImpLd(n) = Deflection3
+        If x1 <> -1000 Then SlabDeflectionImpLd(n) = Deflection1 Else If x2 <> -1000 Then SlabDeflectionImpLd(n) = Deflection2 Else If x3 <> -1000 Then SlabDeflectionImpLd(n) = Deflection3 Else SlabDeflectionImpLd(n) = 0
         ' Deflection1..3 are not reset between regions, so each candidate must also pass its x
         ' marker test.
         If Deflection1 > SlabDeflectionImpLd(n) And x1 <> -1000 Then SlabDeflectionImpLd(n) = Deflection1
@@ -86,13 +86,13 @@ Partial Module CompositeCalculations
         If Deflection1 > Deflection4 And x1 <> -1000 Then Deflection4 = Deflection1
         If Deflection2 > Deflection4 And x2 <> -1000 Then Deflection4 = Deflection2
         If Deflection3 > Deflection4 And x3 <> -1000 Then Deflection4 = Deflection3
-        If Deflection1 < 0 And Deflection2 < 0 And Deflection3 < 0 Then
-            Deflection4 = Deflection1
-            If Math.Abs(Deflection2) > Math.Abs(Deflection4) Then Deflection4 = Deflection2
-            If Math.Abs(Deflection3) > Math.Abs(Deflection4) Then Deflection4 = Deflection3
+        If Deflection4 < 0 Then
+            If x1 <> -1000 And Math.Abs(Deflection1) > Math.Abs(Deflection4) Then Deflection4 = Deflection1
+            If x2 <> -1000 And Math.Abs(Deflection2) > Math.Abs(Deflection4) Then Deflection4 = Deflection2
+            If x3 <> -1000 And Math.Abs(Deflection3) > Math.Abs(Deflection4) Then Deflection4 = Deflection3
         End If
         'Determine max/min slab deflection
-        If Deflection4 > SlabDeflectionImpLd(n) And Not (Deflection4 < 0 And SlabDeflectionImpLd(n) < 0) Then
+        If (x1 <> -1000 Or x2 <> -1000 Or x3 <> -1000) And Deflection4 > SlabDeflectionImpLd(n) And Not (Deflection4 < 0 And SlabDeflectionImpLd(n) < 0) Then
             SlabDeflectionImpLd(n) = Deflection4 : C1SlabDefImpLd(n) = CC3 : C2SlabDefImpLd(n) = CC4
         Else : If Deflection4 < 0 And SlabDeflectionImpLd(n) < 0 Then If Math.Abs(Deflection4) > Math.Abs(SlabDeflectionImpLd(n)) Then SlabDeflectionImpLd(n) = Deflection4 : C1SlabDefImpLd(n) = CC3 : C2SlabDefImpLd(n) = CC4
         End If
@@ -128,13 +128,13 @@ Partial Module CompositeCalculations
         If Deflection1 > Deflection4 And x1 <> -1000 Then Deflection4 = Deflection1
         If Deflection2 > Deflection4 And x2 <> -1000 Then Deflection4 = Deflection2
         If Deflection3 > Deflection4 And x3 <> -1000 Then Deflection4 = Deflection3
-        If Deflection1 < 0 And Deflection2 < 0 And Deflection3 < 0 Then
-            Deflection4 = Deflection1
-            If Math.Abs(Deflection2) > Math.Abs(Deflection4) Then Deflection4 = Deflection2
-            If Math.Abs(Deflection3) > Math.Abs(Deflection4) Then Deflection4 = Deflection3
+        If Deflection4 < 0 Then
+            If x1 <> -1000 And Math.Abs(Deflection1) > Math.Abs(Deflection4) Then Deflection4 = Deflection1
+            If x2 <> -1000 And Math.Abs(Deflection2) > Math.Abs(Deflection4) Then Deflection4 = Deflection2
+            If x3 <> -1000 And Math.Abs(Deflection3) > Math.Abs(Deflection4) Then Deflection4 = Deflection3
         End If
         'Determine max/min slab deflection
-        If Deflection4 > SlabDeflectionImpLd(n) And Not (Deflection4 < 0 And SlabDeflectionImpLd(n) < 0) Then
+        If (x1 <> -1000 Or x2 <> -1000 Or x3 <> -1000) And Deflection4 > SlabDeflectionImpLd(n) And Not (Deflection4 < 0 And SlabDeflectionImpLd(n) < 0) Then
             SlabDeflectionImpLd(n) = Deflection4 : C1SlabDefImpLd(n) = CC5 : C2SlabDefImpLd(n) = CC6
         Else : If Deflection4 < 0 And SlabDeflectionImpLd(n) < 0 Then If Math.Abs(Deflection4) > Math.Abs(SlabDeflectionImpLd(n)) Then SlabDeflectionImpLd(n) = Deflection4 : C1SlabDefImpLd(n) = CC5 : C2SlabDefImpLd(n) = CC6
         End If
