@@ -110,7 +110,7 @@ Partial Module CompositeCalculations
 
                 End If
 
-            ElseIf SlabDeflection(n) < Deflection3 Then
+            ElseIf x3 <> (-1000) And SlabDeflection(n) < Deflection3 Then
 
                 SlabDeflection(n) = (Deflection3)
                 wSlabDef(n) = W1C
@@ -306,17 +306,17 @@ Partial Module CompositeCalculations
             If Deflection3 > Deflection4 _
              And x3 <> (-1000) Then Deflection4 = (Deflection3)
 
-            ' If all three are negative, Deflection4 is instead the one of largest magnitude. For
-            ' example, -1, -4 and -2 give -4.
-            If Deflection1 < 0 And Deflection2 < 0 _
-                And Deflection3 < 0 Then
+            ' If the region's candidates are all negative, Deflection4 is instead the one of largest
+            ' magnitude. For example, -1, -4 and -2 give -4.
+            If Deflection4 < 0 Then
 
-                Deflection4 = (Deflection1)
+                If x1 <> (-1000) And Math.Abs(Deflection1) > Math.Abs(Deflection4) _
+                    Then Deflection4 = (Deflection1)
 
-                If Math.Abs(Deflection2) > Math.Abs(Deflection4) _
+                If x2 <> (-1000) And Math.Abs(Deflection2) > Math.Abs(Deflection4) _
                     Then Deflection4 = (Deflection2)
 
-                If Math.Abs(Deflection3) > Math.Abs(Deflection4) _
+                If x3 <> (-1000) And Math.Abs(Deflection3) > Math.Abs(Deflection4) _
                     Then Deflection4 = (Deflection3)
 
             End If
@@ -324,7 +324,7 @@ Partial Module CompositeCalculations
             ' A larger value replaces the stored one unless both are negative. When both are
             ' negative, the larger magnitude wins: -5 replaces -3, but -1 does not. The load
             ' recorded is this region's W2C.
-            If Deflection4 > SlabDeflection(n) _
+            If (x1 <> (-1000) Or x2 <> (-1000) Or x3 <> (-1000)) And Deflection4 > SlabDeflection(n) _
             And (Deflection4 >= 0 Or SlabDeflection(n) >= 0) Then
                 SlabDeflection(n) = (Deflection4)
                 wSlabDef(n) = W2C
@@ -505,22 +505,22 @@ Partial Module CompositeCalculations
             If Deflection3 > Deflection4 _
             And x3 <> (-1000) Then Deflection4 = (Deflection3)
 
-            If Deflection1 < 0 And Deflection2 < 0 _
-                And Deflection3 < 0 Then
+            If Deflection4 < 0 Then
 
-                Deflection4 = (Deflection1)
+                If x1 <> (-1000) And Math.Abs(Deflection1) > Math.Abs(Deflection4) _
+                    Then Deflection4 = (Deflection1)
 
-                If Math.Abs(Deflection2) > Math.Abs(Deflection4) _
+                If x2 <> (-1000) And Math.Abs(Deflection2) > Math.Abs(Deflection4) _
                     Then Deflection4 = (Deflection2)
 
-                If Math.Abs(Deflection3) > Math.Abs(Deflection4) _
+                If x3 <> (-1000) And Math.Abs(Deflection3) > Math.Abs(Deflection4) _
                     Then Deflection4 = (Deflection3)
 
             End If
 
 
             ' Same rule as region 2, recording W3C as the load.
-            If Deflection4 > SlabDeflection(n) _
+            If (x1 <> (-1000) Or x2 <> (-1000) Or x3 <> (-1000)) And Deflection4 > SlabDeflection(n) _
             And (Deflection4 >= 0 Or SlabDeflection(n) >= 0) Then
                 SlabDeflection(n) = (Deflection4)
                 wSlabDef(n) = W3C
@@ -705,7 +705,7 @@ Partial Module CompositeCalculations
 
                 End If
 
-            Else
+            ElseIf x3 <> (-1000) Then
 
                 If SlabDeflectionImpLd(n) < Deflection3 Then
 
@@ -889,22 +889,22 @@ Partial Module CompositeCalculations
             If Deflection3 > Deflection4 _
              And x3 <> (-1000) Then Deflection4 = (Deflection3)
 
-            If Deflection1 < 0 And Deflection2 < 0 _
-                And Deflection3 < 0 Then
+            If Deflection4 < 0 Then
 
-                Deflection4 = (Deflection1)
+                If x1 <> (-1000) And Math.Abs(Deflection1) > Math.Abs(Deflection4) _
+                    Then Deflection4 = (Deflection1)
 
-                If Math.Abs(Deflection2) > Math.Abs(Deflection4) _
+                If x2 <> (-1000) And Math.Abs(Deflection2) > Math.Abs(Deflection4) _
                     Then Deflection4 = (Deflection2)
 
-                If Math.Abs(Deflection3) > Math.Abs(Deflection4) _
+                If x3 <> (-1000) And Math.Abs(Deflection3) > Math.Abs(Deflection4) _
                     Then Deflection4 = (Deflection3)
 
             End If
 
             ' A larger value wins unless both are negative, in which case the larger magnitude
             ' wins. The load recorded is W2C.
-            If Deflection4 > SlabDeflectionImpLd(n) _
+            If (x1 <> (-1000) Or x2 <> (-1000) Or x3 <> (-1000)) And Deflection4 > SlabDeflectionImpLd(n) _
             And (Deflection4 >= 0 Or SlabDeflectionImpLd(n) >= 0) Then
 
                 SlabDeflectionImpLd(n) = (Deflection4)
@@ -1088,22 +1088,22 @@ Partial Module CompositeCalculations
             If Deflection3 > Deflection4 _
             And x3 <> (-1000) Then Deflection4 = (Deflection3)
 
-            If Deflection1 < 0 And Deflection2 < 0 _
-                And Deflection3 < 0 Then
+            If Deflection4 < 0 Then
 
-                Deflection4 = (Deflection1)
+                If x1 <> (-1000) And Math.Abs(Deflection1) > Math.Abs(Deflection4) _
+                    Then Deflection4 = (Deflection1)
 
-                If Math.Abs(Deflection2) > Math.Abs(Deflection4) _
+                If x2 <> (-1000) And Math.Abs(Deflection2) > Math.Abs(Deflection4) _
                     Then Deflection4 = (Deflection2)
 
-                If Math.Abs(Deflection3) > Math.Abs(Deflection4) _
+                If x3 <> (-1000) And Math.Abs(Deflection3) > Math.Abs(Deflection4) _
                     Then Deflection4 = (Deflection3)
 
             End If
 
 
             ' Same rule, recording W3C.
-            If Deflection4 > SlabDeflectionImpLd(n) _
+            If (x1 <> (-1000) Or x2 <> (-1000) Or x3 <> (-1000)) And Deflection4 > SlabDeflectionImpLd(n) _
             And (Deflection4 >= 0 Or SlabDeflectionImpLd(n) >= 0) Then
 
                 SlabDeflectionImpLd(n) = (Deflection4)
