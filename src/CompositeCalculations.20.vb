@@ -307,9 +307,9 @@ Partial Module CompositeCalculations
 
                     Call FindTemperature()
 
-                    ' Concrete factor: 1 up to 300, 0 from 910, linear between. For example, T =
+                    ' Concrete factor: 1 up to 350, 0 from 910, linear between. For example, T =
                     ' 630 gives 280/560 = 0.5.
-                    If Temperature <= 300 Then
+                    If Temperature <= 350 Then
                         L1 = 1
                     Else
                         If Temperature >= 910 Then
@@ -370,10 +370,10 @@ Partial Module CompositeCalculations
                     ' These tests run from smallest pace to largest, so each pass refines only one
                     ' step: 5, 2.5, 0.5, 0.1, 0.01, 0.001. Running them largest first would
                     ' cascade 5 down to 0.001 in a single pass.
-                    If pace = 0.01 Then
+                    If pace = 0.01F Then
                         pace = 0.001
                     End If
-                    If pace = 0.1 Then
+                    If pace = 0.1F Then
                         pace = 0.01
                     End If
                     If pace = 0.5 Then
@@ -420,7 +420,7 @@ Partial Module CompositeCalculations
 
                         Call FindTemperature()
 
-                        If Temperature <= 300 Then
+                        If Temperature <= 350 Then
                             L1 = 1
                         Else
                             If Temperature >= 910 Then
@@ -467,10 +467,10 @@ Partial Module CompositeCalculations
                 ' reached.
                 pace = 5
                 Do While System.Math.Abs(System.Math.Abs(Clr) - System.Math.Abs(Tsr)) >= 20
-                    If pace = 0.01 Then
+                    If pace = 0.01F Then
                         pace = 0.001
                     End If
-                    If pace = 0.1 Then
+                    If pace = 0.1F Then
                         pace = 0.01
                     End If
                     If pace = 0.5 Then
@@ -515,7 +515,7 @@ Partial Module CompositeCalculations
 
                         Call FindTemperature()
 
-                        If Temperature <= 300 Then
+                        If Temperature <= 350 Then
                             L1 = 1
                         Else
                             If Temperature >= 910 Then
