@@ -93,8 +93,10 @@ Partial Module CompositeCalculations
             End If
         Next n
 
+        drawFont.Dispose()
         Exit Sub 'to avoid throughing error
 PROC_ERR:
+        If drawFont IsNot Nothing Then drawFont.Dispose()
         ' A cancel ends quietly, without the messages or the save.
         If ErrorToString(Err.Number) = "Cancel was selected." Then
             Exit Sub
