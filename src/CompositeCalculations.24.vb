@@ -7,6 +7,8 @@ Partial Module CompositeCalculations
         Dim grPen As Pen = Common.DrawOutputSlabPictureType.grPen
         Dim LX1, LY1, LX2, LY2 As Integer
         Dim drawFont As New Drawing.Font("MS Sans Serif", 8, FontStyle.Bold)
+        Dim titleFont As New Drawing.Font("MS Sans Serif", 10)
+        Dim labelFont As New Drawing.Font("MS Sans Serif", 8)
         Dim stringSize As New SizeF
         Dim LX3, LY3 As Integer
         ' The moment baseline sits 1200 units down, as BaseY in DrawOutputSlab.
@@ -46,7 +48,7 @@ Partial Module CompositeCalculations
                 stringSize = gr.MeasureString(msg, drawFont)
                 ' The zoom title is drawn once for each positive pattern, always at the same
                 ' position.
-                DrawStringMethod(gr, msg, New Font("MS Sans Serif", 10), Brushes.Black, 300 * widthfac, Common.CompAnalOutputForm.picStageI.ClientRectangle.Height - 300 * heightfac)
+                DrawStringMethod(gr, msg, titleFont, Brushes.Black, 300 * widthfac, Common.CompAnalOutputForm.picStageI.ClientRectangle.Height - 300 * heightfac)
             End If
 
             ' TempX keeps the left origin, so that the negative, short-term and envelope passes
@@ -214,7 +216,7 @@ Partial Module CompositeCalculations
                     ' skipped when the rounded value is 0.
                     If Int(MaxSlabPosMom(n) * 100 + 0.5) / 100 <> 0 Then
                         msg = Int(MaxSlabPosMom(n) * 100 + 0.5) / 100 & "kNm"
-                        DrawStringMethod(gr, msg, New Font("MS Sans Serif", 8), Brushes.Red, LX3, LY3)
+                        DrawStringMethod(gr, msg, labelFont, Brushes.Red, LX3, LY3)
                     End If
 
 
@@ -226,7 +228,7 @@ Partial Module CompositeCalculations
                         LY3 = StartingY - 600 * heightfac
 
                         msg = Int(MinSlabPosMom(n) * 100 + 0.5) / 100 & "kNm"
-                        DrawStringMethod(gr, msg, New Font("MS Sans Serif", 8), Brushes.Red, LX3, LY3)
+                        DrawStringMethod(gr, msg, labelFont, Brushes.Red, LX3, LY3)
                     End If
 
 
@@ -236,7 +238,7 @@ Partial Module CompositeCalculations
                     ' width.
                     If SupportWidth(n) > 0 And Int(MaxSlabNegMomLHS(n) * 100 + 0.5) / 100 <> 0 Then
                         msg = Int(MaxSlabNegMomLHS(n) * 100 + 0.5) / 100 & "kNm"
-                        DrawStringMethod(gr, msg, New Font("MS Sans Serif", 8), Brushes.Red, LX3, LY3)
+                        DrawStringMethod(gr, msg, labelFont, Brushes.Red, LX3, LY3)
                     End If
 
                 End If 'If TryAgain = 1 And EndMoving Then
@@ -900,9 +902,16 @@ Partial Module CompositeCalculations
         ' Redistributed moments are drawn after the envelope, so they appear on top of it.
         If MomRedist = 1 Then DrawBMDRedist()
 
+        drawFont.Dispose()
+        titleFont.Dispose()
+        labelFont.Dispose()
         Exit Sub
 
 lbl_Exit:
+
+        drawFont.Dispose()
+        titleFont.Dispose()
+        labelFont.Dispose()
 
         ' A cancel is recognised by its message text and exits silently. Any other error shows its
         ' message and a contact notice, then saves the project.
