@@ -11,10 +11,14 @@ Partial Module CompositeCalculations
         Dim BorderX, BorderY, EndX, EndY As Integer
 
         Dim DrpFont As Font
+        Dim LblFont As Font
+        Dim LblBrush As SolidBrush
         Dim StringSize As SizeF
         Dim XZerointheta, YZerointheta, Zerointheta As Integer
 
         DrpFont = New Font("MS Sans Serif", 8, FontStyle.Bold)
+        LblFont = New Font("MS Sans Serif", 8)
+        LblBrush = New SolidBrush(ColorTranslator.FromOle(&H4080))
         StringSize = New SizeF()
 
         ' Any run-time error while drawing jumps to the handler. Examples include an index past an
@@ -165,7 +169,7 @@ Partial Module CompositeCalculations
                         ' gives Int(1234.5 + 0.5) = 1235, shown as 12.35kN.
                         msg = Int(DeltaPt * 100 + 0.5) / 100 & "kN"
                         StringSize = gr.MeasureString(msg, DrpFont)
-                        SpanInputCheck.DrawStringMethod(gr, msg, New Font("MS Sans Serif", 8), Brushes.Black, XZerointheta, YZerointheta)
+                        SpanInputCheck.DrawStringMethod(gr, msg, LblFont, Brushes.Black, XZerointheta, YZerointheta)
                     End If
                 Next Ln
             End If
@@ -225,7 +229,7 @@ Partial Module CompositeCalculations
             YZerointheta = q - 450 * heightfac
             msg = Int(Delta * 100 + 0.5) / 100 & "kPa"
             StringSize = gr.MeasureString(msg, DrpFont)
-            SpanInputCheck.DrawStringMethod(gr, msg, New Font("MS Sans Serif", 8), New SolidBrush(ColorTranslator.FromOle(&H4080)), XZerointheta, YZerointheta)
+            SpanInputCheck.DrawStringMethod(gr, msg, LblFont, LblBrush, XZerointheta, YZerointheta)
             StartX = StartX + (ChangeDist2(n) - ChangeDist1(n)) * ScaleDrawLength
             StartY = q + Delta * ScaleDrawHeight
 
@@ -280,8 +284,14 @@ Partial Module CompositeCalculations
             StartX = StartX + (SpanLength(n) - ChangeDist2(n)) * ScaleDrawLength
             StartY = q + Delta * ScaleDrawHeight
         Next n
+        DrpFont.Dispose()
+        LblFont.Dispose()
+        LblBrush.Dispose()
         Exit Sub
 drawloadbmderror:
+        DrpFont.Dispose()
+        LblFont.Dispose()
+        LblBrush.Dispose()
         ' This is an exact text match against the runtime message for cancel. That case exits with
         ' no message and no save, while any other error is shown and the project is saved.
         If ErrorToString(Err.Number) = "Cancel was selected." Then Exit Sub
