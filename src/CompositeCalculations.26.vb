@@ -17,6 +17,7 @@ Partial Module CompositeCalculations
         XEnd = 0
         YEnd = 0
         Dim MyFont As New Font("MS Sans Serif", 8, FontStyle.Bold)
+        Dim LabelFont As New Font("MS Sans Serif", 8)
         Dim MyFontSize As New System.Drawing.SizeF
 
         Dim midpoint As Integer = 0
@@ -182,18 +183,16 @@ Partial Module CompositeCalculations
                     ' zero is not labelled.
                     If Int(MaxSlabPosMomRedist(n) * 100 + 0.5) / 100 <> 0 Then
                         msg = Int(MaxSlabPosMomRedist(n) * 100 + 0.5) / 100 & "kNm"
-                        DrawStringMethod(g, msg, New Font("MS Sans Serif", 8), Brushes.Gold, midpoint, StartPosY)
+                        DrawStringMethod(g, msg, LabelFont, Brushes.Gold, midpoint, StartPosY)
                     End If
 
-                    msg = Int(MaxSlabPosMomRedist(n) * 100 + 0.5) / 100 & "kNm"
-                    DrawStringMethod(g, msg, New Font("MS Sans Serif", 8), Brushes.Gold, midpoint, StartPosY)
                     ' A non-negative MinSlabPosMomRedist skips the label above the profile and
                     ' goes straight to the support label.
                     If Int(MinSlabPosMomRedist(n) * 100 + 0.5) / 100 >= 0 Then GoTo Outside
                     midpoint = StartX + SpanLength(n) / 2 * ScaleDrawLength - (200 * widthfac)
                     StartPosY = yProfile - (800 * heightfac)
                     msg = Int(MinSlabPosMomRedist(n) * 100 + 0.5) / 100 & "kNm"
-                    DrawStringMethod(g, msg, New Font("MS Sans Serif", 8), Brushes.Gold, midpoint, StartPosY)
+                    DrawStringMethod(g, msg, LabelFont, Brushes.Gold, midpoint, StartPosY)
 Outside:
                     midpoint = StartX - (200 * widthfac)
                     StartPosY = yProfile - (950 * heightfac)
@@ -202,7 +201,7 @@ Outside:
                         If n = 1 Then
                             If Int(MaxSlabNegMomRedistLHS(n) * 100 + 0.5) / 100 <> 0 Then
                                 msg = Int(MaxSlabNegMomRedistLHS(n) * 100 + 0.5) / 100 & "kNm"
-                                DrawStringMethod(g, msg, New Font("MS Sans Serif", 8), Brushes.Gold, midpoint, StartPosY)
+                                DrawStringMethod(g, msg, LabelFont, Brushes.Gold, midpoint, StartPosY)
                             End If
                         Else
                             ' At an interior support, whichever is larger in magnitude is shown:
@@ -211,12 +210,12 @@ Outside:
                             If Math.Abs(MaxSlabNegMomRedistLHS(n)) > Math.Abs(MaxSlabNegMomRedistRHS(n - 1)) Then
                                 If Int(MaxSlabNegMomRedistLHS(n) * 100 + 0.5) / 100 <> 0 Then
                                     msg = Int(MaxSlabNegMomRedistLHS(n) * 100 + 0.5) / 100 & "kNm"
-                                    DrawStringMethod(g, msg, New Font("MS Sans Serif", 8), Brushes.Gold, midpoint, StartPosY)
+                                    DrawStringMethod(g, msg, LabelFont, Brushes.Gold, midpoint, StartPosY)
                                 End If
                             Else
                                 If Int(MaxSlabNegMomRedistRHS(n - 1) * 100 + 0.5) / 100 <> 0 Then
                                     msg = -Int(MaxSlabNegMomRedistRHS(n - 1) * 100 + 0.5) / 100 & "kNm"
-                                    DrawStringMethod(g, msg, New Font("MS Sans Serif", 8), Brushes.Gold, midpoint, StartPosY)
+                                    DrawStringMethod(g, msg, LabelFont, Brushes.Gold, midpoint, StartPosY)
                                 End If
                             End If
                         End If
@@ -569,9 +568,11 @@ Outside:
             StartY = yProfile + Maximum * ScaleDrawHeight
         Next
         ' Return keeps a successful run from falling into ErrHandler.
+        LabelFont.Dispose()
         Return
 
 ErrHandler:
+        LabelFont.Dispose()
 
         ' A cancel ends the method quietly without saving. Any other error shows its message, then
         ' a notice, then calls SaveProject.
