@@ -636,6 +636,19 @@ Partial Module CompositeCalculations
                     End If
                     pn.Color = System.Drawing.Color.Yellow
                     pn.Width = 1
+                    If Y = 0 Then
+                        iFromX = StartX
+                        iFromY = BaseLineY + Delta * ScaleDrawHeight
+                        iToX = StartX + x * ScaleDrawLength
+                        iToY = BaseLineY + Delta * ScaleDrawHeight
+                        Call DrawLine(s, pn, iFromX, iFromY, iToX, iToY)
+                    Else
+                        iFromX = iToX
+                        iFromY = iToY
+                        iToX = StartX + x * ScaleDrawLength
+                        iToY = BaseLineY + Delta * ScaleDrawHeight
+                        Call DrawLine(s, pn, iFromX, iFromY, iToX, iToY)
+                    End If
                 Next Y
                 iLine = StartX + SpanLength(n) / 2 * ScaleDrawLength - 200 * widthfac
                 If n = 1 And SupportWidth(n) = 0 Then
