@@ -168,6 +168,7 @@ Partial Module CompositeCalculations
                         ' The midspan value derived from the LHS pass is held in
                         ' AddTopReoTmpLHSMidspanTmp. The RHS deduction then restarts from the full
                         ' AstNegMidspan, and the larger of the two results is kept further down.
+                        AddTopReoTmpLHSMidspanTmp = 0
                         If OKTmpMidspanTmp(i) > 0 Then
                             AddTopReoTmpLHSMidspanTmp = OKTmpMidspanTmp(i)
                             OKTmpMidspanTmp(i) = AstNegMidspan(i)
@@ -1399,7 +1400,7 @@ Partial Module CompositeCalculations
                         End If
 
                         If SpanMeshSize(n) = "2 of RL1218" Then
-                            ChosenMeshAreaPrim = 454 : ChosenMeshAreaSec = 454
+                            ChosenMeshAreaPrim = 2224 : ChosenMeshAreaSec = 454
                         End If
 
                         If SpanMeshSize(n) = "ARCN102" Then
@@ -1494,11 +1495,9 @@ Partial Module CompositeCalculations
                             msg = 0
 
                         End If
-                        ' Under AS the mesh area is added whatever the bar ductility. The cell is
+                        ' Under AS the mesh area is added unless it is Low ductility. The cell is
                         ' blanked further down when neither the bars nor the mesh contribute.
-                        If DesignStandard = "AS" Then
-                            msg = PosReoArea(n) + ASecPos(n)
-                        End If
+                        If DesignStandard = "AS" And DuctileMesh <> "Low" Then msg = CDbl(msg) + ASecPos(n)
                         If msg <> "0" Then
                             msg = Int(msg + 1) / 1
                         End If
