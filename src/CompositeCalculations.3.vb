@@ -212,7 +212,7 @@ Partial Module CompositeCalculations
                                             MaxSlabDesShearLHS(n) = MaxSlabDesShearLHS(n) - LiveLoadFac * PTLOnSpan(n, Ln)
                                             MinSlabDesShearLHS(n) = MaxSlabDesShearLHS(n)
                                         End If
-                                        If SpanLength(n) - PtLPosOnSpan(n, Ln) < dShearRHS(n) + SupportWidth(n) / 2 Then
+                                        If SpanLength(n) - PtLPosOnSpan(n, Ln) < dShearRHS(n) + SupportWidth(n + 1) / 2 Then
                                             MaxSlabDesShearRHS(n) = MaxSlabDesShearRHS(n) - LiveLoadFac * PTLOnSpan(n, Ln)
                                             MinSlabDesShearRHS(n) = MaxSlabDesShearRHS(n)
                                         End If
@@ -251,7 +251,7 @@ Partial Module CompositeCalculations
                                         If PtLPosOnSpan(n, Ln) < dShearLHS(n) + SupportWidth(n) / 2 Then
                                             FP = FP - LiveLoadFac * PTLOnSpan(n, Ln)
                                         End If
-                                        If SpanLength(n) - PtLPosOnSpan(n, Ln) < dShearRHS(n) + SupportWidth(n) / 2 Then
+                                        If SpanLength(n) - PtLPosOnSpan(n, Ln) < dShearRHS(n) + SupportWidth(n + 1) / 2 Then
                                             FP2 = FP2 - LiveLoadFac * PTLOnSpan(n, Ln)
                                         End If
                                         ReoShorter = ReoShorter + LiveLoadFac * PTLOnSpan(n, Ln) / SpanLength(n) * (SpanLength(n) - PtLPosOnSpan(n, Ln))
