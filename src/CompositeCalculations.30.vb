@@ -94,14 +94,19 @@ ErrHandler:  'user pressed Cancel button
         SaveProject()
     End Sub
 
+    ' Created once and shared by every call of the page handler below.
+    Private ReadOnly AsecNegFontTitle As New Font("Times New Roman", 12, FontStyle.Bold)
+    Private ReadOnly AsecNegFontHeading As New Font("Times New Roman", 10, FontStyle.Bold)
+    Private ReadOnly AsecNegFont As New Font("Times New Roman", 10, FontStyle.Regular)
+
     ''' <summary>
     ''' PrintPage version of the same six rows. Each page check may end the page, so every label
     ''' number and the PrintLineFile value set just before it must stay paired.
     ''' </summary>
     Private Sub PrintAsecNegfile(ByVal sender As Object, ByVal e As System.Drawing.Printing.PrintPageEventArgs)
-        Dim PrintFontTitle As New Font("Times New Roman", 12, FontStyle.Bold)
-        Dim PrintFontHeading As New Font("Times New Roman", 10, FontStyle.Bold)
-        Dim PrintFont As New Font("Times New Roman", 10, FontStyle.Regular)
+        Dim PrintFontTitle As Font = AsecNegFontTitle
+        Dim PrintFontHeading As Font = AsecNegFontHeading
+        Dim PrintFont As Font = AsecNegFont
         On Error GoTo ErrHandler
         ' A single digit is measured to get the line height for the blank line before the first
         ' row.
