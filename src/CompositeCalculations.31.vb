@@ -138,8 +138,9 @@ Partial Module CompositeCalculations
                 Printer.Write(texttoprint)
 
                 For n As Integer = 1 To NoofSpans
-                    ' A span's own size overrides the global one. If both are empty, texttoprint
-                    ' keeps the text of the previous column, which for span 1 is the row label.
+                    ' A span's own size overrides the global one. If both are empty, the column
+                    ' is left blank.
+                    texttoprint = ""
                     If ChosenMeshSize <> "" Then texttoprint = ChosenMeshSize
                     If SpanMeshSize(n) <> "" Then texttoprint = SpanMeshSize(n)
                     Printer.CurrentX = 42.5 + (n - 1) * 5 - Printer.TextWidth(texttoprint) / 2
@@ -379,6 +380,7 @@ Partial Module CompositeCalculations
                 Printer.Write(texttoprint)
 
                 For n As Integer = 1 To NoofSpans
+                    texttoprint = ""
                     If ChosenMeshSize <> "" Then texttoprint = ChosenMeshSize
                     If SpanMeshSize(n) <> "" Then texttoprint = SpanMeshSize(n)
                     Printer.CurrentX = 42.5 + (n - 1) * 5 - Printer.TextWidth(texttoprint) / 2
