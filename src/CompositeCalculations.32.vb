@@ -547,7 +547,7 @@ Partial Module CompositeCalculations
                     End If
                     Printer.Write(msg)
                     If DuctileNeg = 0 Then
-                        For n = 2 To NoofSpans - 1
+                        For n = 2 To NoofSpans
                             msg = Int(ASecNeg(n) * 100 + 0.5) / 100
                             Printer.CurrentX = 40 + (n - 1) * 5 - Printer.TextWidth(msg) / 2
                             Printer.Write(msg)
@@ -556,7 +556,7 @@ Partial Module CompositeCalculations
                         CheckPageNewComposite()
                     Else
                         If DuctileNeg = 1 Then
-                            For n = 2 To NoofSpans - 1
+                            For n = 2 To NoofSpans
                                 ' Low ductility counts only 80% of the temporary area, so ASecNeg
                                 ' = 200 prints 160.
                                 msg = Int(0.8 * ASecNeg(n) * 100 + 0.5) / 100
