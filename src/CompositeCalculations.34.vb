@@ -8,11 +8,11 @@ Partial Module CompositeCalculations
     ''' </summary>
     Private Sub PrintingSlabFlexCrackControlResultsFile(sender As Object, ByVal e As System.Drawing.Printing.PrintPageEventArgs)
         Dim ColumnOffset As Short
-        Dim TitleFont As New Font("Times New Roman", 12, FontStyle.Bold)
-        Dim SubTitleFont As New Font("Times New Roman", 10, FontStyle.Bold)
+        Static TitleFont As New Font("Times New Roman", 12, FontStyle.Bold)
+        Static SubTitleFont As New Font("Times New Roman", 10, FontStyle.Bold)
         Dim TitleSizeF As SizeF
         Dim SubTitleSizeF As SizeF
-        Dim NormalFont As New Font("Times New Roman", 10, FontStyle.Regular)
+        Static NormalFont As New Font("Times New Roman", 10, FontStyle.Regular)
         ' Any runtime error in this call jumps to the handler at the end. This includes errors
         ' raised inside CheckPageNewCompositeFile.
         On Error GoTo PrintingCriticalRCSectionFileErr
