@@ -351,13 +351,18 @@ Partial Module CompositeCalculations
             Else
                 ' Under AS the internal columns of this row stay blank, because AS
                 ' internal-support verdicts are printed in the internal supports block from 489.
-                ' Under BS an internal deck-end column reads OK only if both VBondCap(n) and
-                ' VBondCap(n-1) meet BsDesShearStr. The inner test replaces the first OK, so
+                ' Under BS an internal deck-end column reads OK only if VBondCap(n) meets the LHS
+                ' design shear of span n and VBondCap(n-1) meets the RHS design shear of span n-1.
+                ' The inner test replaces the first OK, so
                 ' failing either prints NOT OK.
                 If DesignStandard = "BS" Then
                     If RHSDeckEnd(n) = 1 Or RHSDeckEnd(n - 1) = 1 Or RHSDeckEnd(n - 2) = 1 Then
+                        BsDesShearStr = MaxSlabDesShearLHS(n)
+                        If MomRedist = 1 Then BsDesShearStr = MaxSlabDesShearRedistLHS(n)
                         If VBondCap(n) >= BsDesShearStr Then
                             msg = "OK"
+                            BsDesShearStr = MaxSlabDesShearRHS(n - 1)
+                            If MomRedist = 1 Then BsDesShearStr = MaxSlabDesShearRedistRHS(n - 1)
                             If VBondCap(n - 1) >= BsDesShearStr Then
                                 msg = "OK"
                             Else
