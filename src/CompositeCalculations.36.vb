@@ -10,10 +10,10 @@ Partial Module CompositeCalculations
     Private Sub PrintingSlabShearResultsFile(ByVal sender As Object, ByVal e As System.Drawing.Printing.PrintPageEventArgs)
         ' Printing out shear results
 
-        Dim ft As New Font("Times New Roman", 12, FontStyle.Bold)
-        Dim fsmall As New Font("Times New Roman", 10, FontStyle.Bold)
+        Static ft As New Font("Times New Roman", 12, FontStyle.Bold)
+        Static fsmall As New Font("Times New Roman", 10, FontStyle.Bold)
         Dim SizeF, sizefsmall As SizeF
-        Dim ff As New Font("Times New Roman", 10, FontStyle.Regular)
+        Static ff As New Font("Times New Roman", 10, FontStyle.Regular)
         ' Only the statements after this line are covered. Any run-time error in the rows below,
         ' including an array index out of range, jumps to EndSub.
         On Error GoTo EndSub
@@ -553,12 +553,17 @@ Line14460:
                     End If
                 End If
             Else
-                ' Under BS, an internal column with a deck end needs the VBondCap of both adjacent
-                ' spans to reach MaxVuc for "OK". If either falls short, "NOT OK" is printed.
+                MaxVuc = MaxSlabDesShearLHS(SpanInputCheck.n)
+                If SpanInputCheck.MomRedist = 1 Then MaxVuc = MaxSlabDesShearRedistLHS(SpanInputCheck.n)
+                ' Under BS, an internal column with a deck end needs VBondCap(n) to reach span n's
+                ' LHS design shear and VBondCap(n-1) span n-1's RHS one for "OK". If either falls
+                ' short, "NOT OK" is printed.
                 If SpanInputCheck.DesignStandard = "BS" Then
                     If SpanInputCheck.RHSDeckEnd(SpanInputCheck.n) = 1 Or SpanInputCheck.RHSDeckEnd(SpanInputCheck.n - 1) = 1 Or SpanInputCheck.RHSDeckEnd(SpanInputCheck.n - 2) = 1 Then
                         If VBondCap(SpanInputCheck.n) >= MaxVuc Then
                             SpanInputCheck.msg = "OK"
+                            MaxVuc = MaxSlabDesShearRHS(SpanInputCheck.n - 1)
+                            If SpanInputCheck.MomRedist = 1 Then MaxVuc = MaxSlabDesShearRedistRHS(SpanInputCheck.n - 1)
                             If VBondCap(SpanInputCheck.n - 1) >= MaxVuc Then
                                 SpanInputCheck.msg = "OK"
                                 SpanInputCheck.PrintersSizeF = e.Graphics.MeasureString(SpanInputCheck.msg, ff)
