@@ -554,7 +554,7 @@ Partial Module CompositeCalculations
 
         Printer.Write("Effective span/total depth")
         For n = 1 To NoofSpans
-            heading2 = Int(FmwkEffSpan(n) / SlabDepth(n) * 100 + 0.5) / 100
+            heading2 = Int(If(FmwkEffSpan(n) = 0, SpanLength(n), FmwkEffSpan(n)) / SlabDepth(n) * 100 + 0.5) / 100
             Printer.CurrentX = 42.5 + (n - 1) * 5 - Printer.TextWidth(heading2) / 2
             Printer.Write(heading2)
         Next n
@@ -565,7 +565,7 @@ Partial Module CompositeCalculations
         Printer.Write("Basic span/depth ratio")
         For n = 1 To NoofSpans
             If NoofSpans = 1 Then LimitSDRatio(n) = 30
-            If n = 1 Or n = NoofSpans Then LimitSDRatio(n) = 35
+            If NoofSpans > 1 And (n = 1 Or n = NoofSpans) Then LimitSDRatio(n) = 35
             If n > 1 And n < NoofSpans Then LimitSDRatio(n) = 38
             If CompDesMtd = "Continuous" Then
                 If NoofSpans = 1 Then LimitSDRatio(n) = 20
@@ -724,7 +724,7 @@ Partial Module CompositeCalculations
         For n = 1 To NoofSpans
             ' <= lets a ratio equal to the limit pass. The deflection checks above use a strict >
             ' and fail on equality.
-            If FmwkEffSpan(n) / SlabDepth(n) <= LimitSDRatio(n) = True Then
+            If If(FmwkEffSpan(n) = 0, SpanLength(n), FmwkEffSpan(n)) / SlabDepth(n) <= LimitSDRatio(n) = True Then
                 heading2 = "OK"
             Else
                 heading2 = "NOT OK"
