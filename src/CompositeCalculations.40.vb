@@ -12,10 +12,10 @@ Partial Module CompositeCalculations
     ''' </summary>
     Private Sub PrintSlabDefASFile(sender As Object, e As System.Drawing.Printing.PrintPageEventArgs)
 
-        Dim fntTitle As New Font("Times New Roman", 12, FontStyle.Bold)
-        Dim fntSubTitle As New Font("Times New Roman", 10, FontStyle.Bold)
+        Static fntTitle As New Font("Times New Roman", 12, FontStyle.Bold)
+        Static fntSubTitle As New Font("Times New Roman", 10, FontStyle.Bold)
         Dim TitleSizeF, TextSizeF As SizeF
-        Dim fntText As New Font("Times New Roman", 10, FontStyle.Regular)
+        Static fntText As New Font("Times New Roman", 10, FontStyle.Regular)
 
         ' Any failure while drawing jumps to ErrorHandler at the end.
         On Error GoTo ErrorHandler
@@ -45,6 +45,8 @@ Partial Module CompositeCalculations
             GoTo 14860
         ElseIf PrintLineFile = 14870 Then
             GoTo 14870
+        ElseIf PrintLineFile = 14880 Then
+            GoTo 14880
         ElseIf PrintLineFile = 14890 Then
             GoTo 14890
         ElseIf PrintLineFile = 14900 Then
@@ -63,6 +65,8 @@ Partial Module CompositeCalculations
             GoTo 14960
         ElseIf PrintLineFile = 14970 Then
             GoTo 14970
+        ElseIf PrintLineFile = 14980 Then
+            GoTo 14980
         ElseIf PrintLineFile = 14990 Then
             GoTo 14990
         ElseIf PrintLineFile = 15000 Then
