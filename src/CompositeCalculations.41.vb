@@ -123,9 +123,9 @@ Partial Module CompositeCalculations
                     Else
                         PText = 0
                     End If
-                    ' For AS this replaces the value from the ductility test with reo area plus
-                    ' ASecPos.
-                    If DesignStandard = "AS" Then PText = PosReoArea(n) + ASecPos(n)
+                    ' For AS the mesh area ASecPos is added to the value from the ductility test
+                    ' when the mesh is not Low ductility.
+                    If DesignStandard = "AS" And DuctileMesh <> "Low" Then PText = CDbl(PText) + ASecPos(n)
                     PText = Int(PText * 100 + 0.5) / 100
                     ' The cell is left blank when neither the positive reo nor the mesh counts for
                     ' that span.
