@@ -4,16 +4,17 @@ Partial Module CompositeCalculations
     ''' section may span several pages.
     ''' </summary>
     Private Sub PrintFireAuditFile(ByVal sender As System.Object, ByVal e As System.Drawing.Printing.PrintPageEventArgs)
-        Dim YesNo As Short
-        Dim strItem, DeckArea As String
+        Static YesNo As Short
+        Dim strItem As String
+        Static DeckArea As String
         Dim HeadingSize, HeadingUnderlineSize As SizeF
-        Dim HeadingFont, UnderlineFont, SmallFont As System.Drawing.Font
-        DeckArea = ""
+        Static HeadingFont, UnderlineFont, SmallFont As System.Drawing.Font
+        If PrintLineFile <> 15410 Then DeckArea = ""
         ' Bold 12 pt, bold 10 pt and regular 10 pt Times New Roman are used throughout. Their
         ' heights set the line spacing.
-        HeadingFont = New Font("Times New Roman", 12, FontStyle.Bold)
-        UnderlineFont = New Font("Times New Roman", 10, FontStyle.Bold)
-        SmallFont = New Font("Times New Roman", 10, FontStyle.Regular)
+        If HeadingFont Is Nothing Then HeadingFont = New Font("Times New Roman", 12, FontStyle.Bold)
+        If UnderlineFont Is Nothing Then UnderlineFont = New Font("Times New Roman", 10, FontStyle.Bold)
+        If SmallFont Is Nothing Then SmallFont = New Font("Times New Roman", 10, FontStyle.Regular)
         On Error GoTo ErrorHandler
         ' The "1" is measured only to get line heights before any data is drawn.
         strItem = "1" 'dummy value to fetch line height for writing data
@@ -204,9 +205,9 @@ Partial Module CompositeCalculations
                     Else
                         strItem = CStr(0)
                     End If
-                    ' Under AS the cell is PosReoArea plus ASecPos whatever the ductility, for
-                    ' example 200 + 150 = 350. This replaces the value chosen above.
-                    If DesignStandard = "AS" Then strItem = CStr(PosReoArea(n) + ASecPos(n))
+                    ' Under AS the mesh area ASecPos is added when the mesh is not Low ductility,
+                    ' for example 200 + 150 = 350.
+                    If DesignStandard = "AS" And DuctileMesh <> "Low" Then strItem = CStr(CDbl(strItem) + ASecPos(n))
                     strItem = CStr(Int(CDbl(strItem) * 100 + 0.5) / 100)
                     ' The cell is left blank when neither the bar reo nor the mesh counts toward
                     ' strength in that span.
