@@ -87,7 +87,7 @@ Partial Module CompositeCalculations
                         ChosenMeshAreaPrim = 1112 : ChosenMeshAreaSec = 227 : ReqTopIncr = 9.75
                     End If
                     If ChosenMeshSize = "2 of RL1218" Then
-                        ChosenMeshAreaPrim = 454 : ChosenMeshAreaSec = 454 : ReqTopIncr = 19.5
+                        ChosenMeshAreaPrim = 2224 : ChosenMeshAreaSec = 454 : ReqTopIncr = 19.5
                     End If
                     If ChosenMeshSize = "ARCN102" Then
                         ChosenMeshAreaPrim = 410 : ChosenMeshAreaSec = 410 : ReqTopIncr = 10
@@ -183,7 +183,7 @@ Partial Module CompositeCalculations
                             ChosenMeshAreaPrim = 1112 : ChosenMeshAreaSec = 227 : FloatST(i) = 9.75
                         End If
                         If SpanMeshSize(i) = "2 of RL1218" Then
-                            ChosenMeshAreaPrim = 454 : ChosenMeshAreaSec = 454 : FloatST(i) = 19.5
+                            ChosenMeshAreaPrim = 2224 : ChosenMeshAreaSec = 454 : FloatST(i) = 19.5
                         End If
                         If SpanMeshSize(i) = "ARCN102" Then
                             ChosenMeshAreaPrim = 410 : ChosenMeshAreaSec = 410 : FloatST(i) = 10
@@ -219,7 +219,7 @@ Partial Module CompositeCalculations
                     ElseIf ConcStrength(i) >= 25 And ConcStrength(i) <= 37 Then
                         ESlab(i) = 0.043 * ConcDens(i) ^ 1.5 * Math.Sqrt(ConcStrength(i) + 3)
                     ElseIf ConcStrength(i) > 37 Then
-                        ESlab(i) = ConcDens(i) ^ 1.5 * (0.24 * Math.Sqrt(ConcStrength(i) + 3) + 0.12)
+                        ESlab(i) = ConcDens(i) ^ 1.5 * (0.024 * Math.Sqrt(ConcStrength(i) + 3) + 0.12)
                     ElseIf ConcStrength(i) < 20 And ConcStrength(i) >= 15 Then
                         ESlab(i) = 0.043 * ConcDens(i) ^ 1.5 * Math.Sqrt(ConcStrength(i))
                     End If

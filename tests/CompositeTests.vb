@@ -281,6 +281,18 @@ Public Class CompositeTests
         Assert.Empty(Msgs)
     End Sub
 
+    ' A 50 MPa slab takes the concrete modulus of its grade, about 34700 MPa at 2400 kg/m3 (the
+    ' fixed 40 MPa grade takes 32800), not ten times that.
+    <Fact>
+    Public Sub HighStrengthConcreteTakesItsElasticModulus()
+        NewProject(False)
+        For n = 0 To 3 : ConcStrength(n) = 50 : Next
+        Calculate()
+        For n = 1 To 3
+            Assert.InRange(ESlab(n), 33000.0, 36000.0)
+        Next
+    End Sub
+
     ' An overloaded slab fails its checks: the screen says so, the tables say where, and top bars
     ' that stop short of the critical section are reported.
     <Fact>
