@@ -853,7 +853,7 @@ Partial Module CompositeCalculations
                 Ymax = e
 
                 e_b = 0
-                If ASecNeg(n) > 0 Then
+                If TempASecNeg > 0 Then
                     If MomRedist = 0 Then
                         e_b = AsecBarDia(n) + AsecBarDia(n) / 2 + 6
                         e -= e_b
