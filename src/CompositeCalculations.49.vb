@@ -314,6 +314,8 @@ LimitsCatOK:
                     ElseIf x1 >= ChangeDist2(n) / 1000 And x1 <= SpanLength(n) / 1000 And BandBeam = 0 Then
                         PosShortMoment = ShortTermShearLHS(TRY_Renamed, n) * x1 - W1C * ChangeDist1(n) / 1000 * (x1 - ChangeDist1(n) / 1000 / 2) - W2C * (ChangeDist2(n) / 1000 - ChangeDist1(n) / 1000) * (x1 - ChangeDist1(n) / 1000 - (ChangeDist2(n) / 1000 - ChangeDist1(n) / 1000) / 2) - W3C * (x1 - ChangeDist2(n) / 1000) ^ 2 / 2 + ShortTermNegMomLHS(TRY_Renamed, n)
                         PosShortMoment = PosShortMoment - DeductPoints(k) * x1 + AddPointMom(k)
+                    Else
+                        Continue For
                     End If
 
                     ' Results within 0.000001 of zero are set to 0, so rounding noise does not
@@ -693,6 +695,8 @@ LimitsCatOK2:
                         ElseIf x1 >= ChangeDist2(n) / 1000 And x1 <= SpanLength(n) / 1000 And BandBeam = 0 Then
                             PosShortMoment = ShortTerm1ShearLHS(TRY_Renamed, n) * x1 - W1C * ChangeDist1(n) / 1000 * (x1 - ChangeDist1(n) / 1000 / 2) - W2C * (ChangeDist2(n) / 1000 - ChangeDist1(n) / 1000) * (x1 - ChangeDist1(n) / 1000 - (ChangeDist2(n) / 1000 - ChangeDist1(n) / 1000) / 2) - W3C * (x1 - ChangeDist2(n) / 1000) ^ 2 / 2 + ShortTerm1NegMomLHS(TRY_Renamed, n)
                             PosShortMoment = PosShortMoment - DeductPoints(k) * x1 + AddPointMom(k)
+                        Else
+                            Continue For
                         End If
 
                         If PosShortMoment < 0.000001 And PosShortMoment > -0.000001 Then PosShortMoment = 0
