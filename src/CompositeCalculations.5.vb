@@ -102,6 +102,7 @@ Partial Module CompositeCalculations
                         If DesignStandard = "AS" And Standard = "Amended" And FlexCrackControl = 1 Then
                             If MaxSlabPosMomShortTerm1(n) < ShortTerm1PosMom(TRY_Renamed, n) Then
                                 MaxSlabPosMomShortTerm1(n) = ShortTerm1PosMom(TRY_Renamed, n)
+                                MaxShortTerm1LiveLoad(n) = ShortTerm1LiveLoad(TRY_Renamed, n)
                             End If
                             If MinSlabPosMomShortTerm1(n) > MinShortTerm1PosMom(TRY_Renamed, n) Then
                                 MinSlabPosMomShortTerm1(n) = MinShortTerm1PosMom(TRY_Renamed, n)
@@ -150,6 +151,7 @@ Partial Module CompositeCalculations
                     If DesignStandard = "AS" And Standard = "Amended" And FlexCrackControl = 1 Then
                         If MaxSlabPosMomShortTerm1(n) < ShortTerm1PosMom(TRY_Renamed, n) Then
                             MaxSlabPosMomShortTerm1(n) = ShortTerm1PosMom(TRY_Renamed, n)
+                            MaxShortTerm1LiveLoad(n) = ShortTerm1LiveLoad(TRY_Renamed, n)
                         End If
                         If MinSlabPosMomShortTerm1(n) > MinShortTerm1PosMom(TRY_Renamed, n) Then
                             MinSlabPosMomShortTerm1(n) = MinShortTerm1PosMom(TRY_Renamed, n)
