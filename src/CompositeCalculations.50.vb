@@ -70,7 +70,7 @@ Partial Module CompositeCalculations
                     LoadSpanNegMomRHS(n) = SlabLoad(1, n)
                     MaxDeadLdFacNegMomRHS(n) = 1
                     If NoofSpans > 1 And n < NoofSpans Then
-                        LoadRHSSpanNegMomRHS(n) = 1      'TO MAKE IT VISIBLE AS A CHECK
+                        LoadRHSSpanNegMomRHS(n) = SlabLoad(1, n + 1)
                     Else
                         If n < NoofSpans Then LoadRHSSpanNegMomRHS(n) = SlabLoad(1, n + 1)
                     End If
@@ -135,6 +135,7 @@ Partial Module CompositeCalculations
                         ' The LHS keeps the lowest moment (the test is >), while the RHS below
                         ' keeps the highest (the test is <).
                         MaxSlabNegMomLHS(n) = NegMomSlabLHS(TRY_Renamed, n)
+                        MaxDeadLdFacNegMomLHS(n) = 1
 
                         ' Both loads come from the same row as the new extreme, so together they
                         ' stay the load pattern that produces it.
@@ -152,6 +153,7 @@ Partial Module CompositeCalculations
                         'IF this try moment is the largest moment then assign the RHS negative slab moment to max 
                         'value
                         MaxSlabNegMomRHS(n) = NegMomSlabRHS(TRY_Renamed, n)
+                        MaxDeadLdFacNegMomRHS(n) = 1
 
                         ' The last span has no right neighbour, so its right-span load is 0.
                         If n < NoofSpans Then LoadRHSSpanNegMomRHS(n) = SlabLoad(TRY_Renamed, n + 1) Else LoadRHSSpanNegMomRHS(n) = 0
