@@ -304,7 +304,7 @@ Partial Module CompositeCalculations
                     x1 = AstnegRHS(n) / 4
                     If x1 < ASecNeg(n) Then x1 = ASecNeg(n)
                     Beta = x1 / 1000 / Xna(n)
-                    If Yrho > x1 Then
+                    If Yrho = 0 Or Yrho > x1 Then
                         Yrho = x1
                         BetaSel = Beta
                     End If
@@ -360,6 +360,8 @@ Partial Module CompositeCalculations
                     Dim Term1 As Single = (PosReoEffDepth(n) * PosReoArea(n) + ASecPos(n) * (SlabDepth(n) - 50)) / (PosReoArea(n) + ASecPos(n))
                     Dim Term2 As Single = PosReoArea(n) + ASecPos(n)
                     dbar = Term2 / 1000 / Term1
+                Else
+                    dbar = 0
                 End If
                 If Standard = "Amended" Then
 
@@ -587,6 +589,8 @@ Partial Module CompositeCalculations
                             Dim Term1 As Single = SlabDepth(n) - NegReoCentre(n)
                             Dim Term2 As Single = AstnegLHS(n)
                             dbar = Term2 / 1000 / Term1
+                        Else
+                            dbar = 0
                         End If
                         If Standard = "Amended" Then
 
@@ -659,7 +663,7 @@ Partial Module CompositeCalculations
                                     ' contribute. The lever arm is x1 minus their distance from
                                     ' that support.
                                     If SpanLength(n) - PtLPosOnSpan(n, Ln) < x1 Then
-                                        If LoadClass(PtLdNo(n, Ln)) = "Live" And ShortTermLiveLoad(LoadCaseShortTermLHS(n), n) > 0 Then
+                                        If LoadClass(PtLdNo(n, Ln)) = "Live" And ShortTermLiveLoad(LoadCaseShortTermRHS(n), n) > 0 Then
 
                                             MRHS = MRHS + ShortTermFac(n) * PTLOnSpan(n, Ln) * (x1 - SpanLength(n) + PtLPosOnSpan(n, Ln)) / 1000
                                         ElseIf LoadClass(PtLdNo(n, Ln)) = "Dead" Then 
@@ -675,7 +679,7 @@ Partial Module CompositeCalculations
                             If PointLoadExists = True And NoofPtloadonSpan(n) > 0 Then
                                 For Ln = 1 To NoofPtloadonSpan(n) 'SUBTRACT THE MOMENT WHERE NECESSARY
                                     If SpanLength(n) - PtLPosOnSpan(n, Ln) < x1 Then
-                                        If LoadClass(PtLdNo(n, Ln)) = "Live" And ShortTermLiveLoad(LoadCaseShortTermLHS(n), n) > 0 Then
+                                        If LoadClass(PtLdNo(n, Ln)) = "Live" And ShortTermLiveLoad(LoadCaseShortTermRHS(n), n) > 0 Then
 
                                             MRHS = MRHS + ShortTermFac(n) * PTLOnSpan(n, Ln) * (x1 - SpanLength(n) + PtLPosOnSpan(n, Ln)) / 1000
                                         ElseIf LoadClass(PtLdNo(n, Ln)) = "Dead" Then 
@@ -689,7 +693,7 @@ Partial Module CompositeCalculations
                             If PointLoadExists = True And NoofPtloadonSpan(n) > 0 Then
                                 For Ln = 1 To NoofPtloadonSpan(n) 'SUBTRACT THE MOMENT WHERE NECESSARY
                                     If SpanLength(n) - PtLPosOnSpan(n, Ln) < x1 Then
-                                        If LoadClass(PtLdNo(n, Ln)) = "Live" And ShortTermLiveLoad(LoadCaseShortTermLHS(n), n) > 0 Then
+                                        If LoadClass(PtLdNo(n, Ln)) = "Live" And ShortTermLiveLoad(LoadCaseShortTermRHS(n), n) > 0 Then
 
                                             MRHS = MRHS + ShortTermFac(n) * PTLOnSpan(n, Ln) * (x1 - SpanLength(n) + PtLPosOnSpan(n, Ln)) / 1000
                                         ElseIf LoadClass(PtLdNo(n, Ln)) = "Dead" Then 
@@ -774,7 +778,8 @@ Partial Module CompositeCalculations
                             Dim Term1 As Single = SlabDepth(n) - NegReoCentre(n + 1)
                             Dim Term2 As Single = AstnegRHS(n)
                             dbar = Term2 / 1000 / Term1
-
+                        Else
+                            dbar = 0
                         End If
                         If Standard = "Amended" Then
 
@@ -1314,6 +1319,7 @@ Partial Module CompositeCalculations
                 Else
 
                     MsgBox("Too many moving loads, maximum one")
+                    LoopAgain = False
                 End If
 
                 'Need to Cycle through, TP get the moving load effects
