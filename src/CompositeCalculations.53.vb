@@ -10,6 +10,7 @@ Partial Module CompositeCalculations
         Dim n As Short
         Dim nn As Short
         Dim v, FC, Hs, vc As Single
+        Dim OnSpan As Boolean
         ' Each wheel load adds a second load index above NoofPointloads, so the per-load arrays
         ' must cover that total.
         TotLoads = NoofPointloads
@@ -23,19 +24,23 @@ Partial Module CompositeCalculations
         For Ln = 1 To TotLoads
 
             For n = 1 To NoofSpans
+                OnSpan = False
                 For nn = 1 To NoofPtloadonSpan(n)
                     ' FC and Hs come from the span holding this load. If no span holds it, they
                     ' keep the previous load's values.
                     If PtLdNo(n, nn) = Ln Then
                         FC = ConcStrength(n)
                         Hs = SlabDepth(n)
+                        OnSpan = True
                     End If
                 Next nn
 
-                ' Example: Hs=125 gives 200*70/100 = 140.
-                SecReoPtLd(Ln) = CStr(200 * (Hs - 55) / 100)
-                If PointLoadValue(Ln) > 7.5 Or ImposedLoad(n) > 5 Then
-                    SecReoPtLd(Ln) = "Reqd"
+                If OnSpan Then
+                    ' Example: Hs=125 gives 200*70/100 = 140.
+                    SecReoPtLd(Ln) = CStr(200 * (Hs - 55) / 100)
+                    If PointLoadValue(Ln) > 7.5 Or ImposedLoad(n) > 5 Then
+                        SecReoPtLd(Ln) = "Reqd"
+                    End If
                 End If
             Next n
 
@@ -129,6 +134,7 @@ Partial Module CompositeCalculations
     Private Sub PrintingShrinkageMesh()
         Dim b As String
         Dim BestArea As Single
+        Dim SpanBestArea(NoofSpans) As Single
 
         b = ""
 
@@ -258,6 +264,7 @@ Partial Module CompositeCalculations
                         b = "4ARCN101"
                     End If
                 End If
+                SpanBestArea(n) = BestArea
                 ' A single chosen mesh overrides every span. Otherwise a per-span size overrides
                 ' the suggestion.
                 If ChosenMeshSize <> "" Then b = ChosenMeshSize
@@ -270,14 +277,13 @@ Partial Module CompositeCalculations
 
                 'Check OK?
                 CheckPageNewComposite()
-                ' BestArea still holds the last span's value here, and one result is printed under
-                ' every span.
-                If BestArea <= ChosenMeshAreaPrim Then
-                    msg = "OK"
-                Else
-                    msg = "NOT OK"
-                End If
+                ' Each span's required area is checked against the chosen mesh.
                 For n = 1 To NoofSpans
+                    If SpanBestArea(n) <= ChosenMeshAreaPrim Then
+                        msg = "OK"
+                    Else
+                        msg = "NOT OK"
+                    End If
                     Printer.CurrentX = 42.5 + (n - 1) * 5 - Printer.TextWidth(msg) / 2
                     Printer.Write(msg)
                 Next n
@@ -331,7 +337,7 @@ Partial Module CompositeCalculations
                         ChosenMeshAreaSec = 227
                     End If
                     If SpanMeshSize(n) = "2 of RL1218" Then
-                        ChosenMeshAreaPrim = 454
+                        ChosenMeshAreaPrim = 2224
                         ChosenMeshAreaSec = 454
                     End If
                     If SpanMeshSize(n) = "ARCN102" Then
@@ -356,7 +362,7 @@ Partial Module CompositeCalculations
                     End If
 
                     'Check OK?
-                    If BestArea <= ChosenMeshAreaPrim Then
+                    If SpanBestArea(n) <= ChosenMeshAreaPrim Then
                         msg = "OK"
                     Else
                         msg = "NOT OK"
