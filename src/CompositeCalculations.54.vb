@@ -9,11 +9,10 @@ Partial Module CompositeCalculations
 
         MeshNameprim = ""
 
-        Dim Drawfont, Drawfont10, printFont As System.Drawing.Font
-        Drawfont = New System.Drawing.Font("Times New Roman", 12, FontStyle.Bold)
-        Drawfont10 = New System.Drawing.Font("Times New Roman", 10, FontStyle.Bold)
+        Static Drawfont As New System.Drawing.Font("Times New Roman", 12, FontStyle.Bold)
+        Static Drawfont10 As New System.Drawing.Font("Times New Roman", 10, FontStyle.Bold)
         Dim StringSize, StringSize10 As SizeF
-        printFont = New System.Drawing.Font("Times New Roman", 10, FontStyle.Regular)
+        Static printFont As New System.Drawing.Font("Times New Roman", 10, FontStyle.Regular)
 
         On Error GoTo errHandler
         ' The height of "1" in each font is used as the line height for that font.
@@ -226,15 +225,15 @@ Partial Module CompositeCalculations
         End If
 
 15270:
-        ' MeshSize is local and is only set in the 15260 block, so here it holds the last span's
-        ' value, and only when that block ran in this same call. A single result is printed for
-        ' every span.
-        If MeshSize <= ChosenMeshAreaPrim Then
-            msg = "OK"
-        Else
-            msg = "NOT OK"
-        End If
+        ' Each span's required area is worked out again here, so the result does not rest on the
+        ' 15260 block having run in this same call. A result is printed for each span.
         For n = 1 To NoofSpans
+            MeshSize = SpanMeshReq(n, MeshSize)
+            If MeshSize <= ChosenMeshAreaPrim Then
+                msg = "OK"
+            Else
+                msg = "NOT OK"
+            End If
             If msg = "OK" Then
                 PrintersSizeF = e.Graphics.MeasureString(msg, printFont)
                 PrinterCurrentX = PrinterMarginLeft + (42.5 + (n - 1) * 5) * Printerscalewidth - PrintersSizeF.Width / 2
@@ -252,8 +251,8 @@ Partial Module CompositeCalculations
         GoTo MeshCheckDone
 
 SpanMeshCheck:
-        ' Whether spans have their own mesh is judged from span 1 only.
-        If Not ((ChosenMeshSize = "") And (SpanMeshSize(1) <> "")) Then GoTo MeshCheckDone
+        ' Whether spans have their own mesh is judged from every span.
+        If Not ((ChosenMeshSize = "") And AnySpanMeshChosen()) Then GoTo MeshCheckDone
         PrintLineFile = 15280
         CheckPageNewCompositeFile(sender, e)
         If ThisNewPage Then Exit Sub
@@ -307,7 +306,7 @@ SpanMeshCheck:
                 ChosenMeshAreaSec = 227
             End If
             If SpanMeshSize(n) = "2 of RL1218" Then
-                ChosenMeshAreaPrim = 454
+                ChosenMeshAreaPrim = 2224
                 ChosenMeshAreaSec = 454
             End If
             If SpanMeshSize(n) = "ARCN102" Then
@@ -330,11 +329,14 @@ SpanMeshCheck:
                 ChosenMeshAreaPrim = 2460
                 ChosenMeshAreaSec = 2460
             End If
+            MeshSize = SpanMeshReq(n, MeshSize)
             If MeshSize <= ChosenMeshAreaPrim Then
                 msg = "OK"
             Else
                 msg = "NOT OK"
             End If
+            ' A span without its own mesh takes the suggested one and is not checked.
+            If SpanMeshSize(n) = "" Then msg = ""
 
             If msg = "OK" Then
                 PrintersSizeF = e.Graphics.MeasureString(msg, printFont)
@@ -372,5 +374,19 @@ errHandler:     'Handle user hitting cancel button
         End If
 
     End Sub
+
+    Private Function SpanMeshReq(ByVal n As Integer, ByVal MeshSize As Single) As Single
+        If CrackControl = "Strong" Then Return Int(AsecStr(n) + 0.5)
+        If CrackControl = "Moderate" Then Return Int(AsecMod(n) + 0.5)
+        If CrackControl = "Minor" Then Return Int(AsecLt(n) + 0.5)
+        Return MeshSize
+    End Function
+
+    Private Function AnySpanMeshChosen() As Boolean
+        For i As Integer = 1 To NoofSpans
+            If SpanMeshSize(i) <> "" Then Return True
+        Next
+        Return False
+    End Function
 
 End Module
