@@ -423,7 +423,7 @@ errHandler:
                         ChosenMeshAreaSec = 227
                     End If
                     If SpanMeshSize(i) = "2 of RL1218" Then
-                        ChosenMeshAreaPrim = 454
+                        ChosenMeshAreaPrim = 2224
                         ChosenMeshAreaSec = 454
                     End If
                     If SpanMeshSize(i) = "ARCN102" Then
