@@ -95,7 +95,7 @@ Partial Module CompositeCalculations
                     ChosenMeshAreaSec = 227
                 End If
                 If ChosenMeshSize = "2 of RL1218" Then
-                    ChosenMeshAreaPrim = 454
+                    ChosenMeshAreaPrim = 2224
                     ChosenMeshAreaSec = 454
                 End If
                 If ChosenMeshSize = "ARCN102" Then
@@ -228,7 +228,7 @@ Partial Module CompositeCalculations
                                 ChosenMeshAreaSec = 227
                             End If
                             If CStr(SpanMeshSize(i)) = "2 of RL1218" Then
-                                ChosenMeshAreaPrim = 454
+                                ChosenMeshAreaPrim = 2224
                                 ChosenMeshAreaSec = 454
                             End If
                             If CStr(SpanMeshSize(i)) = "ARCN102" Then
@@ -515,7 +515,7 @@ Partial Module CompositeCalculations
                                     ChosenMeshAreaSec = 227
                                 End If
                                 If CStr(SpanMeshSize(i)) = "2 of RL1218" Then
-                                    ChosenMeshAreaPrim = 454
+                                    ChosenMeshAreaPrim = 2224
                                     ChosenMeshAreaSec = 454
                                 End If
                                 If CStr(SpanMeshSize(i)) = "ARCN102" Then
@@ -692,7 +692,7 @@ Partial Module CompositeCalculations
                             ElseIf ConcStrength(i) >= 25 And ConcStrength(i) <= 37 Then
                                 ESlab(i) = 0.043 * (ConcDens(i)) ^ 1.5 * Math.Sqrt(ConcStrength(i) + 3)
                             ElseIf ConcStrength(i) > 37 Then
-                                ESlab(i) = (ConcDens(i)) ^ 1.5 * (0.24 * Math.Sqrt(ConcStrength(i) + 3) + 0.12)
+                                ESlab(i) = (ConcDens(i)) ^ 1.5 * (0.024 * Math.Sqrt(ConcStrength(i) + 3) + 0.12)
                             ElseIf ConcStrength(i) < 20 Then
                                 ESlab(i) = 0.043 * (ConcDens(i)) ^ 1.5 * Math.Sqrt(ConcStrength(i))
                             End If
@@ -803,7 +803,7 @@ Partial Module CompositeCalculations
                                         ChosenMeshAreaSec = 227
                                     End If
                                     If CStr(SpanMeshSize(i)) = "2 of RL1218" Then
-                                        ChosenMeshAreaPrim = 454
+                                        ChosenMeshAreaPrim = 2224
                                         ChosenMeshAreaSec = 454
                                     End If
                                     If CStr(SpanMeshSize(i)) = "ARCN102" Then
