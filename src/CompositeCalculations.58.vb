@@ -79,7 +79,7 @@ Partial Module CompositeCalculations
 
             ' One slot more than the span tables, because the flexural crack control row
             ' stores one entry per support, up to NoofSpans + 1.
-            Dim TabLineH(11) As String
+            Static TabLineH(11) As String
 
             Dim MeshMsg As String = ""
 
@@ -228,6 +228,7 @@ Partial Module CompositeCalculations
                             End If
                         End If
                         If ASecNeg(i) > 0 Then
+                            SaveAstNegMSpan = 0
                             If AstNegMSpanAgg(i) > 0 Then
                                 ' The LHS pass has already left a deducted midspan figure,
                                 ' which is saved here. The figure is then reset to the full
@@ -619,7 +620,7 @@ Partial Module CompositeCalculations
                             ChosenMeshAreaSec = 227
                         End If
                         If SpanMeshSize(n) = "2 of RL1218" Then
-                            ChosenMeshAreaPrim = 454
+                            ChosenMeshAreaPrim = 2224
                             ChosenMeshAreaSec = 454
                         End If
 
@@ -698,6 +699,15 @@ Partial Module CompositeCalculations
                     End If
                 Next
             End If
+
+            For n = 1 To NoofSpans
+                If AstNegMSpanAgg(n) > 0 Then
+                    ShowMinNegMesh = True
+                End If
+                If NegReoArea(n) > 0 Or NegReoArea(n + 1) > 0 Then
+                    ShowMinPosMesh = True
+                End If
+            Next
 
             'Negative moment check at midspan
             Dim TabLineHeight(NoofSpans) As String
@@ -1045,6 +1055,9 @@ line1160:
 
 line1170:
             'line1170:
+            For n = 1 To NoofSpans
+                If PosReoArea(n) > 0 Then ShowPosReo = 1
+            Next
             If ShowPosReo = 1 Then
                 DontShowSpan = False
                 msg = "Area of additional bottom reo (mm2/m)" 'Change string specific to this line()
@@ -1367,7 +1380,7 @@ line1240:
                                 End If
                             End If
                         Else
-                            If (NegReoArea(n) > 0 Or ((AstNegBBLHSAgg(n) = 0) And (AstNegBBLHSAgg(n - 1) = 0))) Then
+                            If (NegReoArea(n) > 0 Or ((AstNegBBLHSAgg(n) = 0) And (AstNegBBRHSAgg(n - 1) = 0))) Then
                                 msg = Int(AstNegBBLHSAgg(n))
                                 If AstNegBBRHSAgg(n - 1) > AstNegBBLHSAgg(n) Then
                                     msg = Int(AstNegBBRHSAgg(n - 1))
@@ -1565,7 +1578,7 @@ line1280:
                         End If
 
                         PrintersSizeF = e.Graphics.MeasureString(msg, NormalFont)
-                        PrinterCurrentX = PrinterMarginLeft + ((40 + ((i - 1) * 5)) * Printerscalewidth) - (PrintersSizeF.Width / 2)
+                        PrinterCurrentX = PrinterMarginLeft + ((40 + (i * 5)) * Printerscalewidth) - (PrintersSizeF.Width / 2)
                         e.Graphics.DrawString(msg, NormalFont, Brushes.Black, PrinterCurrentX, PrinterCurrentY)
                         TabLineH(i + 1) = msg
                     End If
@@ -1620,7 +1633,7 @@ line1290:
                             End If
 
                             PrintersSizeF = e.Graphics.MeasureString(msg, NormalFont)
-                            PrinterCurrentX = PrinterMarginLeft + ((40 + ((i - 1) * 5)) * Printerscalewidth) - (PrintersSizeF.Width / 2)
+                            PrinterCurrentX = PrinterMarginLeft + ((40 + (i * 5)) * Printerscalewidth) - (PrintersSizeF.Width / 2)
                             e.Graphics.DrawString(msg, NormalFont, Brushes.Black, PrinterCurrentX, PrinterCurrentY)
                         End If
                     Next
@@ -2106,7 +2119,7 @@ line1460:
                             ChosenMeshAreaSec = 227
                         End If
                         If SpanMeshSize(n) = "2 of RL1218" Then
-                            ChosenMeshAreaPrim = 454
+                            ChosenMeshAreaPrim = 2224
                             ChosenMeshAreaSec = 454
                         End If
 
@@ -2208,11 +2221,11 @@ line1480:
                                 msg = 0
                             End If
 
-                            ' Under AS the cell becomes bars plus mesh whatever their
+                            ' Under AS the mesh area is added when the mesh is not Low
                             ' ductility. The blanking test that follows hides spans where
                             ' neither contributes.
-                            If DesignStandard = "AS" Then
-                                msg = PosReoArea(n) + ASecPos(n)
+                            If DesignStandard = "AS" And DuctileMesh <> "Low" Then
+                                msg = CDbl(msg) + ASecPos(n)
                             End If
 
                             ' msg is a String at this point. Adding 1 makes it numeric again,
@@ -2527,7 +2540,10 @@ line1570:
                     ' Running start of span n along the slab, in the same units as SpanLength.
                     ' Spans of 4000 and 5000 put span 2 between 4000 and 9000. Point loads are
                     ' assigned to spans using these two bounds.
-                    SpanZeroLHS = SpanZeroLHS + SpanLength(n - 1)
+                    SpanZeroLHS = 0
+                    For PrevSpan As Integer = 1 To n - 1
+                        SpanZeroLHS = SpanZeroLHS + SpanLength(PrevSpan)
+                    Next
                 End If
                 SpanZeroRHS = SpanZeroLHS + SpanLength(n)
 
@@ -3143,7 +3159,11 @@ line1690:
                     If ShowPtLdLH = True Then
 
                         PrinterCurrentY = PrinterCurrentY + PrintersSizeF.Height
+                        PrintLineFile = 1690
                         CheckPageNewCompositeFile(sender, e)
+                        If ThisNewPage = True Then 'This is a new page and the printing is to begin at the top of the next page
+                            Exit Sub
+                        End If
                         msg = "Point/Line/Moving load number"
 
                         e.Graphics.DrawString(msg, NormalFont, Brushes.Black, PrinterCurrentX, PrinterCurrentY)
