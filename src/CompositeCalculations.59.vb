@@ -9,10 +9,10 @@ Partial Module CompositeCalculations
     Private Sub PrintingSlabNegMomResultsFile(ByVal sender As Object, ByVal e As System.Drawing.Printing.PrintPageEventArgs)
         Dim dattype As Short
         Dim text As String
-        Dim printFont As New System.Drawing.Font("Times New Roman", 12, System.Drawing.FontStyle.Bold)
-        Dim PrintFontSuper As New System.Drawing.Font("Times New Roman", 10, System.Drawing.FontStyle.Bold)
+        Static printFont As New System.Drawing.Font("Times New Roman", 12, System.Drawing.FontStyle.Bold)
+        Static PrintFontSuper As New System.Drawing.Font("Times New Roman", 10, System.Drawing.FontStyle.Bold)
         Dim PrintersizeF, PrintersizeF1 As SizeF
-        Dim PrintFont10 As New System.Drawing.Font("Times New Roman", 10, System.Drawing.FontStyle.Regular)
+        Static PrintFont10 As New System.Drawing.Font("Times New Roman", 10, System.Drawing.FontStyle.Regular)
 
         ' Any runtime error while drawing jumps to PROC_ERR, which reports the error and saves the
         ' project.
@@ -520,7 +520,8 @@ Partial Module CompositeCalculations
             Exit Sub
         End If
 
-13700:  If dattype = 1 Then
+13700:  dattype = SavedNoofLines
+        If dattype = 1 Then
             msg = "Slab negative moment capacity at LHS support(kNm/m)"
             e.Graphics.DrawString(msg, PrintFont10, Brushes.Black, PrinterCurrentX, PrinterCurrentY)
             For n = 2 To NoofSpans
@@ -856,7 +857,7 @@ Partial Module CompositeCalculations
             ' With no low-ductility reo, the full ASecNeg counts. With any, only 80% of it counts,
             ' matching the 20% reduction note.
             If SavedNoofLines = 0 Then
-                For n = 2 To NoofSpans - 1
+                For n = 2 To NoofSpans
                     msg = Int(ASecNeg(n) * 100 + 0.5) / 100
                     PrintersSizeF = e.Graphics.MeasureString(msg, PrintFont10)
                     PrinterCurrentX = PrinterMarginLeft + (40 + ((n - 1) * 5)) * Printerscalewidth - (PrintersSizeF.Width / 2)
@@ -873,7 +874,7 @@ Partial Module CompositeCalculations
 13830:
             Else
                 If SavedNoofLines = 1 Then
-                    For n = 2 To NoofSpans - 1
+                    For n = 2 To NoofSpans
                         ' For example, an ASecNeg of 179 prints as 0.8 * 179 = 143.2.
                         msg = Int(0.8 * ASecNeg(n) * 100 + 0.5) / 100
                         PrintersSizeF = e.Graphics.MeasureString(msg, PrintFont10)
@@ -891,6 +892,7 @@ Partial Module CompositeCalculations
                 End If
             End If
 
+            dattype = SavedNoofLines
             msg = "Additional area of neg reo reqd(mm2/m)"
             e.Graphics.DrawString(msg, PrintFont10, Brushes.Black, PrinterCurrentX, PrinterCurrentY)
             For n = 2 To NoofSpans
