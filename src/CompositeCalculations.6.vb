@@ -162,7 +162,7 @@ Partial Module CompositeCalculations
                             ' MaxSlabNegMomRedistLHS. The design and non-design moments are
                             ' reduced independently and can end up with different factors.
                             x3 = -MaxSlabNegMomLHS(n) * 1000000 / 1000 / (ReoDepth1 ^ 2)
-                            x2 = 1.4 * x3 / 0.85 / 0.8 / ConcStrength(n)
+                            x2 = 1.4 * x3 / alpha2(n) / 0.8 / ConcStrength(n)
                             etemp = 1
                             TRY_Renamed = 1
                             If etemp ^ 2 - x2 >= 0 Then
@@ -170,7 +170,7 @@ Partial Module CompositeCalculations
                             Else
                                 kutemp1 = 0.5
                             End If
-                            x1 = 1 - 3 / 4 * x3 / 0.85 / 0.8 / GammaTemp / ConcStrength(n)
+                            x1 = 1 - 3 / 4 * x3 / alpha2(n) / 0.8 / GammaTemp / ConcStrength(n)
                             If x1 ^ 2 - x2 >= 0 Then
                                 kutemp2 = (x1 - Sqrt(x1 ^ 2 - x2)) / GammaTemp
                             Else
@@ -506,7 +506,7 @@ Partial Module CompositeCalculations
                                                 If PtLPosOnSpan(n, Ln) < dShearLHS(n) + SupportWidth(n) / 2 Then
                                                     ShearSlabRedistTemp = ShearSlabRedistTemp - LiveLoadFac * PTLOnSpan(n, Ln)
                                                 End If
-                                                If SpanLength(n) - PtLPosOnSpan(n, Ln) < dShearRHS(n) + SupportWidth(n) / 2 Then
+                                                If SpanLength(n) - PtLPosOnSpan(n, Ln) < dShearRHS(n) + SupportWidth(n + 1) / 2 Then
                                                     ShearSlabRTemp = ShearSlabRTemp - LiveLoadFac * PTLOnSpan(n, Ln)
                                                 End If
                                             End If
@@ -801,6 +801,23 @@ Partial Module CompositeCalculations
                     End If
                     If PointLoadExists = False Or TryBendingShear = 2 Then 'If shear is being calculated using only 2 load combinations then use the pattern loading shears and dead load reflected shear to calculate the design shears
                         'Find the Depth needed to Calculate the Design Shear (as the reinforcement needs to be constant for the whole span, the least depth is taken as worst case)
+                        If BMT = 0.6 Then
+                            z = SlabDepth(n) - 15.2
+                        Else
+                            If BMT = 0.75 Then
+                                z = SlabDepth(n) - 15.29
+                            Else
+                                If BMT = 0.9 Then
+                                    z = SlabDepth(n) - 15.36
+                                Else
+                                    If BMT = 1 Then
+                                        z = SlabDepth(n) - 15.41
+                                    End If
+                                End If
+                            End If
+                        End If
+                        dTemp1 = SlabDepth(n) - NegReoCentre(n)
+                        dTemp2 = SlabDepth(n) - NegReoCentre(n + 1)
                         dShearLHS(n) = dTemp1
                         If MaxSlabDesNegMomRedistLHS(n) >= -0.00001 And SupportWidth(n) > 0 Then
                             dShearLHS(n) = z
@@ -836,7 +853,7 @@ Partial Module CompositeCalculations
                                             If PtLPosOnSpan(n, Ln) < dShearLHS(n) + SupportWidth(n) / 2 Then
                                                 ShearSlabRedistTemp = ShearSlabRedistTemp - LiveLoadFac * PTLOnSpan(n, Ln)
                                             End If
-                                            If SpanLength(n) - PtLPosOnSpan(n, Ln) < dShearRHS(n) + SupportWidth(n) / 2 Then
+                                            If SpanLength(n) - PtLPosOnSpan(n, Ln) < dShearRHS(n) + SupportWidth(n + 1) / 2 Then
                                                 ShearSlabRTemp = ShearSlabRTemp - LiveLoadFac * PTLOnSpan(n, Ln)
                                             End If
                                         End If
