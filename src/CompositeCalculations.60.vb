@@ -19,9 +19,9 @@ Partial Module CompositeCalculations
 
         Dim LHSDistance, RHSLength As Single
         Dim RHSDistance As Single
-        Dim Boldfont As New Font("Times New Roman", 12, FontStyle.Bold)
-        Dim Boldfont10 As New Font("Times New Roman", 10, FontStyle.Bold)
-        Dim printfont10 As New Font("Times New Roman", 10, FontStyle.Regular)
+        Static Boldfont As New Font("Times New Roman", 12, FontStyle.Bold)
+        Static Boldfont10 As New Font("Times New Roman", 10, FontStyle.Bold)
+        Static printfont10 As New Font("Times New Roman", 10, FontStyle.Regular)
         Dim PrintersSizeF12, PrintersSizeF10 As SizeF
         ' CurrentLine is local, so it is 0 again on every call. Rows that depend on it after a
         ' page break restore it from SavedNoofLines.
@@ -418,9 +418,11 @@ SkipReo1:
         ' Leaves a blank line between the input tables and the per-span tables.
         PrinterCurrentX = PrinterMarginLeft
         PrinterCurrentY = PrinterCurrentY + PrintersSizeF.Height * 1
-        CheckPageNewCompositeFile(sender, e)
+        PrintLineFile = 13160
         ' Clears the remembered span so the span loop starts from span 1 on the first pass.
         Savedn = False
+        CheckPageNewCompositeFile(sender, e)
+        If ThisNewPage Then Exit Sub
 
 13160:
         'Loop for n
@@ -499,7 +501,7 @@ SkipReo1:
                     If CCSPosMom(n) = x1 Then A = 6
                     If A = 7 Then
                         [TRY] = [TRY] + 1
-                        msg = x1
+                        msg = Int(x1 * 10 + 0.5) / 10
                         PrintersSizeF = e.Graphics.MeasureString(msg, printfont10)
                         PrinterCurrentX = PrinterMarginLeft + (42.5 + ([TRY] - 1) * 5) * Printerscalewidth - PrintersSizeF.Width / 2
                         e.Graphics.DrawString(msg, printfont10, Brushes.Black, PrinterCurrentX, PrinterCurrentY)
@@ -614,6 +616,7 @@ SkipReo1:
             If ThisNewPage Then Exit Sub
 13200:
             n = Savedn
+            CurrentLine = SavedNoofLines
             If CurrentLine = 1 Then
                 msg = "Tensile force in bottom reo (kN/m)"
                 e.Graphics.DrawString(msg, printfont10, Brushes.Black, PrinterCurrentX, PrinterCurrentY)
