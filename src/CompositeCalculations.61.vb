@@ -8,11 +8,11 @@ Partial Module CompositeCalculations
     ''' pages.
     ''' </summary>
     Private Sub PrintReoDetailsfile(ByVal sender As Object, ByVal e As System.Drawing.Printing.PrintPageEventArgs)
-        Dim BottomReoInUse As Short
+        Static BottomReoInUse As Short
         Dim PrintString As String
-        Dim PrintFontBold As New Font("Times New Roman", 12, FontStyle.Bold)
-        Dim PrintUFontBold As New Font("Times New Roman", 10, FontStyle.Bold)
-        Dim PrintFont As New Font("Times New Roman", 10, FontStyle.Regular)
+        Static PrintFontBold As New Font("Times New Roman", 12, FontStyle.Bold)
+        Static PrintUFontBold As New Font("Times New Roman", 10, FontStyle.Bold)
+        Static PrintFont As New Font("Times New Roman", 10, FontStyle.Regular)
         Dim PrintFontSize, PrintUFontSize As SizeF
         Dim RailsInUse As Boolean
         ' One point = 1/72 of an inch. Font size is in points
@@ -265,7 +265,7 @@ Partial Module CompositeCalculations
                 e.Graphics.DrawString(PrintString, PrintFont, Brushes.Black, _
                     PrinterCurrentX, PrinterCurrentY)
                 For SpanIndex = 1 To NoofSpans
-                    If ChosenMeshSize <> "" Then PrintString = ChosenMeshSize
+                    If ChosenMeshSize <> "" Then PrintString = ChosenMeshSize Else PrintString = ""
                     If SpanMeshSize(SpanIndex) <> "" Then PrintString = SpanMeshSize(SpanIndex)
                     PrintersSizeF = e.Graphics.MeasureString(PrintString, PrintFont)
                     ' Mesh values are per span, so they use the 42.5 span columns rather than the
@@ -557,7 +557,7 @@ Partial Module CompositeCalculations
                 e.Graphics.DrawString(PrintString, PrintFont, Brushes.Black, _
                     PrinterCurrentX, PrinterCurrentY)
                 For SpanIndex = 1 To NoofSpans
-                    If ChosenMeshSize <> "" Then PrintString = ChosenMeshSize
+                    If ChosenMeshSize <> "" Then PrintString = ChosenMeshSize Else PrintString = ""
                     If SpanMeshSize(SpanIndex) <> "" Then PrintString = SpanMeshSize(SpanIndex)
                     PrintersSizeF = e.Graphics.MeasureString(PrintString, PrintFont)
                     PrinterCurrentX = PrinterMarginLeft + (42.5 + (SpanIndex - 1) * 5) * Printerscalewidth - PrintersSizeF.Width / 2
