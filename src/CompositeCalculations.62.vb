@@ -17,11 +17,11 @@ Partial Module CompositeCalculations
 		Dim ResultString As String = ""
 		Dim PtNo As Short
 		Dim OtherString As String
-		Dim ThisFont As New Font("Times New Roman", 12, FontStyle.Bold)
-		Dim headingfont As New Font("Times New Roman", 10, FontStyle.Bold)
+		Static ThisFont As New Font("Times New Roman", 12, FontStyle.Bold)
+		Static headingfont As New Font("Times New Roman", 10, FontStyle.Bold)
 		Dim headingSizeF As SizeF
         Dim headingSizeF2 As SizeF
-        Dim TextFont1 As New Font("Times New Roman", 10, FontStyle.Regular)
+        Static TextFont1 As New Font("Times New Roman", 10, FontStyle.Regular)
 
         ' The handler covers every page call and every block reached by GoTo.
         On Error GoTo PrinterErrorHandler
@@ -509,11 +509,13 @@ Partial Module CompositeCalculations
                 ' j is zero again on every new page call.
                 j = SavedLoadNo
                 ' The loop jumps ahead only when SavedNoofLines is larger than the counter. Within
-                ' this block the routine itself only ever sets SavedNoofLines to 0.
+                ' this block SavedNoofLines is set to 0 and then to the row being printed.
                 If SavedNoofLines > PtNo Then PtNo = SavedNoofLines
+                SavedNoofLines = PtNo
                 ' Combination heading
                 If PrintLineFile = 11870 Then
                 ElseIf PrintLineFile = 11880 Then
+                    PrintLineFile = 11850
                     GoTo 11880
                 Else
 11860:
@@ -1229,13 +1231,15 @@ Partial Module CompositeCalculations
                 If NoofPtloadonSpan(n) > j Then j = NoofPtloadonSpan(n)
             Next n
             SavedNoofLines = 0
+            SavedLoadNo = j
 
             ' Combinations given
 12090:
+            j = SavedLoadNo
             For PtNo = 1 To j
-                ' The row counter jumps ahead only when SavedNoofLines has reached it.
-                ' SavedNoofLines was set to 0 just above.
-                If SavedNoofLines >= PtNo Then PtNo = SavedNoofLines
+                ' On a resumed page the row counter jumps to the row after SavedNoofLines, the
+                ' last row printed. On a fresh pass SavedNoofLines is 0.
+                If SavedNoofLines >= PtNo Then PtNo = SavedNoofLines + 1
                 ' Combination given for all Spans
                 For n = 1 To NoofSpans
                     If PtLdNo(n, PtNo) > 0 Then
@@ -1265,7 +1269,8 @@ Partial Module CompositeCalculations
                 PrinterCurrentY = PrinterCurrentY + (PrintersSizeF.Height * 1)
 
                 ' Move to next print line and test for new page
-                PrintLineFile = 12100
+                SavedNoofLines = PtNo
+                If PtNo < j Then PrintLineFile = 12100 Else PrintLineFile = 12110
                 CheckPageNewCompositeFile(sender, e)
                 If ThisNewPage Then
                     ' Exit here as printed out of page
@@ -1744,6 +1749,7 @@ Partial Module CompositeCalculations
                 End If
 
 12260:
+                If PrintLineFile = 12270 Then GoTo 12270
                 ' Maximum beam design shear at LHS critical section
                 msg = "Max beam design shear at LHS critical section (kN/m)"
                 e.Graphics.DrawString(msg, TextFont1, Brushes.Black, PrinterCurrentX, PrinterCurrentY)
@@ -1871,7 +1877,7 @@ Partial Module CompositeCalculations
 
 12310:
             ' Maximum negative LHS moments
-            msg = "Neg mom LHS support (kN/m)"
+            msg = "Neg mom LHS support (kNm/m)"
             e.Graphics.DrawString(msg, TextFont1, Brushes.Black, PrinterCurrentX, PrinterCurrentY)
             ' moment all Spans
             For n = 1 To NoofSpans
