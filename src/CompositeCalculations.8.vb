@@ -30,11 +30,11 @@ Partial Module CompositeCalculations
 
             IsCantilever = 0
             ' A zero support width at an outer support marks that end span as a cantilever. With a
-            ' single span both tests can pass, and n = 1 then takes the left-cantilever path.
-            If n = 1 And SupportWidth(1) = 0 Then
+            ' single span neither test passes, as the cantilever paths need a neighbouring span.
+            If n = 1 And NoofSpans > 1 And SupportWidth(1) = 0 Then
                 IsCantilever = 1 'Left Hand Side Cantilever
             End If
-            If n = NoofSpans And SupportWidth(NoofSpans + 1) = 0 Then
+            If n = NoofSpans And NoofSpans > 1 And SupportWidth(NoofSpans + 1) = 0 Then
                 IsCantilever = 1 'Right hand Side Cantilever
             End If
             Deflection1 = 0
