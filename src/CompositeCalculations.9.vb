@@ -6,11 +6,11 @@ Partial Module CompositeCalculations
         pconst = C / A - B ^ 2 / 3 / A ^ 2
         q = 2 * B ^ 3 / 27 / A ^ 3 - B * C / 3 / A ^ 2 + D / A
         'Solving deflection equation
-        If pconst < -0.0001 Then
+        If pconst < 0 Then
             r = (-pconst ^ 3 / 27) ^ 0.5
             TRY_Renamed = -q / 2 / r
         End If
-        If pconst < -0.0001 And -TRY_Renamed * TRY_Renamed + 1 >= 0 Then
+        If pconst < 0 And -TRY_Renamed * TRY_Renamed + 1 >= 0 Then
             ' This equals Acos(TRY_Renamed), so it is only valid when TRY_Renamed lies within
             ' -1..1, as the condition checks.
             Theta = System.Math.Atan(-TRY_Renamed / (-TRY_Renamed * TRY_Renamed + 1) ^ 0.5) + 2 * System.Math.Atan(1)
