@@ -581,7 +581,7 @@ Partial Module CompositeCalculations
 
                                     Dim ESClow As Single = (Math.Abs(ESR3) - Math.Abs(SigmaResSumLow)) / Math.Abs(ECc1) * (Layer - ConcLayPrev)
                                     ECc1 = ECc1 / (Layer - ConcLayPrev) * ESClow
-                                    Compdist = SlabDepth(n) - NegReoCentre(n) - Layer + ESClow / 2
+                                    Compdist = SlabDepth(n) - NegReoCentre(n) - Layer + (Layer - ConcLayPrev) / 2 - ESClow / 2
                                     ECrSum = ECrSum + Compdist * ECc1
                                     SigmaResSumLow = SigmaResSumLow + ECc1
 
@@ -612,7 +612,7 @@ Partial Module CompositeCalculations
                                     ECtSum = ECtSum - Compdist2 * ECc2
                                     Dim ESChigh As Single = (Math.Abs(ESR4) - Math.Abs(SigmaResSumHigh)) / Math.Abs(ECc2) * (Layer - ConcLayPrev)
                                     ECc2 = ECc2 / (Layer - ConcLayPrev) * ESChigh
-                                    Compdist2 = SlabDepth(n) - NegReoCentre(n + 1) - Layer + ESChigh / 2
+                                    Compdist2 = SlabDepth(n) - NegReoCentre(n + 1) - Layer + (Layer - ConcLayPrev) / 2 - ESChigh / 2
                                     ECtSum = ECtSum + Compdist2 * ECc2
                                     SigmaResSumHigh = SigmaResSumHigh + ECc2
 
@@ -710,14 +710,21 @@ Partial Module CompositeCalculations
                 Loop
                 ' Only an end span whose outer support has zero width enters this check. Its
                 ' hogging capacity at the inner support (Mim for span 1, Nim for the last span)
-                ' must reach the factored cantilever moment. Otherwise 20 mm² is added to that
-                ' side and the whole solve restarts. maxsecond is set while span NoofSpans - 1 is
+                ' must reach the factored cantilever moment. Otherwise, if the whole concrete depth
+                ' already falls short of the steel force, the design is flagged and the routine
+                ' ends; if not, 20 mm² is added to that side and the whole solve restarts.
+                ' maxsecond is set while span NoofSpans - 1 is
                 ' processed, so spans must run in ascending order for it to be ready here.
                 If n = 1 And SupportWidth(n) = 0 Or n = NoofSpans And SupportWidth(n + 1) = 0 Then
                     If n = 1 Then
                         If Mim >= maxfirst Then   'If solved
                             Solving = False
                         Else
+                            If Math.Abs(ESR4) - Math.Abs(SigmaResSumHigh) >= 20 Then
+                                msg = MsgBox("Fire design unsatisfactory. Increase slab depth or reduce load.", , "Obsatra JalroLia® Slab Designer™")
+                                AstPosFire(n) = -1000
+                                Exit Sub
+                            End If
                             ' The added top steel is tracked as a negative AstPosFire, so three
                             ' rounds leave -60. A cantilever span skips the sagging design below,
                             ' so this value is not overwritten.
@@ -738,6 +745,11 @@ Partial Module CompositeCalculations
                         If Nim >= maxsecond Then
                             Solving = False
                         Else
+                            If Math.Abs(ESR3) - Math.Abs(SigmaResSumLow) >= 20 Then
+                                msg = MsgBox("Fire design unsatisfactory. Increase slab depth or reduce load.", , "Obsatra JalroLia® Slab Designer™")
+                                AstPosFire(n) = -1000
+                                Exit Sub
+                            End If
                             AstPosFire(n) = AstPosFire(n) - 20
                             NegReoASreq(n) = NegReoASreq(n) + 20
                             c = SlabDepth(n) / 10
@@ -1405,7 +1417,7 @@ Partial Module CompositeCalculations
 
                                 End If
 
-                                ConcLay1 = kc * ConcStrength(n) * alpha2(n)
+                                ConcLay1 = kc * ConcStrength(n)
                                 ECc1 = (alpha2(n) * ((ConcLay - ConcLayPrev) / 2 + (ConcLayNext - ConcLay) / 2) * 1000 * ConcLay1)
 
                                 If (SlabDepth(n) - 52 - ConcLay + 1.25) >= 0 And ConcLay > 0 Then
