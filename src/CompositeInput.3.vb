@@ -367,9 +367,11 @@ optCheckedErr:
 				' Index 0 holds the "Choose size" prompt, so real sizes start at index 1. The size
 				' list depends on the mesh type.
 				Dim MeshPanel() As Object = {"Choose size", "ARCN102", "ARCN101.5", "ARCN101", "2 of ARCN101", "3 of ARCN101"}
+				cmbMeshSize.Items.Clear()
 				cmbMeshSize.Items.AddRange(MeshPanel)
 				For i = 1 To NoofSpans
 					'modified 20 August 2002
+					cmbMeshSpan(i).Items.Clear()
 					cmbMeshSpan(i).Items.AddRange(MeshPanel)
 				Next i
 			End If
@@ -377,9 +379,11 @@ optCheckedErr:
 			If cmbMeshType.SelectedIndex = 1 Then
 				DuctileMesh = "Low"
 				Dim MeshPanel() As Object = {"Choose size", "SL62", "SL72", "SL82", "SL92", "SL102", "RL718", "RL818", "RL918", "RL1018", "RL1118", "RL1218", "2 of RL1218"}
+				cmbMeshSize.Items.Clear()
 				cmbMeshSize.Items.AddRange(MeshPanel)
 				'modified 20 August 2002
 				For i = 1 To NoofSpans
+					cmbMeshSpan(i).Items.Clear()
 					cmbMeshSpan(i).Items.AddRange(MeshPanel)
 				Next i
 			End If
