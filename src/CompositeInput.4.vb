@@ -73,10 +73,9 @@ Partial Public Class CompositeInput
                         ' ductility mesh at the top. Otherwise it is hidden and reset to 0.
                         lblShrinkRedist.Visible = True
                         cmbShrinkRedist.Visible = True
-                        If ShrinkReoRedist = 0 Or ShrinkReoRedist = 1 Then
+                        If ShrinkReoRedist = 0 Then
                             ShrinkReoRedist = 2
                         End If
-                        cmbShrinkRedist.SelectedIndex = 1
                         If ShrinkReoRedist = 1 Then
                             cmbShrinkRedist.SelectedIndex = 0
                         Else
