@@ -169,6 +169,8 @@ VBRigErrorRoutine:
 
         If Len(txtConcStrength(indx).Text) > 0 Then
             OldValue = txtConcStrength(indx).Text
+        Else
+            OldValue = ""
         End If
     End Sub
     Private Sub txtConcStrength_KeyPress(sender As Object, eventArgs As System.Windows.Forms.KeyPressEventArgs) Handles _txtConcStrength_10.KeyPress, _txtConcStrength_9.KeyPress, _txtConcStrength_8.KeyPress, _txtConcStrength_7.KeyPress, _txtConcStrength_6.KeyPress, _txtConcStrength_5.KeyPress, _txtConcStrength_4.KeyPress, _txtConcStrength_3.KeyPress, _txtConcStrength_2.KeyPress, _txtConcStrength_1.KeyPress
@@ -290,15 +292,14 @@ EventExitSub:
                     SpanInputCheck.ImpLdDefLimit2(indx) = CSng(txtImpLdDefLim2(indx).Text)
                     ' Accepted range is 0 to 1000 inclusive.
                     If SpanInputCheck.ImpLdDefLimit2(indx) >= 0 And SpanInputCheck.ImpLdDefLimit2(indx) <= 1000 Then
-                        ' The flag is set after the first copy, so later span 1 values are not
-                        ' copied across by this handler.
+                        ' The flag is set once a box holding a value is left, so later span 1
+                        ' values are not copied across by this handler.
                         If indx = 1 And NoImpLdDefLimit2Change = 0 And ExistingProjectComp = 0 Then
                             For Index As Short = 2 To SpanInputCheck.NoofSpans
                                 SpanInputCheck.ImpLdDefLimit2(Index) = CSng(txtImpLdDefLim2(1).Text)
                                 txtImpLdDefLim2(Index).Text = txtImpLdDefLim2(1).Text
 
                             Next Index
-                            NoImpLdDefLimit2Change = 1
                         End If
                     Else
                         SpanInputCheck.msg = MsgBox("Value must be between 1 and 1000", MsgBoxStyle.OkOnly + MsgBoxStyle.DefaultButton1, "Obsatra JalroLia® Slab Designer™")
@@ -370,6 +371,7 @@ VBRigErrorRoutine:
         Dim indx As Short = CInt(sender.name.substring(nam.Length, sender.name.length - nam.Length))
 
         If Len(txtImpLdDefLim2(indx).Text) > 0 Then
+            NoImpLdDefLimit2Change = 1
         End If
     End Sub
 
