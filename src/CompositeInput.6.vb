@@ -298,9 +298,10 @@ EventExitSub:
                 End If
             Else
                 ' The CSng round trip normalises the entry, e.g. "01.50" becomes "1.5". It is
-                ' skipped while the text ends in "." so that "1." can still be typed before the
-                ' decimals.
-                If txtkcs(Index).Text <> "." And VB.Right(txtkcs(Index).Text, 1) <> "." Then txtkcs(Index).Text = CStr(CSng(txtkcs(Index).Text))
+                ' skipped while the text ends in "." or is a decimal ending in "0", so that "1." and
+                ' "1.0" can still be typed before the further decimals.
+                If txtkcs(Index).Text <> "." And VB.Right(txtkcs(Index).Text, 1) <> "." And Not (InStr(txtkcs(Index).Text, ".") > 0 And VB.Right(txtkcs(Index).Text, 1) = "0") Then txtkcs(Index).Text = CStr(CSng(txtkcs(Index).Text))
+                If txtkcs(Index).Text <> "." Then kcs(Index) = CSng(txtkcs(Index).Text)
                 If txtkcs(Index).Text <> "." Then
                     ' Accepts values from 0 to 2 inclusive.
                     If kcs(Index) >= 0 And kcs(Index) <= 2 Then

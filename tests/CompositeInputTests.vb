@@ -72,6 +72,7 @@ Public Class CompositeInputTests
     <InlineData("_txtShortTermFac_", "0.5", "Value must be 0.7 or 1.0")>
     <InlineData("_txtLongTermFac_", "5", "Value must be 0.4 or 0.6")>
     <InlineData("_txtCombFac_", "0.9", "Value must be 0.4 or 0.6")>
+    <InlineData("_txtkcs_", "3", "Value must be between 0 and 2")>
     Public Sub MistakeInAFieldShowsItsMessageAndEmptiesTheField(box As String, typed As String, message As String)
         Dim t As TextBox = Nothing
         Dim shown = MessagesOf(Sub()
