@@ -42,6 +42,7 @@ Module FileManagement
             SpanInformationForm.SavingProjectsSave.DefaultExt = "cdk"
             SpanInformationForm.SavingProjectsSave.FileName = SpanInputCheck.ProjectName & ".cdk"
             SpanInformationForm.SavingProjectsSave.Filter = "Belrera Project File | *.cdk"
+            UserAction = 0
             If ProjectPath = "" Then
                 UserAction = SpanInformationForm.SavingProjectsSave.ShowDialog
                 ' A DialogResult of 2 is Cancel, so nothing is written.
@@ -55,8 +56,8 @@ Module FileManagement
                 End If
             End If
 
-            ' UserAction is module-level. When no dialog was shown above, it still holds the
-            ' result of the last dialog this module showed.
+            ' UserAction is module-level. It is cleared before the dialogs above, so it only
+            ' holds a dialog result when a dialog was shown here.
             If UserAction = 2 Then Exit Sub
 
             ' Cleared so the next plain save writes straight to ProjectPath.
@@ -338,8 +339,12 @@ err_Renamed:
         Dim TempMoveProps As Boolean
         Dim TempNoofBlocks As Integer
         Dim TDRAchecked As Boolean = False
+        Dim PropWidthReached As Boolean = False
 
-        ' Runs before the dialog is shown, so it runs even when the user then cancels.
+        UserAction = SpanInformationForm.SavingProjectsOpen.ShowDialog
+        If UserAction = 2 Then Exit Sub
+
+        ' Runs only after a file has been chosen in the dialog.
         NewProject()
 
         ' Zero until the file supplies a count, so the handler's per-span loops do nothing if
@@ -349,9 +354,7 @@ err_Renamed:
         If SpanInputCheck.MoveProps = False Then
             SpanInputCheck.NoofBlocks = 0
         End If
-        UserAction = SpanInformationForm.SavingProjectsOpen.ShowDialog
-
-        ' ProjectPath is overwritten even when the dialog is cancelled.
+        ' ProjectPath takes the file chosen in the dialog.
         ProjectPath = SpanInformationForm.SavingProjectsOpen.FileName
 
         If ProjectPath = "" Then Exit Sub
@@ -513,6 +516,7 @@ err_Renamed:
 
         ' This is the first of the trailing fields that older files may lack. The handler checks
         ' defaults in the same order as these reads.
+        PropWidthReached = True
         Input(ExistProject, SpanInputCheck.PropWidth)
 
         For SpnNo = 1 To SpanInputCheck.NoofSpans
@@ -690,7 +694,14 @@ err_Renamed:
                 SpanInputCheck.TopDefReoCentre(SpnNo) = 0
             Next SpnNo
         End If
-        ' While PropWidth is still 0, every error in this method ends here. MoveProps is set False
+        ' An error before the PropWidth field is reported and reading stops there.
+        If Not PropWidthReached Then
+            SpanInputCheck.msg = MsgBox("The project file could not be read. Check filename, extension and path before retrying", MsgBoxStyle.OkOnly, "Obsatra JalroLia® Slab Designer™")
+            ' Set so that an error after CloseProject cannot come back here and loop.
+            PropWidthReached = True
+            Resume CloseProject
+        End If
+        ' From PropWidth onwards, while it is still 0, every error ends here. MoveProps is set False
         ' and reading carries on with the next statement. When ProvProp is 1, the width is set to
         ' 50 instead, and later errors fall through to the checks below.
         If SpanInputCheck.PropWidth = 0 Then
@@ -738,12 +749,12 @@ err_Renamed:
                 Resume Next
 
             End If
-            If SpanInputCheck.ShrinkReoFire = 0 Then
+            If SpanInputCheck.ShrinkReoFire = 0 And SpanInputCheck.FrameType <> "" And SpanInputCheck.StackdMatPos <> 0 Then
                 SpanInputCheck.ShrinkReoFire = 0
                 Resume Next
 
             End If
-            If SpanInputCheck.ShrinkReoRedist = 0 Then
+            If SpanInputCheck.ShrinkReoRedist = 0 And SpanInputCheck.FrameType <> "" And SpanInputCheck.StackdMatPos <> 0 Then
                 SpanInputCheck.ShrinkReoRedist = 0
                 Resume Next
 
