@@ -56,6 +56,7 @@ Partial Public Class FormPointload
                             txtWheelWidth(Index).Focus()
                         End If
                     End If
+                End If
                     ' This block runs even if the start point was just rejected. In that case the
                     ' message can appear twice and Cancel stays True.
                     If Len(txtendpoint(Index).Text) > 0 And txtendpoint(Index).Visible Then
@@ -73,7 +74,6 @@ Partial Public Class FormPointload
                             End If
                         End If
                     End If
-                End If
             End If
         End If
 		GoTo EventExitSub
