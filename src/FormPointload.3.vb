@@ -442,9 +442,10 @@ ErrorHandler:
                 bl = CSng(txtlineloadwidth(point - 1).Text)
                 'calculate the area
                 For span = 1 To NoofSpans
+                    Ds = SlabDepth(span)
                     ' The width grows by Ds - 55 on each side and is taken over a fixed length of
                     ' 1000. For example, bl = 300 and Ds = 150 give (300 + 190) * 1000 = 490000.
-                    ' Every span gets the same value.
+                    ' Each span uses its own slab depth.
                     Linearea(span) = (bl + 2 * (Ds - 55)) * 1000
                 Next span
             End If
