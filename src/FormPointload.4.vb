@@ -304,7 +304,7 @@ ErrHandler:
                 ' depth 0.15 leaves 0.15 and passes. In VB And binds tighter than Or, so when
                 ' Wheel(Index + 1) is set the load length is tested against the start edge on its
                 ' own.
-                If (Val(txtendpoint(Index).Text) - Val(txtloadwidth(Index).Text) / 2 - SlabDepth(1)) < 0 Or (Val(txtendpoint(Index).Text) + Val(txtloadwidth(Index).Text) / 2 + SlabDepth(NoofSpans)) > TotalLength + 0.001 Or Wheel(Index + 1) And Val(txtendpoint(Index).Text) - Val(txtloadlength(Index).Text) / 2 - SlabDepth(1) < 0 Or (Wheel(Index + 1) And Val(txtendpoint(Index).Text) + Val(txtloadlength(Index).Text) / 2 + SlabDepth(NoofSpans)) > TotalLength + 0.001 Then
+                If (Val(txtendpoint(Index).Text) - Val(txtloadwidth(Index).Text) / 2 - SlabDepth(1)) < 0 Or (Val(txtendpoint(Index).Text) + Val(txtloadwidth(Index).Text) / 2 + SlabDepth(NoofSpans)) > TotalLength + 0.001 Or Wheel(Index + 1) And Val(txtendpoint(Index).Text) - Val(txtloadlength(Index).Text) / 2 - SlabDepth(1) < 0 Or Wheel(Index + 1) And Val(txtendpoint(Index).Text) + Val(txtloadlength(Index).Text) / 2 + SlabDepth(NoofSpans) > TotalLength + 0.001 Then
                     MsgBox("Load too close to slab edge", MsgBoxStyle.OkOnly, "Obsatra JalroLia® Slab Designer™")
                     Cancel = True
                     txtendpoint(Index).Text = ""
@@ -312,9 +312,9 @@ ErrHandler:
                 End If
             End If
             'if load has a start point make sure it is after strat point
-            If Len(txtstartpoint(Index).Text) > 0 Then
+            If Len(txtstartpoint(Index).Text) > 0 And Len(txtendpoint(Index).Text) > 0 Then
                 ' The end must be strictly after the start, so equal values are refused. This test
-                ' runs after the edge checks even if they have already cleared the box.
+                ' is skipped once the edge checks have cleared the box.
                 If Val(txtendpoint(Index).Text) <= Val(txtstartpoint(Index).Text) Then
                     MsgBox("End point is lower than start point", MsgBoxStyle.OkOnly, "Obsatra JalroLia® Slab Designer™")
                     Cancel = True
