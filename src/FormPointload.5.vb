@@ -62,7 +62,7 @@ Partial Public Class FormPointload
                                     If txtlineloadwidth(i - 1).Visible And Not ExistProjectPointLoad Then
                                         'under special ciircumstances, their may be more lineloadwidth
                                         ' labels than line load width values. This labels arefor the 2nd level.
-                                        LineLoadWidth(i - 1) = CSng(txtlineloadwidth(0).Text)
+                                        LineLoadWidth(i) = CSng(txtlineloadwidth(0).Text)
                                         ' Setting Text raises this handler again for that row. Its
                                         ' Index is not 0, so the copy does not cascade, and that
                                         ' call stores the value for the row.
@@ -290,7 +290,7 @@ Err_Renamed:
                         If Index = 0 Then
                             For i As Short = 2 To NoofPointloads
                                 If txtloadlength(i - 1).Visible And Not ExistProjectPointLoad Then
-                                    LoadLength(i - 1) = CSng(txtloadlength(0).Text)
+                                    LoadLength(i) = CSng(txtloadlength(0).Text)
                                     txtloadlength(i - 1).Text = txtloadlength(0).Text
                                 End If
                             Next i
