@@ -130,7 +130,7 @@ EventExitSub:
 							For ii = 2 To NoofPointloads
 								If txtloadvalue(ii - 1).Visible = True And ExistProjectPointLoad = False Then 
 									txtloadvalue(ii - 1).Text = txtloadvalue(0).Text
-									PointLoadValue(ii - 1) = CSng(txtloadvalue(0).Text)
+									PointLoadValue(ii) = CSng(txtloadvalue(0).Text)
 								End If
 							Next ii
 						End If
@@ -212,7 +212,7 @@ err_Renamed:
 							If Index = 0 Then 
 								For ii = 2 To NoofPointloads
 									If txtloadwidth(ii - 1).Visible = True And ExistProjectPointLoad = False Then 
-										LoadWidth(ii - 1) = CSng(txtloadwidth(0).Text)
+										LoadWidth(ii) = CSng(txtloadwidth(0).Text)
 										txtloadwidth(ii - 1).Text = txtloadwidth(0).Text
 									End If
 								Next ii
