@@ -50,7 +50,7 @@ Partial Public Class FormPointload
 						Else
 							' For wheel loads, half the load length is also checked against the
 							' edge clearances.
-							If Val(txtstartpoint(i).Text) - Val(txtloadwidth(i).Text) / 2 - SpanInputCheck.SlabDepth(1) < 0 Or Val(txtstartpoint(i).Text) + Val(txtloadwidth(i).Text) / 2 + SpanInputCheck.SlabDepth(SpanInputCheck.NoofSpans) > TotalLength + 0.001 Or Wheel(i + 1) = True And Val(txtstartpoint(i).Text) - Val(txtloadlength(i).Text) / 2 - SpanInputCheck.SlabDepth(1) < 0 Or (Wheel(i + 1) = True And Val(txtstartpoint(i).Text) + Val(txtloadlength(i).Text) / 2 + SpanInputCheck.SlabDepth(SpanInputCheck.NoofSpans)) > TotalLength + 0.001 Then
+							If Val(txtstartpoint(i).Text) - Val(txtloadwidth(i).Text) / 2 - SpanInputCheck.SlabDepth(1) < 0 Or Val(txtstartpoint(i).Text) + Val(txtloadwidth(i).Text) / 2 + SpanInputCheck.SlabDepth(SpanInputCheck.NoofSpans) > TotalLength + 0.001 Or Wheel(i + 1) = True And Val(txtstartpoint(i).Text) - Val(txtloadlength(i).Text) / 2 - SpanInputCheck.SlabDepth(1) < 0 Or (Wheel(i + 1) = True And Val(txtstartpoint(i).Text) + Val(txtloadlength(i).Text) / 2 + SpanInputCheck.SlabDepth(SpanInputCheck.NoofSpans) > TotalLength + 0.001) Then
 								Call MsgBox("Load too close to slab edge", MsgBoxStyle.OkOnly, "Obsatra JalroLia® Slab Designer™")
 								Cancel = True
 								txtloadwidth(i).Text = ""
@@ -66,7 +66,7 @@ Partial Public Class FormPointload
 							txtloadwidth(i).Text = ""
 							txtloadwidth(i).Focus()
 						Else
-							If Val(txtendpoint(i).Text) - Val(txtloadwidth(i).Text) / 2 - SpanInputCheck.SlabDepth(1) < 0 Or Val(txtendpoint(i).Text) + Val(txtloadwidth(i).Text) / 2 + SpanInputCheck.SlabDepth(SpanInputCheck.NoofSpans) > TotalLength + 0.001 Or Wheel(i + 1) = True And Val(txtendpoint(i).Text) - Val(txtloadlength(i).Text) / 2 - SpanInputCheck.SlabDepth(1) < 0 Or (Wheel(i + 1) = True And Val(txtendpoint(i).Text) + Val(txtloadlength(i).Text) / 2 + SpanInputCheck.SlabDepth(SpanInputCheck.NoofSpans)) > TotalLength + 0.001 Then
+							If Val(txtendpoint(i).Text) - Val(txtloadwidth(i).Text) / 2 - SpanInputCheck.SlabDepth(1) < 0 Or Val(txtendpoint(i).Text) + Val(txtloadwidth(i).Text) / 2 + SpanInputCheck.SlabDepth(SpanInputCheck.NoofSpans) > TotalLength + 0.001 Or Wheel(i + 1) = True And Val(txtendpoint(i).Text) - Val(txtloadlength(i).Text) / 2 - SpanInputCheck.SlabDepth(1) < 0 Or (Wheel(i + 1) = True And Val(txtendpoint(i).Text) + Val(txtloadlength(i).Text) / 2 + SpanInputCheck.SlabDepth(SpanInputCheck.NoofSpans) > TotalLength + 0.001) Then
 								Call MsgBox("Load too close to slab edge", MsgBoxStyle.OkOnly, "Obsatra JalroLia® Slab Designer™")
 								Cancel = True
 								txtloadwidth(i).Text = ""
@@ -141,9 +141,9 @@ ExitSub:
 				Else
 					If Val(txtnoofload.Text) >= 1 And Val(txtnoofload.Text) <= 10 Then
 						For j = 1 To 10
-							' Only whole numbers from 1 to 10 match a j, so only those rebuild the
-							' rows.
-							If Val(txtnoofload.Text) = j Then
+							' The count is rounded to a whole number, so it matches the j that is
+							' stored below.
+							If CShort(txtnoofload.Text) = j Then
 								For i = 1 To j
 									cmbLoadType(i - 1).Visible = True
 									' A row with no type flag set defaults to index 0, a static
@@ -293,7 +293,7 @@ ExitSub:
 						' The count is stored only after the rows have been laid out.
 						NoofPointloads = CShort(txtnoofload.Text)
 					Else
-						If Val(txtnoofload.Text) > 10 Then
+						If Val(txtnoofload.Text) > 10 Or Val(txtnoofload.Text) < 0 Then
 							Call MsgBox("No of load must be between 1 and 10", MsgBoxStyle.OkOnly, "Obsatra JalroLia® Slab Designer™")
 							txtnoofload.Text = ""
 							txtnoofload.Focus()
