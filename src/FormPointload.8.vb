@@ -71,9 +71,9 @@ Partial Public Class FormPointload
                             End If
                         Else
                             txtxcoordinate(j - 1).Visible = True
-                            ' This tests the load value, not the coordinate. A load with value 0
-                            ' shows a blank x-coordinate even when xcoordinate(j) is set.
-                            If PointLoadValue(j) > 0 Then
+                            ' This tests the coordinate itself, so a stored xcoordinate(j) is shown
+                            ' even when the load value is 0.
+                            If xcoordinate(j) > 0 Then
                                 txtxcoordinate(j - 1).Text = xcoordinate(j)
                             Else
                                 txtxcoordinate(j - 1).Text = ""
