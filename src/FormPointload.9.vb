@@ -82,6 +82,7 @@ Partial Public Class FormPointload
 							txtWheelLength(Index).Focus()
 						End If
 					End If
+				End If
 					If Len(txtendpoint(Index).Text) > 0 And txtendpoint(Index).Visible = True Then
 						If Val(txtendpoint(Index).Text) - Val(txtWheelLength(Index).Text) / 2 < 0 Or Val(txtendpoint(Index).Text) + Val(txtWheelLength(Index).Text) / 2 > TotalLength + 0.001 Then
 							MsgBox("Load outside of span system", MsgBoxStyle.OkOnly, "Obsatra JalroLia® Slab Designer™")
@@ -97,7 +98,6 @@ Partial Public Class FormPointload
 							End If
 						End If
 					End If
-				End If
 			End If
 		End If
 		GoTo EventExitSub
