@@ -647,7 +647,7 @@ Form_Error:
         ' The cover panel is always hidden after printing, whatever view is shown.
         panelCover.Visible = False
 
-        If InStr(wButtonList, "1") Then
+        If InStr(wButtonList, "1") = 1 Then
             Me.BacktoSpans.Visible = True
         End If
         If InStr(wButtonList, ",2") Then
