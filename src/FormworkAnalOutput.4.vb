@@ -17,6 +17,8 @@ Partial Public Class FormworkAnalOutput
         Dim PrintingOptionsForm As New PrintOptions
         Dim thisrow As Integer
         Dim unplacedcolno As Integer
+        Dim Draw1 As System.Threading.Thread = Nothing
+        Dim thisdirectory As String = Nothing
         Me.Cursor = Cursors.WaitCursor
         System.Windows.Forms.Application.DoEvents()
         PrintPageNo = 0
@@ -76,7 +78,6 @@ Partial Public Class FormworkAnalOutput
             thisstep = 1
             MaxSteps = 5
             MsgStatus = ""
-            Dim Draw1 As System.Threading.Thread
             ' Drops any pending Printer document before the new one is built. Duplex is only
             ' changed when the user picked something other than the default.
             If PrinterOptions.PrintAction = Drawing.Printing.PrintAction.PrintToPreview Then
@@ -202,7 +203,6 @@ Partial Public Class FormworkAnalOutput
                 FmwkSummaryComplete = False
                 PrintLineFile = 100
                 ThisNewPage = False
-                Dim thisdirectory As String
                 thisdirectory = System.Environment.CurrentDirectory
                 Dim savefiledlg As New SaveFileDialog
                 savefiledlg.Filter = "Results Image File | *.bmp"
@@ -238,6 +238,9 @@ Partial Public Class FormworkAnalOutput
                     End If
                     Me.Cursor = Cursors.Arrow
                     Me.Refresh()
+                    savefiledlg.Dispose()
+                    SummaryPrint = False
+                    PrintingOptionsForm.Dispose()
                     Exit Sub
                 End If
 
@@ -304,7 +307,7 @@ Partial Public Class FormworkAnalOutput
                                 If msg = vbYes Then
                                     Dim morefiles As Boolean = True
                                     ' Walks page numbers upward from 1, deleting every existing
-                                    ' page file. It stops only when the number deleted equals the
+                                    ' page file. It stops only when the number deleted reaches the
                                     ' count found for pages 1 to 40, so gaps in the numbering are
                                     ' stepped over.
                                     While morefiles
@@ -315,7 +318,7 @@ Partial Public Class FormworkAnalOutput
                                             filecounter = filecounter + 1
                                         Else
                                             thispagenumber = thispagenumber + 1
-                                            If filecounter = totalnumberoffiles Then
+                                            If filecounter >= totalnumberoffiles Then
                                                 morefiles = False
                                             End If
 
@@ -423,6 +426,11 @@ Partial Public Class FormworkAnalOutput
         PrintingOptionsForm.Dispose()
         Exit Sub
 cancel:
+        Me.Cursor = Cursors.Arrow
+        If Draw1 IsNot Nothing Then Draw1.Abort()
+        If thisdirectory IsNot Nothing Then System.Environment.CurrentDirectory = thisdirectory
+        If MessageformForm IsNot Nothing Then MessageformForm.Close()
+        If PrintingOptionsForm IsNot Nothing Then PrintingOptionsForm.Dispose()
         ' A "Cancel was selected." error leaves quietly. Any other error is reported, and then the
         ' project is saved.
         If ErrorToString(Err.Number) = "Cancel was selected." Then
