@@ -16,6 +16,8 @@ Partial Public Class FormworkAnalOutput
         On Error GoTo error_handler
         InitializePrintOptions = False
         Dim PrintOptionsForm As New PrintOptions
+        Dim PreviewMax As System.Threading.Thread = Nothing
+        Dim MyCurrentDir As String = Nothing
         Me.Cursor = Cursors.WaitCursor
         Application.DoEvents()
         PrintPageNo = 0
@@ -92,7 +94,7 @@ Partial Public Class FormworkAnalOutput
 
                 ' PreviewMaximize runs on its own thread alongside document generation and is
                 ' aborted after the preview branch finishes.
-                Dim PreviewMax As New System.Threading.Thread(AddressOf PreviewMaximize)
+                PreviewMax = New System.Threading.Thread(AddressOf PreviewMaximize)
                 PreviewMax.Start()
 
                 If CurrentForm = CurrentFormEnum.FormworkAnalysisResults Then
@@ -214,7 +216,6 @@ Partial Public Class FormworkAnalOutput
 
                     ThisNewPage = False
 
-                    Dim MyCurrentDir As String
                     MyCurrentDir = Environment.CurrentDirectory
 
                     Dim FileSelect As New SaveFileDialog
@@ -250,6 +251,9 @@ Partial Public Class FormworkAnalOutput
 
                         Me.Cursor = Cursors.Arrow
                         Me.Refresh()
+                        FileSelect.Dispose()
+                        SummaryPrint = False
+                        PrintOptionsForm.Dispose()
                         Exit Sub
                     Else
 
@@ -326,7 +330,7 @@ Partial Public Class FormworkAnalOutput
                                                 I = I + 1
                                             Else
                                                 ExistingFiles = ExistingFiles + 1
-                                                If I = ExistingNo Then
+                                                If I >= ExistingNo Then
                                                     NoExit = False
                                                 End If
                                             End If
@@ -440,6 +444,10 @@ Partial Public Class FormworkAnalOutput
         PrintOptionsForm.Dispose()
         Exit Sub
 error_handler:
+        If PreviewMax IsNot Nothing AndAlso PreviewMax.IsAlive Then PreviewMax.Abort()
+        If MyCurrentDir IsNot Nothing Then Environment.CurrentDirectory = MyCurrentDir
+        If MessageformForm IsNot Nothing Then MessageformForm.Close()
+        Me.Cursor = Cursors.Arrow
         ' "Cancel was selected." leaves without a message or a save.
         If ErrorToString(Err.Number) = "Cancel was selected." Then
             Exit Sub
