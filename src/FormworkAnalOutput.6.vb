@@ -200,8 +200,8 @@ Partial Public Class FormworkAnalOutput
                                         Dim FindFile As String
                                         DoClose1 = True
                                         ' This walks upward from Pg1, deleting each page that
-                                        ' exists. It stops at the first missing number after as
-                                        ' many files have been deleted as were counted. For
+                                        ' exists. It stops at the first missing number after at
+                                        ' least as many files have been deleted as were counted. For
                                         ' example, with Pg1, Pg2 and Pg5 present, Totalfiles is 3:
                                         ' pages 1, 2 and 5 are deleted, and the loop stops when
                                         ' Pg6 is missing.
@@ -216,7 +216,7 @@ Partial Public Class FormworkAnalOutput
                                                 Count = Count + 1
                                             Else
                                                 FilePg = FilePg + 1
-                                                If Count = Totalfiles Then DoClose1 = False
+                                                If Count >= Totalfiles Then DoClose1 = False
                                             End If
                                         End While
 
