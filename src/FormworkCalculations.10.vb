@@ -153,7 +153,7 @@ Partial Module FormworkCalculations
             ' CP1 takes the smallest and CP4 the largest of A/1000, P1C, P2C and (A+B)/1000. fs
             ' holds each point's slope and deflection jumps in odd/even pairs, and xs holds the
             ' stiffnesses on either side.
-            Dim CP1, CP2, CP3, CP4 As Single
+            Dim CP1, CP2, CP3, CP4 As Double
             CP1 = A / 1000
             fs(1) = fc
             fs(2) = gc
@@ -290,6 +290,8 @@ Partial Module FormworkCalculations
         SlopeLHS = ((R1C * (0 ^ 2) / 2) - (WC * (0 ^ 3) / 6) + (M1C * 0) + CC1) / (-IBS(n, 1))
         If B = 0 Or WC = 0 Then
             SlopeRHS = ((R1C * (LC ^ 2) / 2) - (WC * (LC ^ 3) / 6) + (M1C * LC) + EE1) / (-IBS(n, 5))
+        ElseIf LC < (A + B) / 1000 Then
+            SlopeRHS = ((R1C * (LC ^ 2) / 2) - (WC * ((LC - (A / 1000)) ^ 3) / 6) + (M1C * LC) + Z) / (-I3C(n))
         Else
             SlopeRHS = ((R1C * (LC ^ 2) / 2) - (WC * (B / 1000) * ((LC - (A / 1000) - (B / 1000 / 2)) ^ 2) / 2) + (M1C * LC) + Z) / (-I3C(n))
         End If
