@@ -233,6 +233,7 @@ Partial Module FormworkCalculations
                 If X1 >= 0 And X1 <= P1C Then
                     PosMom1(XCount, BJ) = ShearWithFact * X1 - W1C * X1 ^ 2 / 2.0# + NegMomWithFact 'this is moment at x1
                 Else
+                    PosMom1(XCount, BJ) = NegMomWithFact
                     X1 = -1000
                 End If
                 ' From ShearWithFact - W1C*P1C - W2C*(x - P1C) = 0. It is only valid inside P1C to
@@ -466,6 +467,7 @@ Partial Module FormworkCalculations
                     If X1 >= 0 And X1 <= P1C Then
                         PosMom2a(XCount, BJ) = ShearWithFact * X1 - W1C * X1 ^ 2 / 2.0# + NegMomWithFact 'this is moment at x1
                     Else
+                        PosMom2a(XCount, BJ) = NegMomWithFact
                         X1 = -1000
                     End If
                     X2 = (ShearWithFact - W1C * P1C + W2C * P1C) / W2C 'point of zero moment to left of (unloaded) right support
@@ -561,6 +563,7 @@ Partial Module FormworkCalculations
                     If X1 >= 0 And X1 <= P1C Then
                         PosMom2a(XCount, BJ) = ShearWithFact * X1 - W1C * X1 ^ 2 / 2.0# + NegMomWithFact 'this is moment at x1
                     Else
+                        PosMom2a(XCount, BJ) = NegMomWithFact
                         X1 = -1000
                     End If
                     X2 = (ShearWithFact - W1C * P1C + W2C * P1C) / W2C 'point of zero moment to left of (unloaded) right support
@@ -826,6 +829,7 @@ Partial Module FormworkCalculations
                         If X1 >= 0 And X1 <= P1C Then
                             PosMom2b(XCount, BJ) = ShearWithFact * X1 - W1C * X1 ^ 2 / 2.0# + NegMomWithFact 'this is moment at x1
                         Else
+                            PosMom2b(XCount, BJ) = NegMomWithFact
                             X1 = -1000
                         End If
                         X2 = (ShearWithFact - W1C * P1C + W2C * P1C) / W2C 'point of zero moment to left of (unloaded) right support
