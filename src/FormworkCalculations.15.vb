@@ -139,8 +139,10 @@ Partial Module FormworkCalculations
         FormworkDesignForm.txtReactCap1(n).Text = Int(Allowable * 100 + 0.5) / 100
 
         If SpanInputCheck.WetConcRes = 1 Or SpanInputCheck.StackdMatPos = 2 Then
-            ' This appends to the label text on every call that meets the condition.
-            FormworkDesignForm.lblMaxReac.Text = FormworkDesignForm.lblMaxReac.Text + " - Stg I"
+            ' The suffix ends in "I", so this guard stops the label growing on repeated calls.
+            If Not Right(FormworkDesignForm.lblMaxReac.Text, 1) = "I" Then
+                FormworkDesignForm.lblMaxReac.Text = FormworkDesignForm.lblMaxReac.Text + " - Stg I"
+            End If
         End If
         'Check combined moment and reaction, left of this support
 
@@ -189,7 +191,7 @@ Partial Module FormworkCalculations
 
         'Check combined moment and shear, left of this support
 
-        Quantity = (NegMomLHS1(xcount, n) / (MNegCapStackdMat * PhiIntEndCont + HPPlusFac * PhiIntEndCont * SpanInputCheck.MNegAcc)) ^ 2 + ((MaxShear1(xcount, n) / SFCapStackdMat * PhiIntEndCont) ^ 2)
+        Quantity = (NegMomLHS1(xcount, n) / (MNegCapStackdMat * PhiIntEndCont + HPPlusFac * PhiIntEndCont * SpanInputCheck.MNegAcc)) ^ 2 + ((MaxShear1(xcount, n) / (SFCapStackdMat * PhiIntEndCont)) ^ 2)
         Allowable = ConstNegmomShear
 
 
@@ -219,7 +221,7 @@ Partial Module FormworkCalculations
         End If
         FormworkDesignForm.txtShear1(n).Text = Int(MaxShear1(xcount, n) * 100 + 0.5) / 100
         ' The shown ratio recomputes the Quantity expression and must stay identical to it.
-        FormworkDesignForm.txtMomShear1(n).Text = Int(((NegMomLHS1(xcount, n) / (MNegCapStackdMat * PhiIntEndCont + HPPlusFac * PhiIntEndCont * SpanInputCheck.MNegAcc)) ^ 2 + (MaxShear1(xcount, n) / SFCapStackdMat * PhiIntEndCont) ^ 2) * 100 + 0.5) / 100
+        FormworkDesignForm.txtMomShear1(n).Text = Int(((NegMomLHS1(xcount, n) / (MNegCapStackdMat * PhiIntEndCont + HPPlusFac * PhiIntEndCont * SpanInputCheck.MNegAcc)) ^ 2 + (MaxShear1(xcount, n) / (SFCapStackdMat * PhiIntEndCont)) ^ 2) * 100 + 0.5) / 100
         FormworkDesignForm.txtMomShearCap1(n).Text = Int(ConstNegmomShear * 100 + 0.5) / 100
 
         'If last block then check final support for 1st stage
@@ -326,7 +328,7 @@ Partial Module FormworkCalculations
 
 
             'Shear check at last support
-            Quantity = (NegMomRHS1(xcount, n) / (MNegCapStackdMat * PhiIntEndCont + HPPlusFac * PhiIntEndCont * SpanInputCheck.MNegAcc)) ^ 2 + (ShearRHS1(xcount, n) / SFCapStackdMat * PhiIntEndCont) ^ 2
+            Quantity = (NegMomRHS1(xcount, n) / (MNegCapStackdMat * PhiIntEndCont + HPPlusFac * PhiIntEndCont * SpanInputCheck.MNegAcc)) ^ 2 + (ShearRHS1(xcount, n) / (SFCapStackdMat * PhiIntEndCont)) ^ 2
             Allowable = ConstNegmomShear
 
             If Allowable >= Quantity Then
@@ -353,7 +355,7 @@ Partial Module FormworkCalculations
                 FmwkFail(xcount, n) = FmwkFail(xcount, n) & "MomShearRHS1,"
             End If
             FormworkDesignForm.txtShear1(n + 1).Text = Int(ShearRHS1(xcount, n) * 100 + 0.5) / 100
-            FormworkDesignForm.txtMomShear1(n + 1).Text = Int(((NegMomRHS1(xcount, n) / (MNegCapStackdMat * PhiIntEndCont + HPPlusFac * PhiIntEndCont * SpanInputCheck.MNegAcc)) ^ 2 + (ShearRHS1(xcount, n) / SFCapStackdMat * PhiIntEndCont) ^ 2) * 100 + 0.5) / 100
+            FormworkDesignForm.txtMomShear1(n + 1).Text = Int(((NegMomRHS1(xcount, n) / (MNegCapStackdMat * PhiIntEndCont + HPPlusFac * PhiIntEndCont * SpanInputCheck.MNegAcc)) ^ 2 + (ShearRHS1(xcount, n) / (SFCapStackdMat * PhiIntEndCont)) ^ 2) * 100 + 0.5) / 100
             FormworkDesignForm.txtMomShearCap1(n + 1).Text = Int(ConstNegmomShear * 100 + 0.5) / 100
         End If
         Exit Sub
