@@ -283,7 +283,7 @@ Partial Module FormworkCalculations
 
         ' This is the sum of the squared moment and shear ratios. For example ratios of 0.6 and
         ' 0.5 give 0.36 + 0.25 = 0.61, which is then compared with ConstNegmomShear.
-        Quantity = System.Math.Pow(NegMomLHS2a(xcount, n) / (MNegCap * PhiIntEndCont + HPPlusFac * PhiIntEndCont * MNegAcc), 2) + System.Math.Pow(MaxShear2a(xcount, n) / SFCap * PhiIntEndCont, 2)
+        Quantity = System.Math.Pow(NegMomLHS2a(xcount, n) / (MNegCap * PhiIntEndCont + HPPlusFac * PhiIntEndCont * MNegAcc), 2) + System.Math.Pow(MaxShear2a(xcount, n) / (SFCap * PhiIntEndCont), 2)
 
         Allowable = ConstNegmomShear
 
@@ -324,7 +324,7 @@ Partial Module FormworkCalculations
 
         FormworkDesignForm.txtShear2a(n).Text = Int(MaxShear2a(xcount, n) * 100 + 0.5) / 100
         ' This repeats the expression used for Quantity, so the two must be kept alike.
-        FormworkDesignForm.txtMomShear2a(n).Text = Int((System.Math.Pow(NegMomLHS2a(xcount, n) / (MNegCap * PhiIntEndCont + HPPlusFac * PhiIntEndCont * MNegAcc), 2) + System.Math.Pow(MaxShear2a(xcount, n) / SFCap * PhiIntEndCont, 2)) * 100 + 0.5) / 100
+        FormworkDesignForm.txtMomShear2a(n).Text = Int((System.Math.Pow(NegMomLHS2a(xcount, n) / (MNegCap * PhiIntEndCont + HPPlusFac * PhiIntEndCont * MNegAcc), 2) + System.Math.Pow(MaxShear2a(xcount, n) / (SFCap * PhiIntEndCont), 2)) * 100 + 0.5) / 100
         FormworkDesignForm.txtMomShearCap1(n).Text = Int(ConstNegmomShear * 100 + 0.5) / 100
         Exit Sub
 ErrHandler:     'User hit Cancel button
