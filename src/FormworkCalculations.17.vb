@@ -270,7 +270,7 @@ Partial Module FormworkCalculations
         If n > 1 Then If ShearRHS2b(xcount, n - 1) > ShearLHS2b(xcount, n) Then MaxShear2b(xcount, n) = ShearRHS2b(xcount, n - 1)
         ' This is a sum of squared ratios. For example, a moment ratio of 0.6 and a shear term of
         ' 0.6 give 0.36 + 0.36 = 0.72, which is compared with ConstNegmomShear.
-        Quantity = (NegMomLHS2b(xcount, n) / (MNegCap * PhiIntEndCont + HPPlusFac * PhiIntEndCont * SpanInputCheck.MNegAcc)) ^ 2 + (MaxShear2b(xcount, n) / SFCap * PhiIntEndCont) ^ 2
+        Quantity = (NegMomLHS2b(xcount, n) / (MNegCap * PhiIntEndCont + HPPlusFac * PhiIntEndCont * SpanInputCheck.MNegAcc)) ^ 2 + (MaxShear2b(xcount, n) / (SFCap * PhiIntEndCont)) ^ 2
         Allowable = ConstNegmomShear
         If Allowable >= Quantity Then
             FormworkDesignForm.txtShear2b(n).ForeColor = Color.Black
@@ -318,7 +318,7 @@ Partial Module FormworkCalculations
             SupportOK(n) = 0
         End If
         FormworkDesignForm.txtShear2b(n).Text = Int(MaxShear2b(xcount, n) * 100 + 0.5) / 100
-        FormworkDesignForm.txtMomShear2b(n).Text = Int(((NegMomLHS2b(xcount, n) / (MNegCap * PhiIntEndCont + HPPlusFac * PhiIntEndCont * SpanInputCheck.MNegAcc)) ^ 2 + (MaxShear2b(xcount, n) / SFCap * PhiIntEndCont) ^ 2) * 100 + 0.5) / 100
+        FormworkDesignForm.txtMomShear2b(n).Text = Int(((NegMomLHS2b(xcount, n) / (MNegCap * PhiIntEndCont + HPPlusFac * PhiIntEndCont * SpanInputCheck.MNegAcc)) ^ 2 + (MaxShear2b(xcount, n) / (SFCap * PhiIntEndCont)) ^ 2) * 100 + 0.5) / 100
         ' The moment-shear limit is always written to the Cap1 box, whatever StackdMatPos is.
         FormworkDesignForm.txtMomShearCap1(n).Text = Int(ConstNegmomShear * 100 + 0.5) / 100
         Exit Sub
