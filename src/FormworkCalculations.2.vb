@@ -815,6 +815,7 @@ NextG123:
                         If g = 1 Then Pv2(g) = Px1(g)
                         If g = SpanInputCheck.SpansInBlock(XCount) Then Pv3(g) = Py1(g)
                         If g > 1 Then Pv2(g) = Px1(g) + Py1(g - 1) : Pv3(g - 1) = Pv2(g)
+                        If g > 1 AndAlso LoadPosition3kPaNegMomRHS(XCount, g - 1) = w Then Reaction3kPaRHS(XCount, g - 1) = Pv3(g - 1)
 
                         ' Values within 1E-6 of zero are set to zero. The envelope comparisons and
                         ' the shear tie-breaks below then do not flip on rounding noise.
@@ -1233,12 +1234,12 @@ NextLengthOfBlock:
 
                                 'Calculate the deflection
                                 'y1 deflection
-                                'The point of maximum deflection occurs when the shear force = 0 (at x = (-6*C1/w)^(1/3)) 
-                                y1pre = Math.Abs(-6 * C1 / w) ^ (1 / 3) * (-6 * C1 / w) / Math.Abs(-6 * C1 / w)
+                                'The point of maximum deflection occurs when the slope = 0 (at x = (6*C1/w)^(1/3)) 
+                                y1pre = Math.Abs(6 * C1 / w) ^ (1 / 3) * (6 * C1 / w) / Math.Abs(6 * C1 / w)
                                 If y1pre >= 0 And y1pre <= SpanInputCheck.BlockSpan(XCount, g) / 1000 Then y1pre = y1pre Else y1pre = -1000
                                 y2pre = 0
                                 y3pre = 0
-                                If y1pre <> -1000 Then Deflection1 = -(w * y1pre ^ 4 / 24 + C1 * y1pre + C2) / ESteel / IdeckDef(XCount, g) * 1000000000000.0#
+                                If y1pre <> -1000 Then Deflection1 = -(-w * y1pre ^ 4 / 24 + C1 * y1pre + C2) / ESteel / IdeckDef(XCount, g) * 1000000000000.0#
                                 If y1pre = -1000 Then Deflection1 = 0
                                 'RHS
                                 Deflection2 = -C2 / ESteel / IdeckDef(XCount, g) * 1000000000000.0#
@@ -1268,6 +1269,8 @@ NextLengthOfBlock:
                                 If pconst < -0.0001 Then
                                     r = (-(pconst / 3) ^ 3) ^ 0.5
                                     TRY_Renamed = -q / 2 / r
+                                End If
+                                If pconst < -0.0001 And (-TRY_Renamed * TRY_Renamed + 1) >= 0 Then
                                     If (-TRY_Renamed * TRY_Renamed + 1) >= 0 Then
                                         Theta = Math.Atan(-TRY_Renamed / Math.Sqrt(-TRY_Renamed * TRY_Renamed + 1)) + 2 * Math.Atan(1)
                                     Else
@@ -1689,6 +1692,7 @@ NextLengthOfBlock:
 
 
 
+                CC1 = 0
                 CC2 = Conc3LHSMoment
                 CC3 = Conc3LHSShear
                 CC4 = Conc3LHSLoad
@@ -2076,6 +2080,7 @@ NextLengthOfBlock:
                 CC5 = Conc3PositiveMoment
 
 
+                CC1 = 0
                 For g = 1 To SpanInputCheck.SpansInBlock(XCount)
                     If g <> AA Then
                         Conc1LHSShear = ShearForceLHS(g, f) * StackdMat(OriginalSpanNo(XCount, g))
