@@ -258,6 +258,7 @@ Partial Module FormworkCalculations
                 PrinterCurrentX = PrinterMarginLeft + (45 + (n - 1) * 5) * Printerscalewidth - PrintersSizeFSC.Width / 2
                 e.Graphics.DrawString(msg, myFontSC, Brushes.Black, PrinterCurrentX, PrinterCurrentY)
             Next
+            PrintLineFile = 4200
         Next
 
 4200:
@@ -501,7 +502,7 @@ Partial Module FormworkCalculations
             If ThisNewPage Then Exit Sub
 
 4340:
-            msg = "Neg mom LHS support (kN/m)"
+            msg = "Neg mom LHS support (kNm/m)"
             e.Graphics.DrawString(msg, myFontSC, Brushes.Black, PrinterCurrentX, PrinterCurrentY)
             NSpans = SpansInBlock(XCount)
             For n = 1 To NSpans
@@ -677,7 +678,7 @@ Partial Module FormworkCalculations
 
 4450:
         'Negative moment at LHS in spans with positive moments
-        msg = "Neg mom LHS support (kN/m)"
+        msg = "Neg mom LHS support (kNm/m)"
         e.Graphics.DrawString(msg, myFontSC, Brushes.Black, PrinterCurrentX, PrinterCurrentY)
         NSpans = SpansInBlock(XCount)
         For n = 1 To NSpans
@@ -853,7 +854,7 @@ Partial Module FormworkCalculations
 
 4560:
         'Negative moment at LHS in spans with positive moments
-        msg = "Neg mom LHS support (kN/m)"
+        msg = "Neg mom LHS support (kNm/m)"
         e.Graphics.DrawString(msg, myFontSC, Brushes.Black, PrinterCurrentX, PrinterCurrentY)
         NSpans = SpansInBlock(XCount)
         For n = 1 To NSpans
@@ -1054,7 +1055,7 @@ Partial Module FormworkCalculations
 
 4670:
             'Negative moment at LHS in spans with positive moments
-            msg = "Neg mom LHS support (kN/m)"
+            msg = "Neg mom LHS support (kNm/m)"
             e.Graphics.DrawString(msg, myFontSC, Brushes.Black, PrinterCurrentX, PrinterCurrentY)
             NSpans = SpansInBlock(XCount)
             For n = 1 To NSpans

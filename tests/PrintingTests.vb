@@ -295,6 +295,32 @@ Public Class PrintingTests
         Assert.Equal(lines.OrderBy(Function(l) If(l = 2000, Integer.MaxValue, l)).ToList(), lines)
     End Sub
 
+    ' A page of the audit's analysis tables that broke after span 1's left-shear row goes on
+    ' with its right-shear row and then span 2; it does not print span 1's row again and again.
+    <Fact>
+    Public Sub FormworkAuditFile_ResumesAfterALeftShearRowWithTheNextSpan()
+        FormworkResults()
+        XCount = 1
+        Assert.True(SpansInBlock(1) >= 2)
+        PrintLineFile = 4160 : AuditBlockNo = 1 : ThisNewPage = False
+        PrinterMarginTop = 0 : Printerscaleheight = 10
+        Dim done As Boolean
+        Dim t As New Threading.Thread(Sub()
+                                          Using bmp As New Drawing.Bitmap(850, 1100), g = Drawing.Graphics.FromImage(bmp)
+                                              PrinterCurrentY = 5000 ' past the foot: the next check ends the page
+                                              Dim r As New Drawing.Rectangle(0, 0, 850, 1100)
+                                              FmwkAnalysisResultsFile(Nothing, New PrintPageEventArgs(g, r, r, New PageSettings()))
+                                          End Using
+                                          done = True
+                                      End Sub)
+        t.Start()
+        If Not t.Join(20000) Then t.Abort()
+        Assert.True(done, "the page never ends")
+        Assert.True(ThisNewPage)
+        Assert.Equal(2, AuditBlockNo)
+        Assert.Equal(4130, PrintLineFile)
+    End Sub
+
     ' The composite helper's typed-in 3-span project (no point load), analysed and designed.
     Private Shared Function CompositeDesign() As CompAnalOutput
         Dim t = GetType(CompositeTests)
