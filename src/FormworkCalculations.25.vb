@@ -263,7 +263,7 @@ Partial Module FormworkCalculations
             Printer.Print()
 
             PrintingFormsReqd.CheckPageNewFmwk()
-            msg = "Neg mom LHS support (kN/m)"
+            msg = "Neg mom LHS support (kNm/m)"
             Printer.Write(msg)
             For n = 1 To SpansInBlock(XCount)
                 ' These rows give the support moment and shear that accompany the maximum positive
@@ -405,7 +405,7 @@ Partial Module FormworkCalculations
         Printer.Print()
 
         PrintingFormsReqd.CheckPageNewFmwk()
-        msg = "Neg mom LHS support (kN/m)"
+        msg = "Neg mom LHS support (kNm/m)"
         Printer.Write(msg)
         For n = 1 To SpansInBlock(XCount)
             msg = Int(PosMom2aNegMomLHS(XCount, n) * 100 + 0.5) / 100
@@ -540,7 +540,7 @@ Partial Module FormworkCalculations
             Printer.Print()
 
             PrintingFormsReqd.CheckPageNewFmwk()
-            msg = "Neg mom LHS support (kN/m)"
+            msg = "Neg mom LHS support (kNm/m)"
             Printer.Write(msg)
             For n = 1 To SpansInBlock(XCount)
                 msg = Int(PosMom2bNegMomLHS(XCount, n) * 100 + 0.5) / 100
