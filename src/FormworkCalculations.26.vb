@@ -29,6 +29,7 @@ Partial Module FormworkCalculations
         ' itself is not drawn.
         msg = "1"
         Dim myfont14U As New System.Drawing.Font("Times New Roman", 10, FontStyle.Underline)
+        Try
         FontHeight = e.Graphics.MeasureString(msg, myFont18B)
         FontHeightB = e.Graphics.MeasureString(msg, myFont16BU)
         ' PrintersSizeF is not declared in this method, so the body-font size measured here
@@ -528,7 +529,7 @@ PrintF4980:
                 Exit Sub
             End If
 PrintF4990:
-            msg = "Neg mom LHS support (kN/m)"
+            msg = "Neg mom LHS support (kNm/m)"
             e.Graphics.DrawString(msg, myfont14, Brushes.Black, PrinterCurrentX, PrinterCurrentY)
             For n = 1 To SpansInBlock(XCount)
                 msg = Int(CDbl(PosMom1NegMomLHS(XCount, n)) * 100.0 + 0.5) / 100.0
@@ -736,7 +737,7 @@ PrintF5100:
             Exit Sub
         End If
 PrintF5110:
-        msg = "Neg mom LHS support (kN/m)"
+        msg = "Neg mom LHS support (kNm/m)"
         e.Graphics.DrawString(msg, myfont14, Brushes.Black, PrinterCurrentX, PrinterCurrentY)
         For n = 1 To SpansInBlock(XCount)
             msg = Int(CDbl(PosMom2aNegMomLHS(XCount, n)) * 100.0 + 0.5) / 100.0
@@ -789,6 +790,7 @@ PrintF5130:
             PrinterCurrentX = PrinterMarginLeft
             PrintLineFile = 5140
             '***************************************************
+            CheckPageNewFile(sender, e)
             If ThisNewPage = True Then
                 Exit Sub
             End If
@@ -940,7 +942,7 @@ PrintF5220:
                 Exit Sub
             End If
 PrintF5230:
-            msg = "Neg mom LHS support (kN/m)"
+            msg = "Neg mom LHS support (kNm/m)"
             e.Graphics.DrawString(msg, myfont14, Brushes.Black, PrinterCurrentX, PrinterCurrentY)
             For n = 1 To SpansInBlock(XCount)
                 msg = Int(CDbl(PosMom2bNegMomLHS(XCount, n)) * 100.0 + 0.5) / 100.0
@@ -980,5 +982,11 @@ PrintF5240:
         '==============================================================================
 PrintF5250:
 PrintF5999:
+        Finally
+            myFont18B.Dispose()
+            myFont16BU.Dispose()
+            myfont14.Dispose()
+            myfont14U.Dispose()
+        End Try
     End Sub
 End Module
