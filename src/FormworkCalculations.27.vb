@@ -12,10 +12,10 @@ Partial Module FormworkCalculations
     ''' </summary>
     Public Sub PrintFmwkResultsSummaryFile(sender As Object, e As System.Drawing.Printing.PrintPageEventArgs)
 
-        Dim helveticaBold12 As New Font("Times New Roman", 12, FontStyle.Bold)
-        Dim helveticaBold10 As New Font("Times New Roman", 10, FontStyle.Bold)
+        Static helveticaBold12 As New Font("Times New Roman", 12, FontStyle.Bold)
+        Static helveticaBold10 As New Font("Times New Roman", 10, FontStyle.Bold)
         Dim leftSizeF, rightSizeF As SizeF
-        Dim helvetica10 As New Font("Times New Roman", 10, FontStyle.Regular)
+        Static helvetica10 As New Font("Times New Roman", 10, FontStyle.Regular)
         Dim frameWidth As Integer
 
         PrinterCurrentX = PrinterMarginLeft
@@ -206,6 +206,7 @@ lineFile1140:
             PrintLineFile = 1150
             CheckPageNewFile(sender, e)
             If ThisNewPage = True Then Exit Sub
+lineFile1150:
 
             ' With no propping (ProvProp = 0), the prop count, frame width and prop width rows are
             ' skipped.
@@ -216,7 +217,6 @@ lineFile1140:
                 PrintLineFile = 1185
                 GoTo lineFile1185
             End If
-lineFile1150:
 
             If PropType = 1 Then
                 msg = "Number of props"
@@ -625,6 +625,8 @@ lineFile1190:
                 PrinterCurrentY += PrintersSizeF.Height
                 PrinterCurrentX = PrinterMarginLeft
                 PrintLineFile = 1190
+                savedthisblock = x1 + 1
+                If x1 = NoofBlocks Then PrintLineFile = 1200
                 CheckPageNewFile(sender, e)
                 If ThisNewPage = True Then Exit Sub
 
@@ -743,7 +745,7 @@ lineFile1230:
                 Next
             Next
 
-            Dim arrowposition, posnarrowposn As Integer
+            Static arrowposition, posnarrowposn As Integer
             Dim s As Integer
 
             arrowposition = 0
@@ -757,6 +759,7 @@ lineFile1240:
                     s = arrowposition
                 End If
                 If arrowposition > 0 Then
+                    arrowposition = 0
                     If posnarrowposn = 1 Then
                         GoTo lineFile1241
                     End If
@@ -970,7 +973,7 @@ lineFile1245:
 
 lineFile1250:
 
-            Dim helveticacenter14 As New Font("Times New Roman", 14, FontStyle.Bold)
+            Static helveticacenter14 As New Font("Times New Roman", 14, FontStyle.Bold)
 
             msg = "Design OK?"
             e.Graphics.DrawString(msg, helveticacenter14, Brushes.Black,
