@@ -15,7 +15,7 @@ Partial Module FormworkCalculations
 
         Dim B1 As Double
         Dim ff, ffc, ffd As Double
-        Dim fLC, fP1, fP2, fP2C As Single
+        Dim fLC, fP1, fP2, fP2C As Double
         Dim A1, C1, D1 As Double
         Dim X(0 To 10), C(0 To 10) As Double
 
