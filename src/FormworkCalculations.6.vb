@@ -159,7 +159,7 @@ Partial Module FormworkCalculations
                 ' region 2 only integrates w2 from P1C onward.
                 B = ShearDefLHS(XCount, n) / 2 - w1 * P1C / 2 + w2 * P1C / 2
                 C = NegMomDefLHS(XCount, n) + w1 * P1C ^ 2 / 2 - w2 * P1C ^ 2 / 2
-                D = CC3 - w1 * P1C ^ 3 / 8 + w1 * P1C ^ 3 / 6
+                D = CC3 - w1 * P1C ^ 3 / 8 + w2 * P1C ^ 3 / 6
                 CalcDefRegion()
                 If x1 >= P1C And x1 <= P2C Then
                     x1 = x1
@@ -308,10 +308,10 @@ Partial Module FormworkCalculations
                     ' C2 makes deflection zero at x = L, the supported end. The free tip is
                     ' therefore at x = 0, and Deflection2 = -C2/E/I is the tip deflection.
                     C2 = w * L ^ 4 / 24 - C1 * L
-                    ' The slope here is w x^3/6 + C1, so its zero is the real cube root of
-                    ' -6*C1/w. The sign is handled through Abs because ^(1/3) of a negative number
+                    ' The slope here is -w x^3/6 + C1, so its zero is the real cube root of
+                    ' 6*C1/w. The sign is handled through Abs because ^(1/3) of a negative number
                     ' is NaN.
-                    x1 = ((Math.Abs(-6 * C1 / w)) ^ (1 / 3)) * (-6 * C1 / w) / (Math.Abs(-6 * C1 / w))
+                    x1 = ((Math.Abs(6 * C1 / w)) ^ (1 / 3)) * (6 * C1 / w) / (Math.Abs(6 * C1 / w))
                     If x1 >= 0 And x1 <= BlockSpan(XCount, n) / 1000 Then
                         x1 = x1
                     Else
@@ -320,7 +320,7 @@ Partial Module FormworkCalculations
                     x2 = 0
                     x3 = 0
                     If Not (x1 = -1000) Then
-                        Deflection1 = -(w * x1 ^ 4 / 24 + C1 * x1 + C2) / ESteel / I1C(n)
+                        Deflection1 = -(-w * x1 ^ 4 / 24 + C1 * x1 + C2) / ESteel / I1C(n)
                     Else
                         Deflection1 = 0
 
@@ -373,6 +373,8 @@ Partial Module FormworkCalculations
                     If pconst < -0.0001 Then
                         r = (-((pconst / 3) ^ 3)) ^ (1 / 2)
                         TRY_Renamed = -q / 2 / r
+                    End If
+                    If pconst < -0.0001 And (-TRY_Renamed * TRY_Renamed + 1) >= 0 Then
                         If ((-TRY_Renamed * TRY_Renamed + 1) >= 0) Then
                             ' Atan(-t / Sqrt(1 - t^2)) + pi/2 equals Acos(t), so Theta = Acos(-q /
                             ' (2r)). The test above keeps t within [-1, 1].
