@@ -164,7 +164,7 @@ Partial Module FormworkCalculations
                         End If
                     End If
                     If n = SpansInBlock(XCount) - 1 Or (n = SpansInBlock(XCount) - 2 _
-                        And OriginalSpanNo(XCount, n) = NoofSpans - 2 And SupportWidth(n + 2) = 0) Then
+                        And OriginalSpanNo(XCount, n) = NoofSpans - 2 And SupportWidth(n + 3) = 0) Then
                         P1C = LC / 10
                         If P1C < 0.3 Then P1C = 0.3
                         ' The right-hand length is measured back from the far end, so a 4.5 m span
