@@ -420,6 +420,9 @@ ErrHandler:
                         End If
                         Me.Cursor = Cursors.Arrow
                         Me.Refresh()
+                        SaveFileDialog.Dispose()
+                        SummaryPrint = False
+                        PrintOptionsForm.Dispose()
                         Exit Sub
                     End If
 
@@ -507,7 +510,7 @@ ErrHandler:
                                             xc = xc + 1
                                         Else
                                             i = i + 1
-                                            If xc = NoFilesFound Then FileNameExists = False
+                                            If xc >= NoFilesFound Then FileNameExists = False
                                         End If
                                     End While
                                     ProjectPath = ThisFolderName
@@ -602,11 +605,17 @@ ErrHandler:
         Me.Cursor = Cursors.Arrow
         Application.DoEvents()
         ' SummaryPrint is cleared and the options form disposed on every normal exit. The error
-        ' path skips both steps.
+        ' path disposes the options form but leaves SummaryPrint set.
         SummaryPrint = False
         PrintOptionsForm.Dispose()
         Exit Sub
 ErrHandler:
+        If Not threadToKill Is Nothing Then threadToKill.Abort()
+        If Not Common.MessageformForm Is Nothing Then
+            Common.MessageformForm.Close()
+            Common.MessageformForm = Nothing
+        End If
+        If Not PrintOptionsForm Is Nothing Then PrintOptionsForm.Dispose()
         If (ErrorToString(Err.Number) = "Cancel was selected.") Then
             Exit Sub
         End If
