@@ -15,6 +15,8 @@ Partial Public Class FormworkDesign
         ' Any runtime error in this method jumps to Errhand. A cancel error leaves quietly, and
         ' any other error is shown and the project is then saved.
         On Error GoTo Errhand
+        Dim previewThread As Thread = Nothing
+        Dim Current_Directory As String = Environment.CurrentDirectory
 
         InitializePrintOptions = False
         Dim frmP As New PrintOptions
@@ -101,7 +103,7 @@ Partial Public Class FormworkDesign
 
                 ' PreviewMaximize runs on its own thread while the document is built, and the
                 ' thread is aborted after the preview branch finishes.
-                Dim previewThread As New Thread(New ThreadStart(AddressOf PreviewMaximize))
+                previewThread = New Thread(New ThreadStart(AddressOf PreviewMaximize))
                 previewThread.Start()
                 If CurrentForm = CurrentFormEnum.FormworkAnalysisResults Then
                     Dim thisCompleted As Boolean = True
@@ -229,7 +231,7 @@ Partial Public Class FormworkDesign
                     PrintInputComp = False
                     ThisNewPage = False
                     'Save the current directory
-                    Dim Current_Directory As String = Environment.CurrentDirectory
+                    Current_Directory = Environment.CurrentDirectory
 
                     Dim newFileDialog As New SaveFileDialog              'Prepare File dialog
                     newFileDialog.Filter = "Results Image File | *.bmp"
@@ -262,6 +264,9 @@ Partial Public Class FormworkDesign
                         End If
                         Me.Cursor = Cursors.Arrow
                         Me.Refresh()
+                        newFileDialog.Dispose()
+                        SummaryPrint = False
+                        frmP.Dispose()
                         Exit Sub
                     ElseIf UserAction = Windows.Forms.DialogResult.OK Then
                         'When OK, Resets the current default path to the location of the new file name
@@ -321,7 +326,7 @@ Partial Public Class FormworkDesign
                                     Dim UserChoice As String = MsgBox("This file already exists, do you want to overwrite?", MsgBoxStyle.YesNo)
                                     If UserChoice = vbYes Then
                                         Dim thisFileExists = True
-                                        ' Pages are deleted in order from Pg1 until as many files
+                                        ' Pages are deleted in order from Pg1 until at least as many files
                                         ' have been removed as the scan counted. For example, if
                                         ' Pg1, Pg2 and Pg4 exist, the count is 3: Pg1 and Pg2 are
                                         ' deleted, Pg3 is skipped, Pg4 is deleted, and the loop
@@ -334,7 +339,7 @@ Partial Public Class FormworkDesign
                                                 BaseFileNo = BaseFileNo + 1
                                             Else
                                                 thisPageNo = thisPageNo + 1
-                                                If BaseFileNo = MaxBaseFileNo Then
+                                                If BaseFileNo >= MaxBaseFileNo Then
                                                     thisFileExists = False
                                                 End If
                                             End If
@@ -431,6 +436,10 @@ Partial Public Class FormworkDesign
         frmP.Dispose()
         Exit Sub
 Errhand:
+        If previewThread IsNot Nothing Then previewThread.Abort()
+        If MessageformForm IsNot Nothing Then MessageformForm.Close()
+        Me.Cursor = Cursors.Arrow
+        Environment.CurrentDirectory = Current_Directory
         ' A cancel error raised during printing ends the command without a message and without
         ' saving the project.
         If ErrorToString(Err.Number) = "Cancel was selected." Then
