@@ -13,6 +13,7 @@ Partial Public Class FormworkDesign
         Dim SaveXCount As Integer
         Dim listitem As New ListViewItem
         Dim SubListItem1 As ListViewItem
+        Dim curdir As String = System.Environment.CurrentDirectory
 
         ' Keeps the block the user was viewing, so XCount can be put back after printing and the
         ' screen returns to the same block.
@@ -89,7 +90,7 @@ Partial Public Class FormworkDesign
                     ThisNewPage = False
                     '
                     'Remember current directory
-                    Dim curdir As String = System.Environment.CurrentDirectory
+                    curdir = System.Environment.CurrentDirectory
                     Dim saveasdialog As New SaveFileDialog
                     saveasdialog.Filter = "Results Image File | *.bmp"
                     saveasdialog.Title = "Choose the folder and file name"
@@ -205,7 +206,7 @@ Partial Public Class FormworkDesign
                                                 NoofFiles = NoofFiles + 1
                                             Else
                                                 PageCounter = PageCounter + 1
-                                                If NoofFiles = ExistCounter Then
+                                                If NoofFiles >= ExistCounter Then
                                                     searchicing = False
                                                 End If
                                             End If
@@ -327,6 +328,10 @@ ErrHandler:
         ' A cancelled print raises an error with this message and is left quietly. Any other error
         ' is shown, and the project is saved.
         If ErrorToString(Err.Number) = "Cancel was selected." Then
+            Me.Cursor = Cursors.Arrow
+            FmwkAuditPrint = False
+            XCount = SaveXCount
+            System.Environment.CurrentDirectory = curdir
             Exit Sub
         Else
             MsgBox(ErrorToString(Err.Number))
@@ -606,6 +611,5 @@ ErrHandler:
     End Sub
 
     Private Sub _txtDef_1_Click(sender As Object, e As EventArgs) Handles _txtDef_1.Click
-        MsgBox("Clicked")
     End Sub
 End Class
