@@ -12,6 +12,8 @@ Partial Public Class FormworkInput
         Dim Index As Short = CInt(eventSender.name.substring(Prefix.Length, eventSender.name.length - Prefix.Length))
         If Len(txtMaxDef(Index).Text) > 0 Then
             OldValue = CShort(txtMaxDef(Index).Text)
+        Else
+            OldValue = 0
         End If
     End Sub
 
@@ -202,6 +204,8 @@ ProgramExit:
         Dim Index As Short = CInt(eventSender.name.substring(Prefix.Length, eventSender.name.length - Prefix.Length))
         If Len(txtReoAllow(Index).Text) > 0 Then
             OldValue = CShort(txtReoAllow(Index).Text)
+        Else
+            OldValue = 0
         End If
     End Sub
 
@@ -394,9 +398,11 @@ ProgramExit:
     Private Sub txtStackdMat_Enter(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles _txtStackdMat_1.Enter, _txtStackdMat_2.Enter, _txtStackdMat_3.Enter, _txtStackdMat_4.Enter, _txtStackdMat_5.Enter, _txtStackdMat_6.Enter, _txtStackdMat_7.Enter, _txtStackdMat_8.Enter, _txtStackdMat_9.Enter, _txtStackdMat_10.Enter
         Dim Prefix As String = "_txtStackdMat_"
         Dim Index As Short = CInt(eventSender.name.substring(Prefix.Length, eventSender.name.length - Prefix.Length))
-        If Len(txtStackdMat(Index).Text) > 0 Then
+        If Len(txtStackdMat(Index).Text) > 0 And Not txtStackdMat(Index).Text = "." Then
             ' The same CShort rounding applies here, so "2.6" gives 3.
             OldValue = CShort(txtStackdMat(Index).Text)
+        Else
+            OldValue = 0
         End If
     End Sub
 
