@@ -223,7 +223,7 @@ ErrHandler:    'Error has occurred.
                         ' wide with a 300-wide message gives X 100 + 400 - 150 = 350.
                         MessageformForm.Location = New System.Drawing.Point(SpanInformationForm.Location.X + SpanInformationForm.Width / 2 - MessageformForm.Width / 2, SpanInformationForm.Location.Y + SpanInformationForm.Height / 2 - MessageformForm.Height / 2)
                     End If
-                    MessageformForm.Width = AutoSizeMode
+                    MessageformForm.Width = MessageformForm.PreferredSize.Width
                     MessageformForm.lblSubMessage.Text = "Please wait while calculations completed ..."
                     MessageformForm.lblSubMessage.Visible = True
                     MessageformForm.Show()
