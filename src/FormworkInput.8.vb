@@ -269,7 +269,7 @@ ErrHandler:
                             ' 800 and message width 300 give 100 + 400 - 150 = 350.
                             MessageformForm.Location = New Point(SpanInformationForm.Location.X + (SpanInformationForm.Width / 2) - (MessageformForm.Width / 2), SpanInformationForm.Location.Y + (SpanInformationForm.Height / 2) - (MessageformForm.Height / 2))
                         End If
-                        MessageformForm.Width = AutoSizeMode
+                        MessageformForm.AutoSizeMode = AutoSizeMode
                         MessageformForm.lblSubMessage.Text = "Please wait while calculations completed ..."
                         MessageformForm.lblSubMessage.Visible = True
                         MessageformForm.Show()
@@ -387,13 +387,16 @@ TryAgain:
                     Me.Refresh()
                 Else
                     Dim msg As String = MsgBox("Formwork information not complete. Go to Formwork Input", , "Obsatra JalroLia® Slab Designer™")
+                    Me.Enabled = True
                 End If
             Else
                 Dim msg As String = MsgBox("Span information not complete. Go to Formwork Input", , "Obsatra JalroLia® Slab Designer™")
+                Me.Enabled = True
             End If
         End If
         Exit Sub
 ErrHandler:
+        Me.Enabled = True
         If ErrorToString(Err.Number) = "Cancel was selected." Then 'cancel selected
             Exit Sub
         Else

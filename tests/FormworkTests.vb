@@ -105,6 +105,14 @@ Public Class FormworkTests
     End Sub
 
     <Fact>
+    Public Sub IncompleteSpanDataLeavesTheInputUsable()
+        NewProject()
+        NoofSpans = 0
+        Assert.Equal({"Span information not complete. Go to Formwork Input"}, Calc())
+        Assert.True(FormworkInputForm.Enabled)
+    End Sub
+
+    <Fact>
     Public Sub CapacitiesFollowTheDeckThickness()
         NewProject()
         BMT = 0.75
