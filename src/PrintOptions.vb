@@ -86,6 +86,8 @@ Public Class PrintOptions
                 toolPreview.Checked = True
             Case PrintAction.PrintToPrinter
                 radioPrinter.Checked = True
+            Case PrintAction.PrintToFile
+                rdbFile.Checked = True
         End Select
     End Sub
     ''' <summary>

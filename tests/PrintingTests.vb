@@ -159,6 +159,17 @@ Public Class PrintingTests
     End Sub
 
     <Fact>
+    Public Sub PrintOptions_ShowsAndKeepsPrintToFile()
+        PrinterOptions = New PrinterOptionsClass
+        PrinterOptions.PrintAction = PrintAction.PrintToFile
+        CurrentForm = CurrentFormEnum.SpanInformation
+        Dim f = NewOptions()
+        Assert.True(f.rdbFile.Checked)
+        f.buttonOk.PerformClick()
+        Assert.Equal(PrintAction.PrintToFile, PrinterOptions.PrintAction)
+    End Sub
+
+    <Fact>
     Public Sub PrintOptions_ChoosesTheBlocksToPrint()
         PrinterOptions = New PrinterOptionsClass
         CurrentForm = CurrentFormEnum.FormworkAnalysisResults
