@@ -3,6 +3,13 @@ Module Printing
         ' Any other runtime error jumps to Err_Handler, which shows the error and saves the
         ' project.
         On Error GoTo Err_Handler
+
+        ' save original dimensions of window
+        Dim wi As Integer = sender.width
+        Dim ht As Integer = sender.height
+        Dim tp As Integer = sender.top
+        Dim lf As Integer = sender.left
+
         Dim PrintForm As New PowerPacks.Printing.PrintForm
         Dim HeaderTextBox As New TextBox
         Dim TextBox2 As New TextBox
@@ -16,16 +23,10 @@ Module Printing
         ' sized to the 1076-pixel print width set below.
         PrepareTextBoxsForPrinting("printTitle", sender, sender.Tag, New Point(12, 0), 0, 300)
         PrepareTextBoxsForPrinting("printDateTime", sender, "Date/Time: " & DateTime.Now, New Point(515, 0), 2, 280)
-        PrepareTextBoxsForPrinting("printVersion", sender, "CHP Slab Designer v 3.0", New Point(998, 0), 2, 220)
+        PrepareTextBoxsForPrinting("printVersion", sender, "CHP Slab Designer v 3.0", New Point(798, 0), 2, 220)
 
         sender.Controls("ToolStrip1").visible = False
         sender.backcolor = Color.White
-
-        ' save original dimensions of window
-        Dim wi As Integer = sender.width
-        Dim ht As Integer = sender.height
-        Dim tp As Integer = sender.top
-        Dim lf As Integer = sender.left
 
         Application.DoEvents()
         sender.WindowState = FormWindowState.Normal  ' must be set to normal before changing width and height
@@ -33,24 +34,31 @@ Module Printing
         sender.width = 1076
         sender.height = 750
 
+        Dim InputInfoVisible As Boolean = Not ReoInputForm Is Nothing AndAlso ReoInputForm.txtInputInfo.Visible
+        Dim HiddenButtons As New List(Of Control)
         If Not ReoInputForm Is Nothing Then ReoInputForm.txtInputInfo.Visible = False
 
         If sender.tag = "Composite Slab Analysis Results" Then
             If CompAnalOutputForm.CompDesignButton.Visible Then
                 CompAnalOutputForm.CompDesignButton.Visible = False
+                HiddenButtons.Add(CompAnalOutputForm.CompDesignButton)
             End If
         ElseIf sender.tag = "Composite Slab Design Results" Then
             If CompAnalOutputForm.TabResults.Visible Then
                 CompAnalOutputForm.TabResults.Visible = False
+                HiddenButtons.Add(CompAnalOutputForm.TabResults)
             End If
             If CompAnalOutputForm.BacktoSpans.Visible Then
                 CompAnalOutputForm.BacktoSpans.Visible = False
+                HiddenButtons.Add(CompAnalOutputForm.BacktoSpans)
             End If
             If CompAnalOutputForm.BacktoAnalysis.Visible Then
                 CompAnalOutputForm.BacktoAnalysis.Visible = False
+                HiddenButtons.Add(CompAnalOutputForm.BacktoAnalysis)
             End If
             If CompAnalOutputForm.ZoomOne.Visible Then
                 CompAnalOutputForm.ZoomOne.Visible = False
+                HiddenButtons.Add(CompAnalOutputForm.ZoomOne)
             End If
         End If
 
@@ -72,6 +80,7 @@ Module Printing
         If Not panelCover Is Nothing Then panelCover.Visible = False
 
         Dim HasUnshorColumn As Boolean = False
+        Dim OriginalFonts As New Dictionary(Of String, Font)
 
         If Composite = 1 Then
             ' if Unsh. column moments are to be shown
@@ -83,6 +92,7 @@ Module Printing
                     Dim ControlName As String = "_txtMomReacCap2b_" & i
                     For Each loopControl In sender.controls
                         If loopControl.Name = ControlName Then
+                            OriginalFonts(ControlName) = loopControl.font
                             Dim newFont As Font
                             newFont = New Font(loopControl.font.FontFamily.Name, 7, FontStyle.Regular)
                             loopControl.font = newFont
@@ -104,11 +114,16 @@ Module Printing
         ' runs on its own thread meanwhile and is aborted once Print returns.
         PrintForm.Print()
 
-        thread.Abort()
+RestoreForm:
+        If Not thread Is Nothing Then thread.Abort()
 
         PrintForm.PrintAction = Drawing.Printing.PrintAction.PrintToPreview
 
         If Not panelCover Is Nothing Then panelCover.Visible = True
+        If InputInfoVisible Then ReoInputForm.txtInputInfo.Visible = True
+        For Each HiddenButton As Control In HiddenButtons
+            HiddenButton.Visible = True
+        Next
 
         Sender.refresh
 
@@ -133,7 +148,7 @@ Module Printing
                 For Each loopControl In sender.controls
                     If loopControl.Name = ControlName Then
                         Dim newFont As Font
-                        newFont = New Font(loopControl.font.FontFamily.Name, 7, FontStyle.Regular)
+                        newFont = OriginalFonts(ControlName)
                         loopControl.font = newFont
                         loopControl.Text = loopControl.Text
                     End If
@@ -147,13 +162,17 @@ Module Printing
         Application.DoEvents()
         Exit Sub
 Err_Handler:
-        ' A cancelled print matches this error text and leaves without the message boxes or the
+        ' A cancelled print matches this error text and skips the message boxes and the
         ' project save.
-        If ErrorToString((Err.Number)) = "Cancel was selected." Then Exit Sub
+        If ErrorToString((Err.Number)) <> "Cancel was selected." Then
+            MsgBox(ErrorToString(Err.Number))
+            MsgBox("Please contact Obsatra Building Products for advice. The project data will now be saved.")
+            SaveProject()
+        End If
 
-        MsgBox(ErrorToString(Err.Number))
-        MsgBox("Please contact Obsatra Building Products for advice. The project data will now be saved.")
-        SaveProject()
+        On Error GoTo -1
+        On Error Resume Next
+        GoTo RestoreForm
 
     End Sub
 
