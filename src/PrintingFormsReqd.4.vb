@@ -131,6 +131,7 @@ ErrorHandler:
         PrinterCurrentY = PrinterCurrentY + thisboldheight
 
         '***Set up fonts
+        DisposeFonts(SmallPrintingFont, BiggerPrintingFont)
         SmallPrintingFont = New Font("Times New Roman", 10, FontStyle.Regular)
         BiggerPrintingFont = New Font("Times New Roman", 12, FontStyle.Bold)
 
@@ -145,6 +146,7 @@ ErrorHandler:
         End If
 
         PrinterCurrentX = PrinterMarginLeft
+        DisposeFonts(BiggerPrintingFont)
         BiggerPrintingFont = New Font("Times New Roman", 10, FontStyle.Bold)
         msg = "Project Name: " & ProjectName
         e.Graphics.DrawString(msg, BiggerPrintingFont, Brushes.Black, PrinterCurrentX, PrinterCurrentY)
@@ -185,6 +187,7 @@ ErrorHandler:
 
             PrinterCurrentX = PrinterMarginLeft
 
+            DisposeFonts(SmallPrintingFont)
             SmallPrintingFont = New Font("Times New Roman", 10, FontStyle.Regular)
             If Left$(MsgStatus, 5) = "POINT" Then
                 msg = "Point load number"
@@ -291,8 +294,10 @@ ErrorHandler:
                 PrinterCurrentY = PrinterCurrentY + PrintersSizeF.Height
             End If
         End If
+        DisposeFonts(SmallPrintingFont, BiggerPrintingFont, NormalPrintingFont, AtAGlanceFont, underlinefont, PrintingFontBoldLarger)
         Exit Sub
 ErrorHandler:
+        DisposeFonts(SmallPrintingFont, BiggerPrintingFont, NormalPrintingFont, AtAGlanceFont, underlinefont, PrintingFontBoldLarger)
         ' The cancel case is recognised by its message text, not by its number. Changing the text
         ' breaks the match. A cancel exits without the message boxes and without saving; any other
         ' error saves the project.
@@ -300,6 +305,12 @@ ErrorHandler:
         MsgBox(ErrorToString(Err.Number))
         MsgBox("Please contact Obsatra Building Products for advice. The project data will now be saved.")
         SaveProject()
+    End Sub
+
+    Private Sub DisposeFonts(ParamArray fonts() As Font)
+        For Each f As Font In fonts
+            If f IsNot Nothing Then f.Dispose()
+        Next
     End Sub
 
 
