@@ -361,8 +361,8 @@ ErrorHandler:
         msg = HeaderRight
         If Not msg Is Nothing Then
             PrintersSizeF = e.Graphics.MeasureString(msg, TextFont)
-            ' The right header is centred on the 100-unit point, not right-aligned.
-            PrinterCurrentX = PrinterMarginLeft + (100 * Printerscalewidth) - (PrintersSizeF.Width / 2)
+            ' The right header is right-aligned to the 100-unit point.
+            PrinterCurrentX = PrinterMarginLeft + (100 * Printerscalewidth) - PrintersSizeF.Width
             e.Graphics.DrawString(msg, TextFont, Brushes.Black, PrinterCurrentX, PrinterCurrentY)
         End If
 
