@@ -60,9 +60,11 @@ Partial Module PrintingFormsReqd
         If FooterRight IsNot Nothing Then PrinterCurrentX = PrinterMarginLeft + 100 * Printerscalewidth - PrintersSizeF.Width
         e.Graphics.DrawString(msg, font, Brushes.Black, PrinterCurrentX, PrinterCurrentY)
         PageNoAudit += 1s
+        font.Dispose()
 
         Exit Sub
         ErrorHandler:
+        If font IsNot Nothing Then font.Dispose()
         If ErrorToString(Err.Number) = "Cancel was selected." Then
             Exit Sub
         Else
