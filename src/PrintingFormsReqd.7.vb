@@ -410,6 +410,7 @@ Partial Module PrintingFormsReqd
                 SpanInputCheck.PrinterCurrentY = SpanInputCheck.PrinterCurrentY + SpanInputCheck.PrintersSizeF.Height
                 'Check for new page
                 CheckPageNewFile(sender, e)
+                If SpanInputCheck.ThisNewPage Then Exit Sub
 
                 SpanInputCheck.msg = ("Semi-continuity at support with HPPlus across?")
                 e.Graphics.DrawString(SpanInputCheck.msg, fnt, Brushes.Black, (SpanInputCheck.PrinterCurrentX), (SpanInputCheck.PrinterCurrentY))
@@ -519,6 +520,7 @@ Partial Module PrintingFormsReqd
 
             'Check for new page
             CheckPageNewFile(sender, e)
+            If SpanInputCheck.ThisNewPage Then Exit Sub
             ' ******************
 
 1060:       'End of the table

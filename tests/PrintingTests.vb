@@ -219,6 +219,30 @@ Public Class PrintingTests
         Printer.KillDoc()
     End Sub
 
+    ' The input data report as page images: when it ends at the foot of a page, the page breaks
+    ' and the END OF INPUT DATA banner (resume point 1060) goes at the top of the next page.
+    <Fact>
+    Public Sub InputDataFile_EndBannerGoesOnTheNextPageAfterABreak()
+        SummaryPrint = False : FmwkAuditPrint = False : CompAuditPrint = False : InputOnly = False
+        InputDataComplete = False : ThisCancel = False : PrintInputComp = False : thisstep = 3
+        PrinterMarginTop = 100 : PrinterMarginLeft = 100 : Printerscalewidth = 9 : Printerscaleheight = 6
+        PrintPageNo = 0
+        PrintLineFile = 401
+        Dim lines As New List(Of Integer)
+        For Each y As Single In {700.0F, 150.0F}
+            pdoc = New PrintDocument With {.PrintController = New PreviewPrintController}
+            AddHandler pdoc.PrintPage, Sub(sender, e)
+                                           ThisNewPage = False
+                                           PrinterCurrentY = y
+                                           PrintingFormsReqd.PrintingInputDataFile(sender, e)
+                                           lines.Add(PrintLineFile)
+                                       End Sub
+            pdoc.Print()
+        Next
+        Assert.Equal({1060, 1070}, lines)
+        Assert.Equal(1, PrintPageNo)
+    End Sub
+
     <Fact>
     Public Sub Job13_InputDataReport_LandsOnThePrinterWithTheProjectsNumbers()
         Dim f = SpanScreen()
