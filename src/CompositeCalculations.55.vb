@@ -779,7 +779,7 @@ Partial Module CompositeCalculations
 
             Printer.Print()
             CheckPageNewComposite()
-            msg = "Neg mom LHS support (kN/m)"
+            msg = "Neg mom LHS support (kNm/m)"
             Printer.Write(msg)
             For n = 1 To NoofSpans
                 msg = (VB.Int(NegMomLHSPosMomRedist(n) * 100 + 0.5) / 100)

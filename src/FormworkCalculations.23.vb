@@ -263,7 +263,7 @@ Partial Module FormworkCalculations
             Printer.Print()
             'Check if a new page required, and if so then increment all line positions by margin amount
             CheckPageNewFmwk()
-            msg = "Neg mom LHS support (kN/m)"
+            msg = "Neg mom LHS support (kNm/m)"
             Printer.Write(msg)
             For n = 1 To SpansInBlock(XCount)
                 msg = Int(NegMomLHS3kPaPosMom(XCount, n) * 100 + 0.5) / 100
@@ -383,7 +383,7 @@ Partial Module FormworkCalculations
         Printer.Print()
         'Check if a new page required, and if so then increment all line positions by margin amount
         CheckPageNewFmwk()
-        msg = "Neg mom LHS support (kN/m)"
+        msg = "Neg mom LHS support (kNm/m)"
         Printer.Write(msg)
         For n = 1 To SpansInBlock(XCount)
             msg = Int(NegMomLHSConcPosMom(XCount, n) * 100 + 0.5) / 100
@@ -504,7 +504,7 @@ Partial Module FormworkCalculations
         Printer.Print()
         'Check if a new page required, and if so then increment all line positions by margin amount
         CheckPageNewFmwk()
-        msg = "Neg mom LHS support (kN/m)"
+        msg = "Neg mom LHS support (kNm/m)"
         Printer.Write(msg)
         For n = 1 To SpansInBlock(XCount)
             msg = Int(NegMomLHSQPosMom(XCount, n) * 100 + 0.5) / 100
@@ -636,7 +636,7 @@ Partial Module FormworkCalculations
             Printer.Print()
             'Check if a new page required, and if so then increment all line positions by margin amount
             CheckPageNewFmwk()
-            msg = "Neg mom LHS support (kN/m)"
+            msg = "Neg mom LHS support (kNm/m)"
             Printer.Write(msg)
             For n = 1 To SpansInBlock(XCount)
                 msg = Int(NegMomLHSStackdMatPosMom(XCount, n) * 100 + 0.5) / 100
