@@ -235,7 +235,7 @@ Partial Public Class SpanInformation
                                         Dim DeleteFile As Boolean = True
                                         ' Walks page numbers upward from 1, deleting each file
                                         ' that exists and skipping any gaps. The walk stops only
-                                        ' when the number deleted equals the count found above.
+                                        ' when the number deleted reaches the count found above.
                                         While DeleteFile
 
                                             FileName = ThisFolderName & "\" & MainFileName & "Pg" & SaveFileNumber & ".bmp"
@@ -247,7 +247,7 @@ Partial Public Class SpanInformation
                                                 PageFiles = PageFiles + 1
                                             Else
                                                 SaveFileNumber = SaveFileNumber + 1
-                                                If PageFiles = SaveFilesFound Then
+                                                If PageFiles >= SaveFilesFound Then
 
                                                     DeleteFile = False
                                                 End If
