@@ -153,15 +153,9 @@ Partial Module CompositeCalculations
                 If CrackControl = "Moderate" Then msg = AsecMod(n)
                 If CrackControl = "Strong" Then msg = AsecStr(n)
 
-                If CrackControl = "Strong" Then
-                    ' Rounds to the nearest whole number, so 353.5 becomes 354. If CrackControl
-                    ' matches none of the three values, MeshSize keeps the previous span's value.
-                    MeshSize = Int(AsecStr(n) + 0.5)
-                ElseIf CrackControl = "Moderate" Then
-                    MeshSize = Int(AsecMod(n) + 0.5)
-                ElseIf CrackControl = "Minor" Then
-                    MeshSize = Int(AsecLt(n) + 0.5)
-                End If
+                ' Rounds to the nearest whole number, so 353.5 becomes 354. If CrackControl
+                ' matches none of the three values, MeshSize keeps the previous span's value.
+                MeshSize = SpanMeshReq(n, MeshSize)
 
                 ' Each threshold is the area of the next smaller mesh in the table at 15280, so
                 ' this picks the smallest mesh whose area covers the requirement. For example, 300
