@@ -20,6 +20,7 @@ Partial Module PrintingFormsReqd
         Dim BoldSizeF As SizeF
         Dim prtA As String
 
+        Try
         ' Any value other than 280 to 400 starts the section from the top with the main heading.
         Select Case PrintLineFile
 
@@ -134,6 +135,8 @@ Print300:
 Print310:
                 If DesignStandard = "AS" Then
                     msg = "Reo weight allowance (kg/m3)"
+                Else
+                    msg = "Reinforcement weight allowance (kg/m3)"
                 End If
                 e.Graphics.DrawString(msg, VagaNormalFont, Brushes.Black, PrinterCurrentX, PrinterCurrentY)
                 For i = 1 To NoofSpans
@@ -151,6 +154,8 @@ Print310:
 Print320:
                 If DesignStandard = "AS" Then
                     msg = "Stackd material loads (kPa)"
+                Else
+                    msg = "Storage material loads (kPa)"
                 End If
                 e.Graphics.DrawString(msg, VagaNormalFont, Brushes.Black, PrinterCurrentX, PrinterCurrentY)
                 For i = 1 To NoofSpans
@@ -253,6 +258,9 @@ Print380:
                         Else
                             If PropSpacing = 4 Then
                                 msg = "Not all decking pans fixed to supports below."
+                            Else
+                                PrintLineFile = 400
+                                GoTo Print400
                             End If
                         End If
                     End If
@@ -322,6 +330,11 @@ Print400:
                 End If
 
         End Select
+        Finally
+            HeadingFont.Dispose()
+            VagaBoldFont.Dispose()
+            VagaNormalFont.Dispose()
+        End Try
 
     End Sub
 
