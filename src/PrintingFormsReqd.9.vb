@@ -20,6 +20,7 @@ Partial Module PrintingFormsReqd
         ' font and Font12 are 10 point.
         Dim FontBold12 As New Font("Times New Roman", 10, FontStyle.Bold)
         Dim Font12 As New Font("Times New Roman", 10, FontStyle.Regular)
+        Try
         ' The one-line heights of the two bold fonts are measured once here and reused for every
         ' heading and bold row below.
         Dim PrintersSizeF14 As SizeF = e.Graphics.MeasureString(msg, FontBold14)
@@ -1339,5 +1340,10 @@ Partial Module PrintingFormsReqd
             ' and draws nothing.
             PrintLineFile = 1050
         End If
+        Finally
+            FontBold14.Dispose()
+            FontBold12.Dispose()
+            Font12.Dispose()
+        End Try
     End Sub
 End Module
