@@ -116,14 +116,14 @@ errhandler:
 
                 ElseIf Len(txtPosReoEffDepth(index).Text) = 2 Then
                     If txtPosReoEffDepth(index).Text <> "." And PosReoEffDepth(index) >= 20 And PosReoEffDepth(index) <= SlabDepth(index) - 20 Then
-                        OldValue = txtPosReoEffDepth(index).Text
+                        If NoPosReoEffDepthChange = 0 Then OldValue = txtPosReoEffDepth(index).Text
                         If index = 1 And NoPosReoEffDepthChange = 0 And ExistingProjectReo = False Then
                             For Counter = 2 To NoofSpans
                                 PosReoEffDepth(Counter) = CSng(txtPosReoEffDepth(1).Text)
                                 txtPosReoEffDepth(Counter).Text = txtPosReoEffDepth(1).Text
                             Next
                         End If
-                    ElseIf txtPosReoEffDepth(index).Text <> "." And PosReoEffDepth(index) <= (SlabDepth(index) - 20) / 10 Then
+                    ElseIf txtPosReoEffDepth(index).Text <> "." And PosReoEffDepth(index) >= 0 And PosReoEffDepth(index) <= (SlabDepth(index) - 20) / 10 Then
                         OldValue = txtPosReoEffDepth(index).Text
                         If index = 1 And NoPosReoEffDepthChange = 0 And ExistingProjectReo = False Then
                             For Counter = 2 To NoofSpans
@@ -223,9 +223,9 @@ errhandler:
                 txtPosReoEffDepth(index).Text = "0" & txtPosReoEffDepth(index).Text
             End If
 
-            ' After that prefix, a single character such as "5" is rejected here, since
-            ' TextChanged never range-checked it.
-            If Len(txtPosReoEffDepth(index).Text) < 2 Then
+            ' After that prefix, a single character such as "5" or a value below 20 is rejected
+            ' here, since TextChanged accepts short partial entries.
+            If Len(txtPosReoEffDepth(index).Text) < 2 Or PosReoEffDepth(index) < 20 Then
                 msg = CStr(MsgBox("Effective depth must be between 20 and slab depth - 20mm", vbOKOnly, "Obsatra JalroLia® Slab Designer™"))
                 ForceMouseUp()
                 txtPosReoEffDepth(index).Text = ""
