@@ -119,7 +119,7 @@ err_Renamed:
 				' The range is inclusive: 0 to SpanLength(Index). With a span length of 6, "6" is
 				' accepted and "7" is rejected. "-2" passes IsNumeric but fails here.
 				If (txtPosReoEffRHS(Index).Text <> ".") And (PosReoEffRHS(Index) >= 0.0#) And (PosReoEffRHS(Index) <= SpanLength(Index)) Then 
-					OldValue = txtPosReoEffRHS(Index).Text
+					If Index <> 1 Or NoPosReoEffRHSChange = 0 Then OldValue = txtPosReoEffRHS(Index).Text
 					' The first valid value for span 1 on a new project is copied to every span,
 					' in both the array and the box. A project with ExistingProjectReo nonzero
 					' keeps its per-span values.
@@ -128,7 +128,6 @@ err_Renamed:
 							PosReoEffRHS(I) = txtPosReoEffRHS(1).Text
 							txtPosReoEffRHS(I).Text = txtPosReoEffRHS(1).Text
 						Next I
-						NoPosReoStrengthChange = 1
 					End If
 				Else
 					If txtPosReoEffRHS(Index).Text <> "." Then 
