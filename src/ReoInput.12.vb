@@ -223,6 +223,7 @@ imgICS_Err:
 				Dim NewFormworkInput As New FormworkInput
 				FormworkInputForm = NewFormworkInput
 				FormworkInputForm.Show()
+				Me.Close()
 			Else
 				FormworkInputForm.Visible = True
 				FormworkInputForm.FormworkInput_Load(Me, New System.EventArgs())
