@@ -133,7 +133,7 @@ EventExitSub:
                     End If
                 ElseIf Len(txtTopDefReoCentre(Index).Text) = 2 Then
                     If txtTopDefReoCentre(Index).Text <> "." And SpanInputCheck.TopDefReoCentre(Index) >= 20 And SpanInputCheck.TopDefReoCentre(Index) <= 60 Then
-                        OldValue = txtTopDefReoCentre(Index).Text
+                        If NoTopDefReoCentreChange = 0 Then OldValue = txtTopDefReoCentre(Index).Text
                         If Index = 1 And NoTopDefReoCentreChange = 0 And ExistingProjectReo = 0 Then
                             Dim FORVar5 As Short = SpanInputCheck.NoofSpans
                             For t = 2 To FORVar5
@@ -236,8 +236,9 @@ ErrGoTo:
             ' which then rejects 0.5 as out of range.
             If VB.Left(txtTopDefReoCentre(Index).Text, 1) = "." Then txtTopDefReoCentre(Index).Text = "0" & txtTopDefReoCentre(Index).Text
 
-            ' A single character such as "5" passes TextChanged, so it is caught here.
-            If Len(txtTopDefReoCentre(Index).Text) < 2 Then
+            ' A single character such as "5", or a short entry outside 20 to 60, passes TextChanged,
+            ' so it is caught here.
+            If Len(txtTopDefReoCentre(Index).Text) < 2 Or SpanInputCheck.TopDefReoCentre(Index) < 20 Or SpanInputCheck.TopDefReoCentre(Index) > 60 Then
                 SpanInputCheck.msg = MsgBox("Effective depth must be between 20 and 60mm", MsgBoxStyle.OkOnly, "Obsatra JalroLia® Slab Designer™")
                 ForceMouseUp()
                 txtTopDefReoCentre(Index).Text = ""
