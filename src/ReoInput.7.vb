@@ -48,7 +48,6 @@ Partial Public Class ReoInput
                                 'BS492.8.1.5.5 Cover to Reinforcement
                                 Msg = MsgBox("Minimum recommended value is 25mm.", MsgBoxStyle.OkOnly, "Obsatra JalroLia® Slab Designer™")
                             End If
-                            OldValue = .Text
                             ' The span 2 value is copied to every later span only until span 2 has
                             ' been committed once, and never for an existing project. After that,
                             ' Validating asks before copying.
