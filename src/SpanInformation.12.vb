@@ -187,7 +187,7 @@ EventExitSub:
         eventArgs.Cancel = Cancel
 	End Sub
 	
-	' Check slab depth 100 and 1000 only
+	' Check slab depth 90 and 1000 only
 	Private Sub txtSlabDepth_TextChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles _txtSlabDepth_1.TextChanged, _txtSlabDepth_2.TextChanged, _txtSlabDepth_3.TextChanged, _txtSlabDepth_4.TextChanged, _txtSlabDepth_5.TextChanged, _txtSlabDepth_6.TextChanged, _txtSlabDepth_7.TextChanged, _txtSlabDepth_8.TextChanged, _txtSlabDepth_9.TextChanged, _txtSlabDepth_10.TextChanged
         Dim index As Short = eventSender.name.substring(Len("_txtSlabDepth_"), CInt(eventSender.name.length - Len("_txtSlabDepth_")))
 
@@ -246,9 +246,9 @@ EventExitSub:
                         Call ConfigureToolbar(False)
                         ' Check range is suitable for typical slab depths
                         If Len(txtSlabDepth(index).Text) >= 3 Then
-                            ' Text of three or more characters is checked here against 100 to
-                            ' 1000; Validating applies 90 as the lower bound.
-                            If SlabDepth(index) > 1000 Or SlabDepth(index) < 100 Then
+                            ' Text of three or more characters is checked here against 90 to
+                            ' 1000, the same bounds that Validating applies.
+                            If SlabDepth(index) > 1000 Or SlabDepth(index) < 90 Then
                                 msg = MsgBox("Slab depth must be between 90 and 1000", MsgBoxStyle.OkOnly, "Obsatra JalroLia® Slab Designer™")
                                 txtSlabDepth(index).Text = ""
                                 If PrintSpanInfo = 0 Then txtSlabDepth(index).Focus()
