@@ -218,6 +218,7 @@ ErrorHandler:
         CurrentForm = CurrentFormEnum.AllSpanInputData
         PrintPageNo = 0
         p.ShowDialog()
+        p.Dispose()
 
         If PrintOptionOK = True Then
             lblSave.Text = "Please wait while report is generated ....."
@@ -776,6 +777,7 @@ ErrorHandler:
         Dim SenderForm As New PrintOptions
         ' Show the Printing Options dialog.
         SenderForm.ShowDialog()
+        SenderForm.Dispose()
     End Sub
 
 
