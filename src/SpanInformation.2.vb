@@ -39,7 +39,9 @@ Partial Public Class SpanInformation
         DrawGraphicArea(g, printrect)
 
         ' The lines below are drawn into the same bitmap the picture box displays.
+        Dim oldimage As Image = Picture1.Image
         Picture1.Image = shadeimage
+        If oldimage IsNot Nothing Then oldimage.Dispose()
 
         Dim x1 As Integer = 0
         Dim y1 As Integer = 0
@@ -187,13 +189,13 @@ Partial Public Class SpanInformation
         stringwidth = 3950 * scalex
         stringheight = 200 * scaley
         msg = "X"
-        DrawStringMethod(g, msg, New Font("MS Sans Serif", 8, FontStyle.Bold), Brushes.Black, stringwidth, stringheight)
+        DrawStringMethod(g, msg, f, Brushes.Black, stringwidth, stringheight)
 
         'label for the End A elevation
         stringwidth = 4500 * scalex
         stringheight = 400 * scaley
         msg = "Obsatra JalroLia® decking"
-        DrawStringMethod(g, msg, New Font("MS Sans Serif", 8, FontStyle.Bold), Brushes.Black, stringwidth, stringheight)
+        DrawStringMethod(g, msg, f, Brushes.Black, stringwidth, stringheight)
 
         'load arrows in End A elevation
         pen.Width = 2
@@ -249,16 +251,23 @@ Partial Public Class SpanInformation
         stringwidth = 3200 * scalex
         stringheight = 1900 * scaley
         msg = "+ve"
-        DrawStringMethod(g, msg, New Font("MS Sans Serif", 8, FontStyle.Bold), Brushes.Black, stringwidth, stringheight)
+        DrawStringMethod(g, msg, f, Brushes.Black, stringwidth, stringheight)
 
         stringwidth = 4900 * scalex
         stringheight = 1900 * scaley
         msg = "-ve"
-        DrawStringMethod(g, msg, New Font("MS Sans Serif", 8, FontStyle.Bold), Brushes.Black, stringwidth, stringheight)
+        DrawStringMethod(g, msg, f, Brushes.Black, stringwidth, stringheight)
 
+        g.Dispose()
+        pen.Dispose()
+        f.Dispose()
         Exit Sub
 
 err_handler:
+
+        g.Dispose()
+        pen.Dispose()
+        f.Dispose()
 
         ' A cancel is detected by comparing the error message text, and it leaves without saving.
         ' Changing that message or its language changes which branch runs.
