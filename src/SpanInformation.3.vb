@@ -20,7 +20,9 @@ Partial Public Class SpanInformation
 
         ' The picture box keeps a reference to this bitmap, so lines drawn after this still appear
         ' once it next repaints.
+        Dim oldImage As Image = Picture1.Image
         Picture1.Image = btmBild
+        If oldImage IsNot Nothing Then oldImage.Dispose()
 
         ' Declare and initiate variables
         Dim x1 As Integer = 0, y1 As Integer = 0
@@ -181,10 +183,10 @@ Partial Public Class SpanInformation
         textX = 4350 * xScale : textY = 200 * yScale
         ' Placed at 4350, just right of the centreline, above the dimension drawn before it.
         msg = "X"
-        Call DrawStringMethod(bitGraph, msg, New System.Drawing.Font("MS Sans Serif", 8, FontStyle.Bold), Brushes.Black, textX, textY)
+        Call DrawStringMethod(bitGraph, msg, textFont, Brushes.Black, textX, textY)
         textX = 4800 * xScale : textY = 400 * yScale
         msg = "Obsatra JalroLia® decking"
-        Call DrawStringMethod(bitGraph, msg, New System.Drawing.Font("MS Sans Serif", 8, FontStyle.Bold), Brushes.Black, textX, textY)
+        Call DrawStringMethod(bitGraph, msg, textFont, Brushes.Black, textX, textY)
 
         ' draw reference zone indicator
         p.Width = 2
@@ -219,7 +221,10 @@ Partial Public Class SpanInformation
 
         textX = 4900 * xScale : textY = 1900 * yScale
         msg = "Distance from support centreline"
-        Call DrawStringMethod(bitGraph, msg, New System.Drawing.Font("MS Sans Serif", 8, FontStyle.Bold), Brushes.Black, textX, textY)
+        Call DrawStringMethod(bitGraph, msg, textFont, Brushes.Black, textX, textY)
+        textFont.Dispose()
+        p.Dispose()
+        bitGraph.Dispose()
 
         Exit Sub
 
@@ -245,7 +250,9 @@ found:
 
         DrawGraphicArea(bitGraph, rect)
 
+        Dim oldImage As Image = Picture1.Image
         Picture1.Image = btmBild
+        If oldImage IsNot Nothing Then oldImage.Dispose()
 
 
         ' Declare and initiate variables
@@ -378,10 +385,10 @@ found:
         Dim textFont1 As New Font(Picture1.Font.FontFamily.Name, Picture1.Font.Size, FontStyle.Bold)
         textX = 4350 * xScale : textY = 200 * yScale
         msg = "Y"
-        Call DrawStringMethod(bitGraph, msg, New System.Drawing.Font("MS Sans Serif", 8, FontStyle.Bold), Brushes.Black, textX, textY)
+        Call DrawStringMethod(bitGraph, msg, textFont, Brushes.Black, textX, textY)
         textX = 1100 * xScale : textY = 400 * yScale
         msg = "Obsatra JalroLia® decking"
-        Call DrawStringMethod(bitGraph, msg, New System.Drawing.Font("MS Sans Serif", 8, FontStyle.Bold), Brushes.Black, textX, textY)
+        Call DrawStringMethod(bitGraph, msg, textFont, Brushes.Black, textX, textY)
 
         ' draw reference zone indicators
 
@@ -437,11 +444,15 @@ found:
 
         textX = 3200 * xScale : textY = 1900 * yScale
         msg = "-ve"
-        Call DrawStringMethod(bitGraph, msg, New System.Drawing.Font("MS Sans Serif", 8, FontStyle.Bold), Brushes.Black, textX, textY)
+        Call DrawStringMethod(bitGraph, msg, textFont, Brushes.Black, textX, textY)
 
         textX = 4900 * xScale : textY = 1900 * yScale
         msg = "+ve"
-        Call DrawStringMethod(bitGraph, msg, New System.Drawing.Font("MS Sans Serif", 8, FontStyle.Bold), Brushes.Black, textX, textY)
+        Call DrawStringMethod(bitGraph, msg, textFont, Brushes.Black, textX, textY)
+        textFont1.Dispose()
+        textFont.Dispose()
+        p.Dispose()
+        bitGraph.Dispose()
 
         ' Forces the repaint now, so the new bitmap shows without waiting for the next paint.
         Picture1.Refresh()
@@ -469,7 +480,9 @@ found:
 
         DrawGraphicArea(bitGraph, rect)
 
+        Dim oldImage As Image = Picture1.Image
         Picture1.Image = btmBild
+        If oldImage IsNot Nothing Then oldImage.Dispose()
 
         ' Declare and initiate variables
         Dim x1 As Integer = 0, y1 As Integer = 0
@@ -618,10 +631,10 @@ found:
         textX = 3950 * xScale : textY = 200 * yScale
         ' Placed at 3950, inside the dimension on the left of the centreline.
         msg = "Y"
-        Call DrawStringMethod(bitGraph, msg, New System.Drawing.Font("MS Sans Serif", 8, FontStyle.Bold), Brushes.Black, textX, textY)
+        Call DrawStringMethod(bitGraph, msg, textFont, Brushes.Black, textX, textY)
         textX = 1100 * xScale : textY = 400 * yScale
         msg = "Obsatra JalroLia® decking"
-        Call DrawStringMethod(bitGraph, msg, New System.Drawing.Font("MS Sans Serif", 8, FontStyle.Bold), Brushes.Black, textX, textY)
+        Call DrawStringMethod(bitGraph, msg, textFont, Brushes.Black, textX, textY)
 
         ' draw reference zone indicator
 
@@ -663,7 +676,11 @@ found:
         ' start.
         textSize1 = bitGraph.MeasureString(msg, textFont1)
         textX = CInt(textX - textSize1.Width)
-        Call DrawStringMethod(bitGraph, msg, New System.Drawing.Font("MS Sans Serif", 8, FontStyle.Bold), Brushes.Black, textX, textY)
+        Call DrawStringMethod(bitGraph, msg, textFont, Brushes.Black, textX, textY)
+        textFont1.Dispose()
+        textFont.Dispose()
+        p.Dispose()
+        bitGraph.Dispose()
 
         Exit Sub
 
