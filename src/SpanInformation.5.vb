@@ -54,7 +54,9 @@ Partial Public Class SpanInformation
 
 		' FromFile raises an error if the bitmap is missing; Form_load_error then reports it and
 		' saves the project.
+		Dim oldLogo As System.Drawing.Image = PictLogo.Image
 		PictLogo.Image = System.Drawing.Image.FromFile(strnewdirectory)
+		If Not oldLogo Is Nothing Then oldLogo.Dispose()
 
 		statusLabel.Text = "Licensed to " & SpanInputCheck.UserName & " of " & SpanInputCheck.tCompanyName
 
@@ -560,7 +562,9 @@ optCoating_CheckedChanged_Error:
                 strnewdirectory = My.Application.Info.DirectoryPath & "\logobs.bmp"
             End If
 
+            Dim oldLogo As System.Drawing.Image = PictLogo.Image
             PictLogo.Image = System.Drawing.Image.FromFile(strnewdirectory)
+            If Not oldLogo Is Nothing Then oldLogo.Dispose()
 
             Exit Sub
 
