@@ -37,10 +37,10 @@ Partial Public Class SpanInformation
 								If n = NoofSpans Then txtSupportWidth(n + 1).Text = ""
 								lblIsCantilever(n).Text = ""
 							End If
+							If txtSupportWidth(n + 1).Text = "" Then
+								lblIsCantilever(n).Text = ""
+							End If
 						Next n
-					End If
-					If txtSupportWidth(n + 1).Text = "" Then
-						lblIsCantilever(n).Text = ""
 					End If
 				End If
 				' Focus is moved back only when not printing, so printing is not interrupted.
@@ -103,7 +103,7 @@ Partial Public Class SpanInformation
 
 			ElseIf (Index = (NoofSpans + 1) And txtSupportWidth(NoofSpans + 1).Text = "0") And RHSDeckEnd(NoofSpans - 1) = 1 Then
 				If PrintSpanInfo = 0 Then msg = MsgBox("Warning - A single span cannot be a cantilever at one end with 0 support width. Deck will be propped.", MsgBoxStyle.OkOnly, "Obsatra JalroLia® Slab Designer™")
-				If PrintSpanInfo = 0 Then txtSupportWidth(NoofSpans).Focus()
+				If PrintSpanInfo = 0 Then txtSupportWidth(Index).Focus()
 				If txtBandBeamDepth(NoofSpans + 1).Visible = True Then
 					txtBandBeamDepth(NoofSpans + 1).Visible = False
 					BandBeamDepth(NoofSpans + 1) = SlabDepth(NoofSpans)
