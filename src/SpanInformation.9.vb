@@ -248,7 +248,7 @@ EventExitSub:
 
                     ' Only change flags are set here; NoofSpans itself is not updated in this
                     ' handler.
-                    If NoofSpans <> CInt(txtNoofSpans.Text) Then
+                    If Len(txtNoofSpans.Text) > 0 AndAlso NoofSpans <> CInt(txtNoofSpans.Text) Then
                         kcsChanged = 1
                         CompositeInput.Visible = False
                         SpanInputChanged = True
