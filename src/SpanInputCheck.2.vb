@@ -15,6 +15,9 @@ Partial Module SpanInputCheck
         ' 0 means passed and 1 means failed. Every check below can only set it to 1, so it is
         ' reset here first.
         CheckedSpanInfo = 0
+        ' A shown coating frame with neither option picked takes the default 2 (no coating); the
+        ' checks below still run.
+        If SpanInformationForm.FrmCoating.Visible And SpanInformationForm._optCoating_1.Checked = False And SpanInformationForm._optCoating_2.Checked = False Then Coating = 2
 
         If SpanInformationForm.txtProjectName.Text = "" Then
             msg = MsgBox("Check Project Name", MsgBoxStyle.OkOnly + MsgBoxStyle.Critical, "Obsatra JalroLia® Slab Designer™")
@@ -30,8 +33,6 @@ Partial Module SpanInputCheck
         ElseIf SpanInformationForm.cmbDeckThickness.SelectedIndex < 0 Or SpanInformationForm.cmbDeckThickness.SelectedIndex > 2 Then
             msg = MsgBox("Check decking thickness", MsgBoxStyle.OkOnly + MsgBoxStyle.Critical, "Obsatra JalroLia® Slab Designer™")
             CheckedSpanInfo = 1
-        ElseIf SpanInformationForm.FrmCoating.Visible And SpanInformationForm._optCoating_1.Checked = False And SpanInformationForm._optCoating_2.Checked = False Then
-            Coating = 2
         ElseIf SpanInformationForm.cmbFRR.SelectedIndex < 0 Or SpanInformationForm.cmbFRR.SelectedIndex > 5 Then
             msg = MsgBox("Check fire resistance period", MsgBoxStyle.OkOnly + MsgBoxStyle.Critical, "Obsatra JalroLia® Slab Designer™")
             CheckedSpanInfo = 1
