@@ -105,7 +105,7 @@ Partial Module SpanInputCheck
 
         For i = 1 To NoofPointloads
             If MovingLoad(i) Then ml = ml + 1
-            If ml > 1 Then
+            If MovingLoad(i) And ml > 1 Then
                 msg = MsgBox("Too many moving loads, only one is allowed", MsgBoxStyle.OkOnly, "Obsatra JalroLia® Slab Designer™")
                 FormPointLoadForm.cmbLoadType(i - 1).Focus()
                 CheckedPtLoad = 1
