@@ -27,10 +27,13 @@ Partial Module SpanInputCheck
         Dim myPen As Pen = New Pen(System.Drawing.Brushes.Blue, 1)
 
         DrawGraphicArea(gr, New Rectangle(0, 0, ibm.Width - 1, ibm.Height - 1))
+        Dim oldPictureImage As Image = SpanInformationForm.Picture1.Image
         SpanInformationForm.Picture1.Image = ibm
+        If oldPictureImage IsNot Nothing Then oldPictureImage.Dispose()
 
         Dim X1Slab, Y1Slab, X2Slab, Y2Slab As Single 'Coordinates of sqare for outline of slabs
         Dim MyFont As New Font("MS Sans Serif", 8, FontStyle.Bold) 'Define the text font to be used
+        Dim LabelFont As New Font("MS Sans Serif", 8)
         Dim TextSize As New SizeF() 'Size of text
         ' From here on, any runtime error jumps to INPUTERR1. The bitmap, the graphics object and
         ' DrawGraphicArea above are not covered by this handler.
@@ -283,7 +286,7 @@ Partial Module SpanInputCheck
         TextSize = gr.MeasureString(msg, MyFont)
 
         ' The span number is centred over mid-span by taking off half its measured width.
-        DrawStringMethod(gr, msg, New Font("MS Sans Serif", 8), System.Drawing.Brushes.Blue, ((SpanInformationForm.Picture1.ClientRectangle.Width * 0.021340162185232606 + (MaxLHOverhang + SpanLength(1) / 2) * ScaleDrawLength) - (TextSize.Width / 2)) - (0 * (SpanInformationForm.Picture1.ClientRectangle.Width)), CC1 - (SpanInformationForm.Picture1.ClientRectangle.Height * 0.004246284501061571) - (SlabDepth(1)) * ScaleDrawHeight - (SpanInformationForm.Picture1.ClientRectangle.Height * 0.08492569002123142))
+        DrawStringMethod(gr, msg, LabelFont, System.Drawing.Brushes.Blue, ((SpanInformationForm.Picture1.ClientRectangle.Width * 0.021340162185232606 + (MaxLHOverhang + SpanLength(1) / 2) * ScaleDrawLength) - (TextSize.Width / 2)) - (0 * (SpanInformationForm.Picture1.ClientRectangle.Width)), CC1 - (SpanInformationForm.Picture1.ClientRectangle.Height * 0.004246284501061571) - (SlabDepth(1)) * ScaleDrawHeight - (SpanInformationForm.Picture1.ClientRectangle.Height * 0.08492569002123142))
 
         'Draw the supports
         'Draw the LH Support
@@ -351,7 +354,7 @@ Partial Module SpanInputCheck
             'Put Support number in Red
             msg = "1"
             TextSize = gr.MeasureString(msg, MyFont)
-            DrawStringMethod(gr, msg, New Font("MS Sans Serif", 8), System.Drawing.Brushes.Red, ((SpanInformationForm.Picture1.ClientRectangle.Width * 0.021340162185232606 + (MaxLHOverhang) * ScaleDrawLength) - (TextSize.Width / 2)) - (0 * (SpanInformationForm.Picture1.ClientRectangle.Width)), CC1 + (SpanInformationForm.Picture1.ClientRectangle.Height * 0.12738853503184713) + A)
+            DrawStringMethod(gr, msg, LabelFont, System.Drawing.Brushes.Red, ((SpanInformationForm.Picture1.ClientRectangle.Width * 0.021340162185232606 + (MaxLHOverhang) * ScaleDrawLength) - (TextSize.Width / 2)) - (0 * (SpanInformationForm.Picture1.ClientRectangle.Width)), CC1 + (SpanInformationForm.Picture1.ClientRectangle.Height * 0.12738853503184713) + A)
             If BandBeam = 1 Then
                 A = A - (BandBeamDepth(1) - SlabDepth(1)) * ScaleDrawHeight
             End If
@@ -362,7 +365,7 @@ Partial Module SpanInputCheck
         Else
             msg = "1"
             TextSize = gr.MeasureString(msg, MyFont)
-            DrawStringMethod(gr, msg, New Font("MS Sans Serif", 8), System.Drawing.Brushes.Red, ((SpanInformationForm.Picture1.ClientRectangle.Width * 0.021340162185232606 + (MaxLHOverhang) * ScaleDrawLength) - (TextSize.Width / 2)) - (0 * (SpanInformationForm.Picture1.ClientRectangle.Width)), CC1 + (SpanInformationForm.Picture1.ClientRectangle.Height * 0.12738853503184713) + A)
+            DrawStringMethod(gr, msg, LabelFont, System.Drawing.Brushes.Red, ((SpanInformationForm.Picture1.ClientRectangle.Width * 0.021340162185232606 + (MaxLHOverhang) * ScaleDrawLength) - (TextSize.Width / 2)) - (0 * (SpanInformationForm.Picture1.ClientRectangle.Width)), CC1 + (SpanInformationForm.Picture1.ClientRectangle.Height * 0.12738853503184713) + A)
 
         End If
 
@@ -442,7 +445,7 @@ Partial Module SpanInputCheck
             'Put Support number in Red
             msg = "2"
             TextSize = gr.MeasureString(msg, MyFont)
-            DrawStringMethod(gr, msg, New Font("MS Sans Serif", 8), System.Drawing.Brushes.Red, ((SpanInformationForm.Picture1.ClientRectangle.Width * 0.021340162185232606 + (MaxLHOverhang + SpanLength(1)) * ScaleDrawLength) - (TextSize.Width / 2)) - (0 * (SpanInformationForm.Picture1.ClientRectangle.Width)), CC1 + (SpanInformationForm.Picture1.ClientRectangle.Height * 0.12738853503184713) + A)
+            DrawStringMethod(gr, msg, LabelFont, System.Drawing.Brushes.Red, ((SpanInformationForm.Picture1.ClientRectangle.Width * 0.021340162185232606 + (MaxLHOverhang + SpanLength(1)) * ScaleDrawLength) - (TextSize.Width / 2)) - (0 * (SpanInformationForm.Picture1.ClientRectangle.Width)), CC1 + (SpanInformationForm.Picture1.ClientRectangle.Height * 0.12738853503184713) + A)
             If BandBeam = 1 Then
                 A = A - (BandBeamDepth(2) - SlabDepth(1)) * ScaleDrawHeight
             End If
@@ -456,9 +459,9 @@ Partial Module SpanInputCheck
 
             msg = "2"
             TextSize = gr.MeasureString(msg, MyFont)
-            ' When support 2 has no width, only its number is drawn, at a fixed level that does
-            ' not include A.
-            DrawStringMethod(gr, msg, New Font("MS Sans Serif", 8), System.Drawing.Brushes.Red, ((SpanInformationForm.Picture1.ClientRectangle.Width * 0.021340162185232606 + (MaxLHOverhang + SpanLength(1)) * ScaleDrawLength) - (TextSize.Width / 2)) - (0 * (SpanInformationForm.Picture1.ClientRectangle.Width)), CC1 + (SpanInformationForm.Picture1.ClientRectangle.Height * 0.16985138004246284))
+            ' When support 2 has no width, only its number is drawn, at the level of the other
+            ' support numbers.
+            DrawStringMethod(gr, msg, LabelFont, System.Drawing.Brushes.Red, ((SpanInformationForm.Picture1.ClientRectangle.Width * 0.021340162185232606 + (MaxLHOverhang + SpanLength(1)) * ScaleDrawLength) - (TextSize.Width / 2)) - (0 * (SpanInformationForm.Picture1.ClientRectangle.Width)), CC1 + (SpanInformationForm.Picture1.ClientRectangle.Height * 0.12738853503184713) + A)
         End If
         ' StartX is the x of support 2 and StartY the top of slab 1. Each later span draws a
         ' vertical step from StartY to its own top, which shows the depth change at the support.
@@ -630,7 +633,7 @@ Partial Module SpanInputCheck
             msg = CStr(n)
             TextSize = gr.MeasureString(msg, MyFont)
 
-            DrawStringMethod(gr, msg, New Font("MS Sans Serif", 8), System.Drawing.Brushes.Blue, ((StartX + SpanLength(n) / 2 * ScaleDrawLength) - (TextSize.Width / 2)) - IIf(n < 10, 0 * (SpanInformationForm.Picture1.ClientRectangle.Width), 0 * (SpanInformationForm.Picture1.ClientRectangle.Width)), CC1 - (SpanInformationForm.Picture1.ClientRectangle.Height * 0.004246284501061571) - (SlabDepth(n)) * ScaleDrawHeight - (SpanInformationForm.Picture1.ClientRectangle.Height * 0.08492569002123142))
+            DrawStringMethod(gr, msg, LabelFont, System.Drawing.Brushes.Blue, ((StartX + SpanLength(n) / 2 * ScaleDrawLength) - (TextSize.Width / 2)) - IIf(n < 10, 0 * (SpanInformationForm.Picture1.ClientRectangle.Width), 0 * (SpanInformationForm.Picture1.ClientRectangle.Width)), CC1 - (SpanInformationForm.Picture1.ClientRectangle.Height * 0.004246284501061571) - (SlabDepth(n)) * ScaleDrawHeight - (SpanInformationForm.Picture1.ClientRectangle.Height * 0.08492569002123142))
 
             ' StartX advances to the right support of span n, and StartY becomes this slab's top
             ' for the next step.
@@ -718,15 +721,15 @@ Partial Module SpanInputCheck
             'Put Support number in Red
             msg = CStr(n + 1)
             TextSize = gr.MeasureString(msg, MyFont)
-            DrawStringMethod(gr, msg, New Font("MS Sans Serif", 8), System.Drawing.Brushes.Red, ((StartX - (TextSize.Width / 2)) - IIf(n + 1 < 10, 0 * (SpanInformationForm.Picture1.ClientRectangle.Width), 0 * (SpanInformationForm.Picture1.ClientRectangle.Width))), CC1 + (SpanInformationForm.Picture1.ClientRectangle.Height * 0.12738853503184713) + A)
+            DrawStringMethod(gr, msg, LabelFont, System.Drawing.Brushes.Red, ((StartX - (TextSize.Width / 2)) - IIf(n + 1 < 10, 0 * (SpanInformationForm.Picture1.ClientRectangle.Width), 0 * (SpanInformationForm.Picture1.ClientRectangle.Width))), CC1 + (SpanInformationForm.Picture1.ClientRectangle.Height * 0.12738853503184713) + A)
 
-            If BandBeam = 1 Then
+            If BandBeam = 1 And SupportWidth(n + 1) > 0 Then
                 A = A - (BandBeamDepth(n + 1) - SlabDepth(n)) * ScaleDrawHeight
             End If
-            If BandBeam = 1 And RibAttach = 0 Then
+            If BandBeam = 1 And RibAttach = 0 And SupportWidth(n + 1) > 0 Then
                 A = A - SpanInformationForm.Picture1.ClientRectangle.Height * 0.008492569002123142
             End If
-            If IntEndContinuity = 1 And RHSDeckEnd(n) = 1 And IntEndSup(n + 1) = 1 Then
+            If IntEndContinuity = 1 And RHSDeckEnd(n) = 1 And IntEndSup(n + 1) = 1 And SupportWidth(n + 1) > 0 Then
                 A = A - SpanInformationForm.Picture1.ClientRectangle.Height * 0.008492569002123142
             End If
 
@@ -735,10 +738,10 @@ Partial Module SpanInputCheck
             End If
         Next n
         'Put Support numbers and widths in red
-        DrawStringMethod(gr, "Support numbers and widths (mm)", New Font("MS Sans Serif", 8, FontStyle.Bold), System.Drawing.Brushes.Red, SpanInformationForm.Picture1.ClientRectangle.Width * 0.021340162185232606, (0.4 * SpanInformationForm.Picture1.ClientRectangle.Height + MaxSlabDepth * ScaleDrawHeight) + 0.29723991507430997 * SpanInformationForm.Picture1.ClientRectangle.Height)
+        DrawStringMethod(gr, "Support numbers and widths (mm)", MyFont, System.Drawing.Brushes.Red, SpanInformationForm.Picture1.ClientRectangle.Width * 0.021340162185232606, (0.4 * SpanInformationForm.Picture1.ClientRectangle.Height + MaxSlabDepth * ScaleDrawHeight) + 0.29723991507430997 * SpanInformationForm.Picture1.ClientRectangle.Height)
 
         'Put Span numbers and lengths in blue
-        DrawStringMethod(gr, "Span numbers and lengths (mm)", New Font("MS Sans Serif", 8, FontStyle.Bold), System.Drawing.Brushes.Blue, SpanInformationForm.Picture1.ClientRectangle.Width * 0.021340162185232606, (0.4 * SpanInformationForm.Picture1.ClientRectangle.Height + MaxSlabDepth * ScaleDrawHeight) - (MaxSlabDepth * ScaleDrawHeight) - 0.3821656050955414 * SpanInformationForm.Picture1.ClientRectangle.Height)
+        DrawStringMethod(gr, "Span numbers and lengths (mm)", MyFont, System.Drawing.Brushes.Blue, SpanInformationForm.Picture1.ClientRectangle.Width * 0.021340162185232606, (0.4 * SpanInformationForm.Picture1.ClientRectangle.Height + MaxSlabDepth * ScaleDrawHeight) - (MaxSlabDepth * ScaleDrawHeight) - 0.3821656050955414 * SpanInformationForm.Picture1.ClientRectangle.Height)
 
         myPen.Width = 1
         myPen.Color = Color.Blue
@@ -815,7 +818,7 @@ Partial Module SpanInputCheck
             DrawLine(gr, myPen, X1Slab, Y1Slab, X2Slab, Y2Slab)
             msg = CStr(SpanLength(n))
             TextSize = gr.MeasureString(msg, MyFont)
-            DrawStringMethod(gr, msg, New Font("MS Sans Serif", 8), System.Drawing.Brushes.Blue, (StartX - (SpanLength(n) / 2 * ScaleDrawLength) - (TextSize.Width / 2)) - (0 * (SpanInformationForm.Picture1.ClientRectangle.Width)), (0.4 * SpanInformationForm.Picture1.ClientRectangle.Height + MaxSlabDepth * ScaleDrawHeight) - (MaxSlabDepth * ScaleDrawHeight) - 0.24416135881104034 * SpanInformationForm.Picture1.ClientRectangle.Height)
+            DrawStringMethod(gr, msg, LabelFont, System.Drawing.Brushes.Blue, (StartX - (SpanLength(n) / 2 * ScaleDrawLength) - (TextSize.Width / 2)) - (0 * (SpanInformationForm.Picture1.ClientRectangle.Width)), (0.4 * SpanInformationForm.Picture1.ClientRectangle.Height + MaxSlabDepth * ScaleDrawHeight) - (MaxSlabDepth * ScaleDrawHeight) - 0.24416135881104034 * SpanInformationForm.Picture1.ClientRectangle.Height)
 
         Next n
 
@@ -824,7 +827,7 @@ Partial Module SpanInputCheck
         For i = 1 To NoofSpans + 1
             msg = CStr(SupportWidth(i))
             TextSize = gr.MeasureString(msg, MyFont)
-            DrawStringMethod(gr, msg, New Font("MS Sans Serif", 8), System.Drawing.Brushes.Red, (StartX - (TextSize.Width / 2)) - (0 * (SpanInformationForm.Picture1.ClientRectangle.Width)), (0.4 * SpanInformationForm.Picture1.ClientRectangle.Height + MaxSlabDepth * ScaleDrawHeight) + 0.21231422505307856 * SpanInformationForm.Picture1.ClientRectangle.Height)
+            DrawStringMethod(gr, msg, LabelFont, System.Drawing.Brushes.Red, (StartX - (TextSize.Width / 2)) - (0 * (SpanInformationForm.Picture1.ClientRectangle.Width)), (0.4 * SpanInformationForm.Picture1.ClientRectangle.Height + MaxSlabDepth * ScaleDrawHeight) + 0.21231422505307856 * SpanInformationForm.Picture1.ClientRectangle.Height)
             ' StartX advances only between supports, so SpanLength is never read past NoofSpans.
             If i <= NoofSpans Then
                 StartX = StartX + SpanLength(i) * ScaleDrawLength
@@ -882,7 +885,7 @@ Partial Module SpanInputCheck
             StartY = CC1 + (SlabDepth(MaxSlabDepthNumber) / 2) * ScaleDrawHeight - TextSize.Height / 2
         End If
 
-        DrawStringMethod(gr, msg, New Font("MS Sans Serif", 8), System.Drawing.Brushes.Blue, StartX, StartY - 0 * (SpanInformationForm.Picture1.ClientRectangle.Height))
+        DrawStringMethod(gr, msg, LabelFont, System.Drawing.Brushes.Blue, StartX, StartY - 0 * (SpanInformationForm.Picture1.ClientRectangle.Height))
 
         'Draw the minimum slab depth
         If MaxSlabDepthNumber <> MinSlabDepthNumber Then
@@ -925,7 +928,7 @@ Partial Module SpanInputCheck
             If BandBeam = 1 Then
                 StartY = CC1 + (SlabDepth(MinSlabDepthNumber) / 2) * ScaleDrawHeight - TextSize.Height / 2
             End If
-            DrawStringMethod(gr, CStr(SlabDepth(MinSlabDepthNumber)), New Font("MS Sans Serif", 8), System.Drawing.Brushes.Blue, StartX, StartY)
+            DrawStringMethod(gr, CStr(SlabDepth(MinSlabDepthNumber)), LabelFont, System.Drawing.Brushes.Blue, StartX, StartY)
         End If
 
         'Draw the maximum band depth
@@ -970,7 +973,7 @@ Partial Module SpanInputCheck
             If BandBeam = 1 Then
                 StartY = CC1 + (BandBeamDepth(LBHSupport) / 2) * ScaleDrawHeight - TextSize.Height / 2
             End If
-            DrawStringMethod(gr, CStr(BandBeamDepth(LBHSupport)), New Font("MS Sans Serif", 8), System.Drawing.Brushes.Blue, StartX + 0 * (SpanInformationForm.Picture1.ClientRectangle.Width), StartY)
+            DrawStringMethod(gr, CStr(BandBeamDepth(LBHSupport)), LabelFont, System.Drawing.Brushes.Blue, StartX + 0 * (SpanInformationForm.Picture1.ClientRectangle.Width), StartY)
 
             'Draw the minimum band depth
             If LBHSupport <> UBHSupport Then
@@ -1010,7 +1013,7 @@ Partial Module SpanInputCheck
                 If BandBeam = 1 Then
                     StartY = CC1 + (BandBeamDepth(UBHSupport) / 2) * ScaleDrawHeight - TextSize.Height / 2
                 End If
-                DrawStringMethod(gr, CStr(BandBeamDepth(UBHSupport)), New Font("MS Sans Serif", 8), System.Drawing.Brushes.Blue, StartX, StartY)
+                DrawStringMethod(gr, CStr(BandBeamDepth(UBHSupport)), LabelFont, System.Drawing.Brushes.Blue, StartX, StartY)
             End If
         End If
 
@@ -1023,6 +1026,9 @@ Partial Module SpanInputCheck
         'Clean up
         gr.Dispose()
         gr = Nothing
+        myPen.Dispose()
+        MyFont.Dispose()
+        LabelFont.Dispose()
 
 
         GC.Collect()
@@ -1030,6 +1036,10 @@ Partial Module SpanInputCheck
 
 
 INPUTERR1:
+        gr.Dispose()
+        myPen.Dispose()
+        MyFont.Dispose()
+        LabelFont.Dispose()
         ' The error is told apart by its message text. A cancel exits without saving, and every
         ' other error is reported and then saves the project.
         If ErrorToString(Err.Number) = "Cancel was selected." Then
