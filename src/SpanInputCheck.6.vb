@@ -29,7 +29,9 @@ Partial Module SpanInputCheck
         Dim rectT As New Rectangle(0, 0, bmp.Width - 1, bmp.Height - 1)
 
         Call DrawGraphicArea(g, rectT)
+        Dim oldImage As Image = FormPointLoadForm.picDraw.Image
         FormPointLoadForm.picDraw.Image = bmp
+        If oldImage IsNot Nothing Then oldImage.Dispose()
         ' Coordinates are Integer, so every Single or Double expression assigned to them is
         ' rounded to the nearest whole pixel (halves go to the even pixel). An infinite or NaN
         ' value raises an overflow here, and Err_Handler catches it.
@@ -327,7 +329,7 @@ Partial Module SpanInputCheck
         msg = "1"
         BoxS = g.MeasureString(msg, f)
 
-        DrawStringMethod(g, msg, New Font("MS Sans Serif", 8, FontStyle.Bold), Brushes.Blue,
+        DrawStringMethod(g, msg, f, Brushes.Blue,
             0.012894906511927788 * FormPointLoadForm.picDraw.ClientRectangle.Width +
                  (MaxLHOverhang + SpanLength(1) / 2) * ScaleDrawLength - BoxS.Width / 2,
             CC1 - 0.008097165991902834 * FormPointLoadForm.picDraw.ClientRectangle.Height - SlabDepth(1) * ScaleDrawHeight -
@@ -418,7 +420,7 @@ Partial Module SpanInputCheck
             msg = "1"
             BoxS = g.MeasureString(msg, f)
 
-            DrawStringMethod(g, msg, New Font("MS Sans Serif", 8, FontStyle.Bold), Brushes.Red,
+            DrawStringMethod(g, msg, f, Brushes.Red,
                               0.012894906511927788 * FormPointLoadForm.picDraw.ClientRectangle.Width +
                               MaxLHOverhang * ScaleDrawLength - BoxS.Width / 2, CC1 +
                               0.20242914979757085 * FormPointLoadForm.picDraw.ClientRectangle.Height + A)
@@ -434,7 +436,7 @@ Partial Module SpanInputCheck
 
             msg = "1"
             BoxS = g.MeasureString(msg, f)
-            DrawStringMethod(g, msg, New Font("MS Sans Serif", 8, FontStyle.Bold), Brushes.Red,
+            DrawStringMethod(g, msg, f, Brushes.Red,
                              0.012894906511927788 * FormPointLoadForm.picDraw.ClientRectangle.Width +
                              MaxLHOverhang * ScaleDrawLength - BoxS.Width / 2, CC1 +
                              0.20242914979757085 * FormPointLoadForm.picDraw.ClientRectangle.Height + A)
@@ -447,6 +449,10 @@ Partial Module SpanInputCheck
 
 
             If BandBeam = BlckClick And RibAttach = BtnClick Then
+                A = A + 0.016194331983805668 * FormPointLoadForm.picDraw.ClientRectangle.Height '+30
+            End If
+
+            If IntEndContinuity = BlckClick And RHSDeckEnd(1) = BlckClick And IntEndSup(2) = BlckClick Then
                 A = A + 0.016194331983805668 * FormPointLoadForm.picDraw.ClientRectangle.Height '+30
             End If
 
@@ -535,7 +541,7 @@ Partial Module SpanInputCheck
             msg = "2"
             BoxS = g.MeasureString(msg, f)
 
-            DrawStringMethod(g, msg, New Font("MS Sans Serif", 8, FontStyle.Bold), Brushes.Red,
+            DrawStringMethod(g, msg, f, Brushes.Red,
                 0.012894906511927788 * FormPointLoadForm.picDraw.ClientRectangle.Width +
                              (MaxLHOverhang + SpanLength(1)) * ScaleDrawLength - BoxS.Width / 2, CC1 +
                               0.20242914979757085 * FormPointLoadForm.picDraw.ClientRectangle.Height + A)
@@ -558,10 +564,10 @@ Partial Module SpanInputCheck
             msg = "2"
             BoxS = g.MeasureString(msg, f)
 
-            DrawStringMethod(g, msg, New Font("MS Sans Serif", 8, FontStyle.Bold), Brushes.Red,
+            DrawStringMethod(g, msg, f, Brushes.Red,
                              0.012894906511927788 * FormPointLoadForm.picDraw.ClientRectangle.Width +
                              (MaxLHOverhang + SpanLength(1)) * ScaleDrawLength - BoxS.Width / 2, CC1 +
-                             0.20242914979757085 * FormPointLoadForm.picDraw.ClientRectangle.Height)
+                             0.20242914979757085 * FormPointLoadForm.picDraw.ClientRectangle.Height + A)
         End If
 
         d.Color = Color.Blue
@@ -747,7 +753,7 @@ Partial Module SpanInputCheck
             FormPointLoadForm.picDraw.ForeColor = Color.Blue
             msg = CStr(n)
             BoxS = g.MeasureString(msg, f)
-            DrawStringMethod(g, msg, New Font("MS Sans Serif", 8, FontStyle.Bold), Brushes.Blue,
+            DrawStringMethod(g, msg, f, Brushes.Blue,
                              StartX + SpanLength(n) / 2 * ScaleDrawLength - BoxS.Width / 2,
                  CC1 - 0.008097165991902834 * FormPointLoadForm.picDraw.ClientRectangle.Height - SlabDepth(n) * ScaleDrawHeight -
                               0.16194331983805668 * FormPointLoadForm.picDraw.ClientRectangle.Height)
@@ -843,14 +849,14 @@ Partial Module SpanInputCheck
             msg = CStr(n + 1)
             BoxS = g.MeasureString(msg, f)
 
-            DrawStringMethod(g, msg, New Font("MS Sans Serif", 8, FontStyle.Bold), Brushes.Red,
+            DrawStringMethod(g, msg, f, Brushes.Red,
                             StartX - BoxS.Width / 2, CC1 +
                 0.20242914979757085 * FormPointLoadForm.picDraw.ClientRectangle.Height + A)
 
-            If BandBeam = BlckClick Then
+            If BandBeam = BlckClick And SupportWidth(n + 1) > 0 Then
                 A = A - (BandBeamDepth(n + 1) - SlabDepth(n)) * ScaleDrawHeight
             End If
-            If BandBeam = BlckClick And RibAttach = BtnClick Then
+            If BandBeam = BlckClick And RibAttach = BtnClick And SupportWidth(n + 1) > 0 Then
                 A = A - 0.016194331983805668 * FormPointLoadForm.picDraw.ClientRectangle.Height '-30
             End If
             If BandBeam = BlckClick Then
@@ -948,7 +954,7 @@ Partial Module SpanInputCheck
             msg = SpanLength(n)
             BoxS = g.MeasureString(msg, f)
             ' The length label is centred on its span just above the dimension line.
-            DrawStringMethod(g, msg, New Font("MS Sans Serif", 8, FontStyle.Bold), Brushes.Blue,
+            DrawStringMethod(g, msg, f, Brushes.Blue,
                              StartX - SpanLength(n) / 2 * ScaleDrawLength - BoxS.Width / 2, (StartY - BoxS.Height) - 1)
         Next n
 
@@ -985,7 +991,7 @@ Partial Module SpanInputCheck
 
         ' CC1 is recomputed for the loads. It was shifted and restored repeatedly above.
         CC1 = 0.6 * FormPointLoadForm.picDraw.ClientRectangle.Height -
-               0.0012894906511927789 * FormPointLoadForm.picDraw.ClientRectangle.Width
+               0.008097165991902834 * FormPointLoadForm.picDraw.ClientRectangle.Height
 
         If BandBeam = BlckClick Then
             CC1 = 0.4 * FormPointLoadForm.picDraw.ClientRectangle.Height -
@@ -1144,12 +1150,12 @@ Partial Module SpanInputCheck
                 BoxS = g.MeasureString(msg, f)
 
                 ' The value is centred over the arrow top, or over the middle of the wheel.
-                DrawStringMethod(g, msg, New Font("MS Sans Serif", 8, FontStyle.Bold), Brushes.DarkSalmon, StartX - BoxS.Width / 2,
+                DrawStringMethod(g, msg, f, Brushes.DarkSalmon, StartX - BoxS.Width / 2,
                                  StartY - PtLoadHt * FormPointLoadForm.picDraw.ClientRectangle.Height /
                                 NN * PointLoadValue(x) - BoxS.Height)
             Else
                 BoxS = g.MeasureString(msg, f)
-                DrawStringMethod(g, msg, New Font("MS Sans Serif", 8, FontStyle.Bold), Brushes.DarkSalmon, StartX + WheelWidth(x) * ScaleDrawLength / 2 - BoxS.Width / 2,
+                DrawStringMethod(g, msg, f, Brushes.DarkSalmon, StartX + WheelWidth(x) * ScaleDrawLength / 2 - BoxS.Width / 2,
                                  StartY - PtLoadHt * FormPointLoadForm.picDraw.ClientRectangle.Height / NN * PointLoadValue(x) - BoxS.Height)
             End If
 
@@ -1326,8 +1332,14 @@ Partial Module SpanInputCheck
         x2 = 0
         CC1 = 0
 
+        f.Dispose()
+        d.Dispose()
+        g.Dispose()
         Exit Sub
 Err_Handler:
+        f.Dispose()
+        d.Dispose()
+        g.Dispose()
         ' A cancel error leaves silently without saving. Any other error shows its message and an
         ' advice prompt, then saves the project.
         If ErrorToString(Err.Number) = "Cancel was selected." Then
