@@ -448,15 +448,15 @@ Partial Module SpanInputCheck
             CheckedComp = 1
         End If
 
-        ' NewCompInfo is cleared only when every check above passed.
-        If CheckedComp = 0 Then NewCompInfo = 0 'Indicates that everything's OK
-
         ' With more than one span and the first cmbDefineReo option, the single negative reo
         ' location in txtNegReoCentreAll is required.
         If NoofSpans > 1 And CompositeInputForm.cmbDefineReo.SelectedIndex = 0 And CompositeInputForm.txtNegReoCentreAll.Text = "" Then
             msg = MsgBox("Check location of negative reo", MsgBoxStyle.OkOnly, "Obsatra JalroLia® Slab Designer™")
             CheckedComp = 1
         End If
+
+        ' NewCompInfo is cleared only when every check above passed.
+        If CheckedComp = 0 Then NewCompInfo = 0 'Indicates that everything's OK
 
         ' These two steps run even when CheckedComp is 1.
         ShowCompositeinput = 1
