@@ -142,4 +142,26 @@ Public Class ReoPointLoadTests
         Assert.Empty(Dialogs.MessagesOf(Sub() f.BackToComposite.PerformClick()))
         CloseComposite()
     End Sub
+
+    ' Two moving loads followed by a static one: only the second moving load is refused, once.
+    <Fact>
+    Public Sub SecondMovingLoad_IsRefusedOnceWhenAStaticLoadFollows()
+        NewProject()
+        Dim f = OpenLoads()
+        f.txtnoofload.Text = "3"
+        f.cmbLoadType(0).SelectedIndex = 1 : f.cmbLoadType(1).SelectedIndex = 1
+        For i = 0 To 2
+            f.txtloadvalue(i).Text = "10" : f.txtloadwidth(i).Text = "200" : f.txtloadlength(i).Text = "200"
+        Next
+        For i = 0 To 1
+            f.txtstartpoint(i).Text = "500" : f.txtendpoint(i).Text = "5500" : f.txtanalpos(i).Text = "5"
+            f.cmbWheel(i).SelectedIndex = 1
+        Next
+        f.txtxcoordinate(2).Text = "1500" : f.txtLoadClassification(2).Text = "d"
+        Assert.Equal({"Too many moving loads, only one is allowed"}, Dialogs.MessagesOf(Sub() CheckPointLoadInput()))
+        Assert.Equal(1S, CheckedPtLoad)
+        f.txtnoofload.Text = "1"
+        Assert.Empty(Dialogs.MessagesOf(Sub() f.BackToComposite.PerformClick()))
+        CloseComposite()
+    End Sub
 End Class
