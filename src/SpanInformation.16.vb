@@ -33,6 +33,7 @@ Partial Public Class SpanInformation
         InputOnly = False
         PrintPageNo = 0
         PrintOptionForm.ShowDialog()
+        PrintOptionForm.Dispose()
 
         If PrintOptionOK Then
 
@@ -176,10 +177,10 @@ Partial Public Class SpanInformation
 
                 ElseIf UserAction = Windows.Forms.DialogResult.OK Then
                     ThisFolderName = My.Computer.FileSystem.GetParentPath(CommonDialog1Save.FileName)
-                    ' This strips the folder and the last four characters. For
+                    ' This takes the file name and strips its last four characters. For
                     ' "C:\Jobs\SlabInp.bmp", ThisFolderName is "C:\Jobs", MainFileName is
                     ' "SlabInp", and the pages are named SlabInpPg1.bmp, SlabInpPg2.bmp and so on.
-                    MainFileName = Microsoft.VisualBasic.Right(CommonDialog1Save.FileName, Len(CommonDialog1Save.FileName) - Len(ThisFolderName) - 1)
+                    MainFileName = System.IO.Path.GetFileName(CommonDialog1Save.FileName)
                     MainFileName = Microsoft.VisualBasic.Left(MainFileName, Len(MainFileName) - 4)
                 End If
 
