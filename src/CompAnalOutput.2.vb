@@ -284,7 +284,7 @@ propres2f:
           ' The folder and the last four characters are stripped. For example,
           ' "C:\Jobs\Slab1CMI.bmp" gives "Slab1CMI", and this assumes a four-character extension
           ' such as ".bmp".
-          MainFileName = Microsoft.VisualBasic.Right(newsaveDialog.FileName, Len(newsaveDialog.FileName) - Len(ThisFolderName) - 1)
+          MainFileName = System.IO.Path.GetFileName(newsaveDialog.FileName)
           MainFileName = Microsoft.VisualBasic.Left(MainFileName, Len(MainFileName) - 4)
         End If
 

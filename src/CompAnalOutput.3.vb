@@ -267,7 +267,7 @@ Partial Public Class CompAnalOutput
                     ' Worked example: for C:\Jobs\Slab1.bmp the folder is C:\Jobs. The name
                     ' becomes Slab1.bmp, then Slab1 once the last four characters, the .bmp
                     ' extension, are dropped.
-                    MainFileName = Microsoft.VisualBasic.Right(SaveDir.FileName, Len(SaveDir.FileName) - Len(ThisFolderName) - 1)
+                    MainFileName = System.IO.Path.GetFileName(SaveDir.FileName)
                     MainFileName = Microsoft.VisualBasic.Left(MainFileName, Len(MainFileName) - 4)
                 End If
                 pdoc.PrintController = New System.Drawing.Printing.PreviewPrintController

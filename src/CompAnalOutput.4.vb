@@ -116,10 +116,9 @@ Partial Public Class CompAnalOutput
                         ElseIf UserAction = DialogResult.OK Then
                             ThisFolderName = My.Computer.FileSystem.GetParentPath(dlg.FileName)
                             ' Folder and extension are stripped from the chosen path:
-                            ' "C:\Jobs\ProjCMAudit.bmp" (23 chars) with parent "C:\Jobs" (7) keeps
-                            ' Right 23-7-1 = 15, "ProjCMAudit.bmp", then Left 15-4 = 11 gives
-                            ' "ProjCMAudit".
-                            MainFileName = Microsoft.VisualBasic.Right(dlg.FileName, Len(dlg.FileName) - Len(ThisFolderName) - 1)
+                            ' "C:\Jobs\ProjCMAudit.bmp" with parent "C:\Jobs" keeps the name
+                            ' "ProjCMAudit.bmp", then Left 15-4 = 11 gives "ProjCMAudit".
+                            MainFileName = System.IO.Path.GetFileName(dlg.FileName)
                             ' The last four characters are always dropped as the extension,
                             ' whatever the user typed.
                             MainFileName = Microsoft.VisualBasic.Left(MainFileName, Len(MainFileName) - 4)

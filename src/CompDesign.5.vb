@@ -364,7 +364,7 @@ PROC_ERR:
                         ' "C:\Jobs\Slab1CMAudit.bmp" gives folder "C:\Jobs", then
                         ' "Slab1CMAudit.bmp", then "Slab1CMAudit". The last step assumes a
                         ' four-character extension such as ".bmp".
-                        MainFileName = Strings.Right(dlgSave.FileName, Len(dlgSave.FileName) - Len(ThisFolderName) - 1)
+                        MainFileName = System.IO.Path.GetFileName(dlgSave.FileName)
                         MainFileName = Strings.Left(MainFileName, Len(MainFileName) - 4)
                     End If
 

@@ -249,10 +249,10 @@ Partial Public Class CompDesign
                 ElseIf UserAction = 1 Then
                     ' Splits the chosen path into a folder and a base name without the last four
                     ' characters. For example, C:\Jobs\SlabCMI.bmp gives the folder C:\Jobs, then
-                    ' 19 - 7 - 1 = 11 characters SlabCMI.bmp, then SlabCMI. A name that does not
+                    ' the name SlabCMI.bmp, then SlabCMI. A name that does not
                     ' end in a four-character extension loses other characters.
                     ThisFolderName = My.Computer.FileSystem.GetParentPath(myfiledlg.FileName)
-                    MainFileName = Microsoft.VisualBasic.Right(myfiledlg.FileName, Microsoft.VisualBasic.Len(myfiledlg.FileName) - Microsoft.VisualBasic.Len(ThisFolderName) - 1)
+                    MainFileName = System.IO.Path.GetFileName(myfiledlg.FileName)
                     MainFileName = Microsoft.VisualBasic.Left(MainFileName, Microsoft.VisualBasic.Len(MainFileName) - 4)
                 End If
                 ' A PreviewPrintController renders the pages to images instead of sending them to

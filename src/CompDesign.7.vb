@@ -263,7 +263,7 @@ Partial Public Class CompDesign
                 ' "C:\Jobs\ProjCM.bmp" gives folder "C:\Jobs" and MainFileName "ProjCM". Left(...,
                 ' Len - 4) strips a four-character extension such as ".bmp".
                 ThisFolderName = My.Computer.FileSystem.GetParentPath(AddonShowFileDialog.FileName)
-                MainFileName = Strings.Right(AddonShowFileDialog.FileName, Len(AddonShowFileDialog.FileName) - Len(ThisFolderName) - 1)
+                MainFileName = System.IO.Path.GetFileName(AddonShowFileDialog.FileName)
                 MainFileName = Strings.Left(MainFileName, Len(MainFileName) - 4)
             End If
             pdoc.PrintController = New PreviewPrintController

@@ -247,10 +247,9 @@ Partial Public Class FormworkAnalOutput
                 If UserAction = Windows.Forms.DialogResult.OK Then
                     ' Splits the chosen path into folder and base name, dropping a four-character
                     ' extension. For example, "C:\Jobs\SlabFWI.bmp" gives folder "C:\Jobs" and
-                    ' name 19 - 7 - 1 = 11 characters, "SlabFWI.bmp", which is trimmed to
-                    ' "SlabFWI".
+                    ' name "SlabFWI.bmp", which is trimmed to "SlabFWI".
                     ThisFolderName = My.Computer.FileSystem.GetParentPath(savefiledlg.FileName)
-                    MainFileName = Strings.Right(savefiledlg.FileName, Len(savefiledlg.FileName) - Len(ThisFolderName) - 1)
+                    MainFileName = System.IO.Path.GetFileName(savefiledlg.FileName)
                     MainFileName = Strings.Left(MainFileName, Len(MainFileName) - 4)
                 End If
 

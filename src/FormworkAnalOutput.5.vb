@@ -259,11 +259,11 @@ Partial Public Class FormworkAnalOutput
 
                         If UserAction = System.Windows.Forms.DialogResult.OK Then
                             ' Splits the chosen path into folder and base name. For example,
-                            ' "C:\Jobs\ProjFW.bmp" (18 chars) with parent "C:\Jobs" (7) gives
-                            ' Right(...,10) = "ProjFW.bmp", and dropping 4 chars gives "ProjFW".
+                            ' "C:\Jobs\ProjFW.bmp" with parent "C:\Jobs" gives the name
+                            ' "ProjFW.bmp", and dropping 4 chars gives "ProjFW".
                             ' This assumes a 4-character extension including the dot.
                             ThisFolderName = My.Computer.FileSystem.GetParentPath(FileSelect.FileName)
-                            MainFileName = Microsoft.VisualBasic.Right(FileSelect.FileName, (Len(FileSelect.FileName) - Len(ThisFolderName) - 1))
+                            MainFileName = System.IO.Path.GetFileName(FileSelect.FileName)
                             MainFileName = Microsoft.VisualBasic.Left(MainFileName, Len(MainFileName) - 4)
                         End If
 

@@ -126,10 +126,9 @@ Partial Public Class FormworkAnalOutput
                         ThisFolderName = My.Computer.FileSystem.GetParentPath(FileManagerDialog1.FileName)
                         ' The folder part and its separator are cut off, then the last four
                         ' characters are dropped as the ".bmp" extension. For example,
-                        ' "C:\Jobs\ProjFWAudit.bmp" is 23 characters and "C:\Jobs" is 7, so Right
-                        ' takes 23 - 7 - 1 = 15 characters ("ProjFWAudit.bmp") and Left keeps 15 -
-                        ' 4 = 11 ("ProjFWAudit").
-                        MainFileName = Microsoft.VisualBasic.Right(FileManagerDialog1.FileName, Len(FileManagerDialog1.FileName) - Len(ThisFolderName) - 1)
+                        ' "C:\Jobs\ProjFWAudit.bmp" in "C:\Jobs" gives the name "ProjFWAudit.bmp"
+                        ' (15 characters) and Left keeps 15 - 4 = 11 ("ProjFWAudit").
+                        MainFileName = System.IO.Path.GetFileName(FileManagerDialog1.FileName)
                         MainFileName = Microsoft.VisualBasic.Left(MainFileName, Len(MainFileName) - 4)
                     End If
 

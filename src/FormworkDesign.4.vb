@@ -429,9 +429,9 @@ ErrHandler:
                     If UserAction = 1 Then
                         ThisFolderName = My.Computer.FileSystem.GetParentPath(SaveFileDialog.FileName)
                         ' Strips the folder and the ".bmp" extension from the chosen path. For
-                        ' "C:\Jobs\ProjFWI.bmp", the folder "C:\Jobs" is 7 characters, Right keeps
-                        ' 19-7-1=11 characters "ProjFWI.bmp", and Left drops 4 to leave "ProjFWI".
-                        MainFileName = Strings.Right(SaveFileDialog.FileName, Len(SaveFileDialog.FileName) - Len(ThisFolderName) - 1)
+                        ' "C:\Jobs\ProjFWI.bmp", the folder is "C:\Jobs", the name "ProjFWI.bmp",
+                        ' and Left drops 4 to leave "ProjFWI".
+                        MainFileName = System.IO.Path.GetFileName(SaveFileDialog.FileName)
                         MainFileName = Strings.Left(MainFileName, Len(MainFileName) - 4) '4 extra characters for ".bmp"
                     End If
 

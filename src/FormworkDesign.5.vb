@@ -271,11 +271,9 @@ Partial Public Class FormworkDesign
                     ElseIf UserAction = Windows.Forms.DialogResult.OK Then
                         'When OK, Resets the current default path to the location of the new file name
                         ThisFolderName = My.Computer.FileSystem.GetParentPath(newFileDialog.FileName)
-                        ' This takes the part after the folder and its backslash, then removes a
-                        ' four-character extension. For example, "C:\Jobs\ProjFW.bmp" with folder
-                        ' "C:\Jobs" (7 chars) gives Right(18 - 8 = 10) = "ProjFW.bmp", which
-                        ' becomes "ProjFW".
-                        MainFileName = VB.Right(newFileDialog.FileName, (Len(newFileDialog.FileName) - (Len(ThisFolderName) + 1)))           'Get the file name in path
+                        ' This takes the file name, then removes a four-character extension. For
+                        ' example, "C:\Jobs\ProjFW.bmp" gives "ProjFW.bmp", which becomes "ProjFW".
+                        MainFileName = System.IO.Path.GetFileName(newFileDialog.FileName)           'Get the file name in path
                         MainFileName = VB.Left(MainFileName, Len(MainFileName) - 4)            'Remove the file type extension
                     End If
                     ' A PreviewPrintController renders the pages in memory rather than sending

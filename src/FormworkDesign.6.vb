@@ -130,10 +130,9 @@ Partial Public Class FormworkDesign
 
                         'Get file name
                         ThisFolderName = My.Computer.FileSystem.GetParentPath(saveasdialog.FileName)
-                        ' Strips the folder and its separator from the chosen path. For example,
-                        ' "C:\Jobs\ProjFWAudit.bmp" is 23 characters and "C:\Jobs" is 7, so the
-                        ' rightmost 15 characters give "ProjFWAudit.bmp".
-                        MainFileName = Microsoft.VisualBasic.Right(saveasdialog.FileName, Microsoft.VisualBasic.Len(saveasdialog.FileName) - Microsoft.VisualBasic.Len(ThisFolderName) - 1)
+                        ' Strips the folder from the chosen path. For example,
+                        ' "C:\Jobs\ProjFWAudit.bmp" gives "ProjFWAudit.bmp".
+                        MainFileName = System.IO.Path.GetFileName(saveasdialog.FileName)
                         ' Drops the last four characters, so "ProjFWAudit.bmp" becomes
                         ' "ProjFWAudit". This relies on the name ending in a four-character
                         ' extension such as ".bmp".
