@@ -173,4 +173,31 @@ Public Class SpanTests
         Assert.Equal("", f.txtNoofSpans.Text)
         Assert.Equal(3, NoofSpans)
     End Sub
+
+    ' A lone minus in support 1 of ten spans, and one span over a zero support, clear their
+    ' boxes with a message of their own and no error.
+    <Fact>
+    Public Sub ClearedSupportAndSpanCount_RaiseNoError()
+        Dim f = SpanScreen()
+        Enter(f.txtProjectName, "Bridge Street")
+        Enter(f.txtNoofSpans, "10")
+        Enter(f.txtSupportWidth(1), "-")
+        Assert.Contains("Width must be positive", Shown)
+        Enter(f.txtNoofSpans, "3")
+        Enter(f.txtSupportWidth(1), "0")
+        Enter(f.txtNoofSpans, "1")
+        Assert.Contains("One span cannot have a zero support width", Shown)
+        Assert.Equal("", f.txtNoofSpans.Text)
+        Assert.DoesNotContain("Please contact Obsatra Building Products for advice. The project data will now be saved.", Shown)
+    End Sub
+
+    ' A depth of 90 to 100 with a decimal part lies within the 90 to 1000 the message names.
+    <Fact>
+    Public Sub SlabDepthOf95Point5_IsKept()
+        Dim f = ThreeSpans()
+        Enter(f.txtSlabDepth(2), "95.5")
+        Enter(f.txtSpanLength(3), "4000")
+        Assert.DoesNotContain("Slab depth must be between 90 and 1000", Shown)
+        Assert.Equal({"95.5", "95.5"}, {f.txtSlabDepth(2).Text, CStr(SlabDepth(2))})
+    End Sub
 End Class
