@@ -140,6 +140,8 @@ Partial Module PrintingFormsReqd
                 Else
                     If PropSpacing = 4 Then
                         msg = "Not all decking pans fixed to supports below."
+                    Else
+                        GoTo PrintBS
                     End If
                 End If
             End If
@@ -188,6 +190,7 @@ Partial Module PrintingFormsReqd
         Printer.Write(msg)
         Printer.Print()
         CheckPageNew()
+PrintBS:
         If DesignStandard = "BS" Then
             If AnalysisOpt = 2 Then
                 msg = "Simplified pattern loading conditions used as per BS5950.4:1994."
