@@ -356,6 +356,23 @@ Public Class PrintingTests
         Assert.Equal(4130, PrintLineFile)
     End Sub
 
+    ' The formwork data of the input report as a page image, for unpropped steel decking whose
+    ' prop spacing is neither pans-fixed choice (3 or 4): "Props not added automatically." is one
+    ' line, not drawn a second time by the shared print below it.
+    <Fact>
+    Public Sub FormworkDataFile_DrawsPropsNotAddedOnceForSteel()
+        ProvProp = 0 : FrameType = "Steel" : PropSpacing = 1 : ThisNewPage = False
+        PrinterMarginTop = 0 : Printerscaleheight = 10 : PrinterCurrentY = 0
+        PrintersSizeF = New Drawing.SizeF(10, 20)
+        PrintLineFile = 350
+        Using bmp As New Drawing.Bitmap(850, 1100), g = Drawing.Graphics.FromImage(bmp)
+            Dim r As New Drawing.Rectangle(0, 0, 850, 1100)
+            PrintingFormsReqd.fmwkinputdataprintfile(Nothing, New PrintPageEventArgs(g, r, r, New PageSettings()))
+        End Using
+        Assert.Equal(20.0F, PrinterCurrentY)
+        Assert.Equal(400, PrintLineFile)
+    End Sub
+
     ' The composite helper's typed-in 3-span project (no point load), analysed and designed.
     Private Shared Function CompositeDesign() As CompAnalOutput
         Dim t = GetType(CompositeTests)
