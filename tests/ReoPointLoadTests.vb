@@ -117,6 +117,39 @@ Public Class ReoPointLoadTests
         CloseComposite()
     End Sub
 
+    ' Span 1's right-hand distance of positive reo, typed key by key, goes whole to span 2, and
+    ' the strength typed after it still follows span 1.
+    <Fact>
+    Public Sub PosReoDistanceAndStrengthTypedInSpan1GoToSpan2()
+        NewProject()
+        Dim f = OpenReo()
+        For Each typed In {"1", "10", "100"} : f.txtPosReoEffRHS(1).Text = typed : Next
+        For Each typed In {"5", "50", "500"} : f.txtPosReoStrength(1).Text = typed : Next
+        Dim copied = {f.txtPosReoEffRHS(2).Text, f.txtPosReoStrength(2).Text}
+        f.txtNegReoCentre(2).Text = "30"
+        Dialogs.MessagesOf(Sub() f.BackToComposite.PerformClick())
+        CloseComposite()
+        Assert.Equal({"100", "500"}, copied)
+    End Sub
+
+    ' An effective depth of two figures below 20 mm is refused when its box is left.
+    <Fact>
+    Public Sub PosReoEffectiveDepthBelow20IsRefusedOnLeaving()
+        NewProject()
+        Dim f = OpenReo()
+        f.txtPosReoEffDepth(1).Focus()
+        Dim messages = Dialogs.MessagesOf(Sub()
+                                              f.txtPosReoEffDepth(1).Text = "12"
+                                              f.txtPosReoEffLHS(1).Focus()
+                                          End Sub)
+        Dim kept = {f.txtPosReoEffDepth(1).Text, CStr(PosReoEffDepth(1))}
+        f.txtNegReoCentre(2).Text = "30"
+        Dialogs.MessagesOf(Sub() f.BackToComposite.PerformClick())
+        CloseComposite()
+        Assert.Equal({"Effective depth must be between 20 and slab depth - 20mm"}, messages)
+        Assert.Equal({"", "0"}, kept)
+    End Sub
+
     ' A load outside the spans, a non-numeric or empty field and a second moving load are refused
     ' with the code's own messages.
     <Fact>
