@@ -299,7 +299,7 @@ errhandler:
                 ' A typed prefix of a non-negative number never exceeds the full number, so no
                 ' allowance for partial entry is needed.
                 If txtPosReoEffLHS(index).Text <> "." And PosReoEffLHS(index) >= 0 And PosReoEffLHS(index) <= SpanLength(index) Then
-                    OldValue = txtPosReoEffLHS(index).Text
+                    If NoPosReoEffLHSChange = 0 Then OldValue = txtPosReoEffLHS(index).Text
                     If index = 1 And NoPosReoEffLHSChange = 0 And ExistingProjectReo = False Then
                         For Counter = 2 To NoofSpans
                             PosReoEffLHS(Counter) = CSng(txtPosReoEffLHS(1).Text)

@@ -303,7 +303,7 @@ err_Renamed:
 					' The range is inclusive: 300 and 550 are accepted, while 299 and 551 clear
 					' the box.
 					If txtPosReoStrength(Index).Text <> "." And PosReoStrength(Index) >= 300 And PosReoStrength(Index) <= 550 Then 
-						OldValue = txtPosReoStrength(Index).Text
+						If NoPosReoStrengthChange = 0 Then OldValue = txtPosReoStrength(Index).Text
 						' The first valid strength for span 1 on a new project is copied to all
 						' spans, unless span 1 has already been left with a value.
 						If Index = 1 And NoPosReoStrengthChange = 0 And ExistingProjectReo = 0 Then

@@ -409,7 +409,7 @@ cmdAnalCalcs_Err:
 				If txtTopDefReoArea(Index).Text <> "." Then TopDefReoArea(Index) = txtTopDefReoArea(Index).Text
 				' Accepted area is 0 to 5000 inclusive.
 				If txtTopDefReoArea(Index).Text <> "." And TopDefReoArea(Index) >= 0 And TopDefReoArea(Index) <= 5000 Then
-					OldValue = txtTopDefReoArea(Index).Text
+					If NoTopDefReoAreaChange = 0 Then OldValue = txtTopDefReoArea(Index).Text
 					' TextChanged fires on every keystroke, so span 1 is copied as it is typed.
 					' Typing "12" writes "1" and then "12" to spans 2..NoofSpans. Each copy fires
 					' that box's own TextChanged with an index other than 1, so the copy does not

@@ -117,7 +117,7 @@ LocalErrorHandler:
                         If FormStartReoInput > 1 And DesignStandardChange = 0 Then
                             NoNegReoDuctilityChange = 1
                         End If
-                        OldValue = Me.txtDuctilityClass(Index).Text
+                        If NoNegReoDuctilityChange = 0 Then OldValue = Me.txtDuctilityClass(Index).Text
                         ' Unlike the Low branch, copying Normal also requires ExistingProjectReo =
                         ' 0.
                         If Index = 2 And NoNegReoDuctilityChange = 0 And ExistingProjectReo = 0 Then
@@ -201,8 +201,8 @@ LocalErrorHandler:
         If Len(Me.txtDuctilityClass(Index).Text) >= 1 Then
             If NoNegReoDuctilityChange = 1 And Index = 2 And NoofSpans > 1 Then
                 Dim response As Short
-                ' OldValue is captured on Enter and also reset by TextChanged after an accepted
-                ' entry. The prompt appears only when the text differs from it.
+                ' OldValue is captured on Enter, and by TextChanged only while box 2 still
+                ' copies. The prompt appears only when the text differs from it.
                 If OldValue <> Me.txtDuctilityClass(Index).Text Then
                     response = MsgBox("Do you want all ductility classes to change?", MsgBoxStyle.YesNo, "Obsatra JalroLia® Slab Designer™")
                     ForceMouseUp()
@@ -277,7 +277,7 @@ EventExitSub:
                     ' The 0 to 5000 range is inclusive. For example, "250" in box 1 with no
                     ' earlier edit on a new project sets spans 2 to NoofSpans to 250.
                     If Me.txtFERArea(Index).Text <> "." And FERArea(Index) >= 0 And FERArea(Index) <= 5000 Then
-                        OldValue = txtFERArea(Index).Text
+                        If NoFERAreaChange = 0 Then OldValue = txtFERArea(Index).Text
                         If Index = 1 And NoFERAreaChange = 0 And ExistingProjectReo = 0 Then
                             For n = 2 To NoofSpans
                                 FERArea(n) = CSng(Me.txtFERArea(1).Text)

@@ -271,7 +271,7 @@ Path1:
                     ' Unlike strength, there is no length gate here. Zero is in range, so every
                     ' partial entry is checked.
                     If txtNegReoArea(Index).Text <> "." And NegReoArea(Index) >= 0 And NegReoArea(Index) <= 5000 Then
-                        OldValue = txtNegReoArea(Index).Text
+                        If NoNegReoAreaChange = 0 Then OldValue = txtNegReoArea(Index).Text
 
                         ' The flag is set on Leave, not here, so each in-range keystroke is
                         ' copied. Typing "120" shows "1", then "12", then "120" in the later

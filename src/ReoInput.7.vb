@@ -232,7 +232,7 @@ ErrorHandler:
                     ' The distance must lie between 0 and the length of the span before this
                     ' support. For example, a 3000 span allows 0 to 3000.
                     If .Text <> "." And NegReoEffLHS(Index) >= 0 And NegReoEffLHS(Index) <= SpanLength(Index - 1) Then
-                        OldValue = .Text
+                        If NoNegReoEffLHSChange = 0 Then OldValue = .Text
                         ' This follows the same copy rule as the depth fields. The committed flag
                         ' for these fields is set on Leave, not on Validating.
                         If Index = 2 And NoNegReoEffLHSChange = 0 And ExistingProjectReo = 0 Then

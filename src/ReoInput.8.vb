@@ -84,7 +84,7 @@ ExitHandler:
                 ' The range is 0 to SpanLength(Index) inclusive. With a span length of 3, both 0
                 ' and 3 pass, but 3.1 is rejected.
                 If txtNegReoEffRHS(Index).Text <> "." And NegReoEffRHS(Index) >= 0 And NegReoEffRHS(Index) <= SpanLength(Index) Then
-                    OldValue = txtNegReoEffRHS(Index).Text
+                    If NoNegReoEffRHSChange = 0 Then OldValue = txtNegReoEffRHS(Index).Text
                     ' Copies the value to later spans only while span 2 is unsettled and
                     ' ExistingProjectReo is 0. For an existing project, each span keeps its own
                     ' loaded value.

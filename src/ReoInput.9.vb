@@ -135,7 +135,7 @@ EventExit:
                         If FormStartReoInput > 1 Then
                             NoPosReoDuctilityChange = 1
                         End If
-                        OldValue = txtPosReoDuctility(Index).Text
+                        If NoPosReoDuctilityChange = 0 Then OldValue = txtPosReoDuctility(Index).Text
                         If Index = 1 And NoPosReoDuctilityChange = 0 Then
                             ' Low is copied only to spans that already carry positive area.
                             ' Normal, below, is copied to every span.
@@ -153,7 +153,7 @@ EventExit:
                         If FormStartReoInput > 1 And DesignStandardChange = 0 Then
                             NoPosReoDuctilityChange = 1
                         End If
-                        OldValue = txtPosReoDuctility(Index).Text
+                        If NoPosReoDuctilityChange = 0 Then OldValue = txtPosReoDuctility(Index).Text
                         If Index = 1 And NoPosReoDuctilityChange = 0 And ExistingProjectReo = 0 Then
                             For I = 2 To NoofSpans
                                 PosReoDuctility(I) = txtPosReoDuctility(1).Text
@@ -273,7 +273,7 @@ EventExit:
                         PosReoArea(Index) = CSng(txtPosReoArea(Index).Text)
                     End If
                     If txtPosReoArea(Index).Text <> "." And PosReoArea(Index) >= 0 And PosReoArea(Index) <= 5000 Then
-                        OldValue = txtPosReoArea(Index).Text
+                        If NoPosReoAreaChange = 0 Then OldValue = txtPosReoArea(Index).Text
                         ' While span 1 is still in first entry on a new project, each accepted
                         ' keystroke is copied to every span.
                         If Index = 1 And NoPosReoAreaChange = 0 And ExistingProjectReo = 0 Then
@@ -325,8 +325,8 @@ ErrHandler:
         If Len(txtPosReoArea(Index).Text) > 0 Then
             'only alerts the user if all the positive reo areas are changed later.
             If NoPosReoAreaChange = 1 And Index = 1 And NoofSpans > 1 Then
-                ' OldValue is shared by all boxes and was set on Enter or by the last accepted
-                ' change. The prompt appears only when the text differs from it.
+                ' OldValue is shared by all boxes and was set on Enter, or by an accepted change
+                ' while span 1 still copied. The prompt appears only when the text differs from it.
                 If OldValue <> txtPosReoArea(Index).Text Then
                     Dim MsgBoxResult As Short
                     MsgBoxResult = CShort(MsgBox("Do you want all areas of positive reinforcement to change?", MsgBoxStyle.YesNo, "Obsatra JalroLia® Slab Designer™"))
