@@ -113,6 +113,17 @@ Public Class SpanTests
         Assert.True(blue > 100, "slab outline drawn in blue: " & blue)
     End Sub
 
+    ' A redraw puts a new bitmap in the picture box and releases the one it replaces.
+    <Fact>
+    Public Sub Job3_DrawInputAgain_ReleasesTheSketchItReplaces()
+        Dim f = ThreeSpans()
+        f.cmdDrawInput.PerformClick()
+        Dim first = f.Picture1.Image
+        f.cmdDrawInput.PerformClick()
+        Assert.NotSame(first, f.Picture1.Image)
+        Assert.Throws(Of ArgumentException)(Function() first.Width)
+    End Sub
+
     <Fact>
     Public Sub Job4_SaveThenNewThenOpen_BringsTheSameValuesBack()
         Dim f = ThreeSpans()
