@@ -1,7 +1,7 @@
 #!/bin/bash
 # Builds JalroLia with its tests and runs them under Mono on a virtual screen, with the PDF printer up.
 # Each test class runs in its own process, as the program keeps its state in modules and default forms.
-# Arguments, if any, go to the xunit console runner in one run instead (e.g. -method '*.Job4*').
+# Arguments, if any, go to the xunit console runner in one run instead (e.g. -method '*.SaveThenNewThenOpen*').
 set -e
 cd "$(dirname "$0")"
 .ci/printer

@@ -88,7 +88,7 @@ Public Class PrintingTests
     End Function
 
     <Fact>
-    Public Sub Job12_PrintScreen_PreviewsTheSpanScreenAndPutsItBack()
+    Public Sub PrintScreen_PreviewsTheSpanScreenAndPutsItBack()
         Dim f = SpanScreen()
         Dim before = Sizes(f)
         For n = 1 To 2
@@ -111,7 +111,7 @@ Public Class PrintingTests
     ' The reinforcement screen at the print size (wider than high, so its fonts grow more than its
     ' rows): the top span table and the heading above the support table still show their text.
     <Fact>
-    Public Sub Job12_ReoScreenAtThePrintSize_ShowsItsTopTableAndHeading()
+    Public Sub ReoScreenAtThePrintSize_ShowsItsTopTableAndHeading()
         Dim t = GetType(ReoPointLoadTests)
         Dim flags = Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Static
         t.GetMethod("NewProject", flags).Invoke(Nothing, Nothing)
@@ -131,7 +131,7 @@ Public Class PrintingTests
     End Sub
 
     <Fact>
-    Public Sub Job12_PrintOptions_KeepsTheChoicesAndCancelPrintsNothing()
+    Public Sub PrintOptions_KeepsTheChoicesAndCancelPrintsNothing()
         PrinterOptions = New PrinterOptionsClass
         CurrentForm = CurrentFormEnum.SpanInformation
         Dim f = NewOptions()
@@ -244,7 +244,7 @@ Public Class PrintingTests
     End Sub
 
     <Fact>
-    Public Sub Job13_InputDataReport_LandsOnThePrinterWithTheProjectsNumbers()
+    Public Sub InputDataReport_LandsOnThePrinterWithTheProjectsNumbers()
         Dim f = SpanScreen()
         Dim text = PrintedText(Sub() f.PrintInputDataAsReportToolStripMenuItem.PerformClick())
         Assert.Contains("Project Name: Print Lane", text)
@@ -272,7 +272,7 @@ Public Class PrintingTests
     End Function
 
     <Fact>
-    Public Sub Job13_FormworkAuditAndSummaries_LandOnThePrinter()
+    Public Sub FormworkAuditAndSummaries_LandOnThePrinter()
         Dim f = FormworkResults()
         Dim audit = PrintedText(Sub() f.toolAudit.PerformClick())
         Assert.Contains("FORMWORK ANALYSIS AND DESIGN RESULTS", audit)
@@ -388,7 +388,7 @@ Public Class PrintingTests
     End Function
 
     <Fact>
-    Public Sub Job13_CompositeAuditAndSummaries_LandOnThePrinter()
+    Public Sub CompositeAuditAndSummaries_LandOnThePrinter()
         Dim f = CompositeDesign()
         Dim audit = PrintedText(Sub() f.toolAudit.PerformClick())
         Assert.Contains("COMPOSITE SLAB ANALYSIS AND DESIGN RESULTS", audit)

@@ -33,7 +33,7 @@ Public Class ReoPointLoadTests
     End Function
 
     <Fact>
-    Public Sub Job8_ReoPerSupportAndSpanIsKeptWhenTheScreenIsOpenedAgain()
+    Public Sub ReoPerSupportAndSpanIsKeptWhenTheScreenIsOpenedAgain()
         NewProject()
         Dim f = OpenReo()
         Assert.Equal({"500", "Normal"}, {f.txtNegReoStrength(2).Text, f.txtDuctilityClass(2).Text})
@@ -61,7 +61,7 @@ Public Class ReoPointLoadTests
     End Sub
 
     <Fact>
-    Public Sub Job9_PointAndLineLoadAreEnteredDrawnAndKept()
+    Public Sub PointAndLineLoadAreEnteredDrawnAndKept()
         NewProject()
         Dim f = OpenLoads()
         f.txtnoofload.Text = "2"

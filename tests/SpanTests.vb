@@ -72,7 +72,7 @@ Public Class SpanTests
     End Function
 
     <Fact>
-    Public Sub Job2_SpanInputFromAccept_FillsTheSpansAndOpensFormworkAndCompositeInput()
+    Public Sub SpanInputFromAccept_FillsTheSpansAndOpensFormworkAndCompositeInput()
         Dim f = ThreeSpans()
         Assert.Equal({4000.0F, 4000.0F, 4000.0F}, {SpanLength(1), SpanLength(2), SpanLength(3)})
         Assert.Equal({150.0F, 150.0F, 150.0F}, {SlabDepth(1), SlabDepth(2), SlabDepth(3)})
@@ -98,7 +98,7 @@ Public Class SpanTests
     End Sub
 
     <Fact>
-    Public Sub Job3_DrawInput_DrawsTheSketchOfTheSpans()
+    Public Sub DrawInput_DrawsTheSketchOfTheSpans()
         Dim f = ThreeSpans()
         f.Picture1.Image = Nothing
         f.cmdDrawInput.PerformClick()
@@ -115,7 +115,7 @@ Public Class SpanTests
 
     ' A redraw puts a new bitmap in the picture box and releases the one it replaces.
     <Fact>
-    Public Sub Job3_DrawInputAgain_ReleasesTheSketchItReplaces()
+    Public Sub DrawInputAgain_ReleasesTheSketchItReplaces()
         Dim f = ThreeSpans()
         f.cmdDrawInput.PerformClick()
         Dim first = f.Picture1.Image
@@ -125,7 +125,7 @@ Public Class SpanTests
     End Sub
 
     <Fact>
-    Public Sub Job4_SaveThenNewThenOpen_BringsTheSameValuesBack()
+    Public Sub SaveThenNewThenOpen_BringsTheSameValuesBack()
         Dim f = ThreeSpans()
         Enter(f.txtSpanLength(2), "5000")
         Enter(f.txtSlabDepth(2), "200")
