@@ -1,4 +1,4 @@
-' Job 6: change prop positions - move, add and delete props, edit the block spans, cancel, re-analyse.
+' Change prop positions - move, add and delete props, edit the block spans, cancel, re-analyse.
 Public Class ChangePropPosTests
     Private Shared Sub Fire(f As ChangePropPos, name As String, ParamArray args() As Object)
         GetType(ChangePropPos).GetMethod(name, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(f, args)

@@ -1,4 +1,4 @@
-' Composite input screen (job 7): the screen as the Composite button opens it for a typed-in 3-span
+' Composite input screen: the screen as the Composite button opens it for a typed-in 3-span
 ' AS project, and the field checks it rests on. Message boxes are answered by Dialogs.MessagesOf.
 Public Class CompositeInputTests
 

@@ -1,4 +1,4 @@
-' Jobs 10 and 11: composite slab analysis (results, diagrams, tabs, zoom) and composite design results.
+' Composite slab analysis (results, diagrams, tabs, zoom) and composite design results.
 Public Class CompositeTests
     Private Shared ReadOnly Msgs As New List(Of String)
     Private Shared Closer As Timer

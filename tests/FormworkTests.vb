@@ -1,4 +1,4 @@
-' Job 5: formwork input, analysis, results summary, block detail and formwork design.
+' Formwork input, analysis, results summary, block detail and formwork design.
 Public Class FormworkTests
     Implements IDisposable
 
@@ -164,7 +164,7 @@ Public Class FormworkTests
         Assert.Empty(Application.OpenForms.OfType(Of FmwkModeResultsSummary))
     End Sub
 
-    ' Job 15: six spans of 3600 in one block pass ten spans once propped; the run stops there.
+    ' Six spans of 3600 in one block pass ten spans once propped; the run stops there.
     <Fact>
     Public Sub TooManySpansAfterProppingGoBackToTheSpanScreen()
         NewProject(Sub()

@@ -1,4 +1,4 @@
-''' <summary>Job 1 (start, registration, change user, exit) and job 14 (help).</summary>
+''' <summary>Start, registration, change user and exit, and help.</summary>
 Public Class MainTests
     Private Const Key As String = "Software\JalroLia\CHP Slab V3.0"
 

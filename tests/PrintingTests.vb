@@ -1,4 +1,4 @@
-' Jobs 12 (print a screen, print options) and 13 (reports), through the program's own routines; what
+' Printing a screen, print options and reports, through the program's own routines; what
 ' goes to the printer is read back from the PDF the CUPS printer leaves in ~/PDF.
 Public Class PrintingTests
 

@@ -1,4 +1,4 @@
-' Jobs 8 and 9: the reinforcement screen and the point/line/wheel load screen, opened as the
+' The reinforcement screen and the point/line/wheel load screen, opened as the
 ' composite screen opens them for a typed-in 2-span AS project (3000 mm spans, 150 mm slab), and
 ' the checks they rest on (CheckReoInput, CheckPointLoadInput, the field handlers).
 Public Class ReoPointLoadTests

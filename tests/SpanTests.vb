@@ -1,4 +1,4 @@
-' Span input (job 2), input sketch (job 3) and project files (job 4), through the span screen as
+' Span input, input sketch and project files, through the span screen as
 ' the program opens it from MainForm's Accept button.
 Public Class SpanTests
     Implements IDisposable
