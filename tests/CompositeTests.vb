@@ -242,15 +242,15 @@ Public Class CompositeTests
         ImposedLoad(2) = 6
         Calculate()
         Assert.True(CDbl(Arr("MaxSlabPosMom")(2)) > before + 1)
-        Dim vl = Arr("ShearSlabLHS"), vr = Arr("ShearSlabRHS"), dl = Arr("SlabLoad")
+        Dim vl = Arr("ShearSlabLHS"), vr = Arr("ShearSlabRHS"), sl = Arr("SlabLoad")
         For row = 1 To 5
             For n = 1 To 3
-                Dim w = 1.25 * SlabDeadLoad2(n) + If(CInt(dl(row, n)) = 1, 1.5 * ImposedLoad(n), 0)
+                Dim w = 1.25 * SlabDeadLoad2(n) + If(CInt(sl(row, n)) = 1, 1.5 * ImposedLoad(n), 0)
                 Assert.Equal(w * SpanLength(n) / 1000, CDbl(vl(row, n)) + CDbl(vr(row, n)), 3)
             Next
         Next
         ' patterns: all spans, odd spans, even spans, then adjacent pairs
-        Assert.Equal("111101010110011", String.Join("", Enumerable.Range(1, 5).SelectMany(Function(r) Enumerable.Range(1, 3).Select(Function(c) CStr(dl(r, c))))))
+        Assert.Equal("111101010110011", String.Join("", Enumerable.Range(1, 5).SelectMany(Function(r) Enumerable.Range(1, 3).Select(Function(c) CStr(sl(r, c))))))
     End Sub
 
     ' Two spans that both end on zero-width supports are two cantilevers off support 2: a unit

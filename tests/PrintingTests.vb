@@ -440,14 +440,14 @@ Public Class PrintingTests
     ' it on the next page, not back at the block's heading.
     <Fact>
     Public Sub CompositeDeflectionFileRows_GoOnAfterAPageBreakBelowAnMcrRow()
-        Dim rows = GetType(SpanInputCheck).Assembly.GetType("JalroLia.CompositeCalculations").GetMethod("PrintSlabDefASFile", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Static)
+        Dim printSlabDef = GetType(SpanInputCheck).Assembly.GetType("JalroLia.CompositeCalculations").GetMethod("PrintSlabDefASFile", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Static)
         Dim spans = NoofSpans
         NoofSpans = 0
         For Each stopped As Integer In {14880, 14980}
             Using bmp As New Drawing.Bitmap(850, 1100), g = Drawing.Graphics.FromImage(bmp)
                 PrinterMarginTop = 0 : Printerscaleheight = 1 : PrinterCurrentY = 100000 : ThisNewPage = False
                 PrintLineFile = stopped
-                rows.Invoke(Nothing, {New PrintDocument, New PrintPageEventArgs(g, New Drawing.Rectangle(0, 0, 850, 1100), New Drawing.Rectangle(0, 0, 850, 1100), Nothing)})
+                printSlabDef.Invoke(Nothing, {New PrintDocument, New PrintPageEventArgs(g, New Drawing.Rectangle(0, 0, 850, 1100), New Drawing.Rectangle(0, 0, 850, 1100), Nothing)})
             End Using
             Assert.True(ThisNewPage)
             Assert.Equal(stopped + 10, PrintLineFile)
