@@ -440,7 +440,7 @@ Public Class PrintingTests
     ' it on the next page, not back at the block's heading.
     <Fact>
     Public Sub CompositeDeflectionFileRows_GoOnAfterAPageBreakBelowAnMcrRow()
-        Dim printSlabDef = GetType(SpanInputCheck).Assembly.GetType("JalroLia.CompositeCalculations").GetMethod("PrintSlabDefASFile", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Static)
+        Dim printSlabDef = GetType(CompositeCalculations).GetMethod("PrintSlabDefASFile", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Static)
         Dim spans = NoofSpans
         NoofSpans = 0
         For Each stopped As Integer In {14880, 14980}
