@@ -30,7 +30,7 @@ Public Class ChangePropPosTests
                            f.Close()
                        Next
                    End Sub, answer:=DialogResult.No)
-        ProvProp = 0 : PropType = 1 : MoveProps = False : MovePropsThisTime = False : InitializeSpanInformation = False
+        ProvProp = 0 : PropType = ChangePropPos.PropTypes.PostProp : MoveProps = False : MovePropsThisTime = False : InitializeSpanInformation = False
     End Sub
 
     ' Two spans of 6000 mm: the formwork run with props added automatically gives each two props.
@@ -135,7 +135,7 @@ Public Class ChangePropPosTests
     ' A block of one original span of 6000 mm with two props.
     Private Shared Function OpenBlock() As ChangePropPos
         CloseAll()
-        NoofSpans = 1 : NoofBlocks = 1 : XCount = 1 : PropType = 1 : SpansInBlock(1) = 3 : ReAnalyse = 0
+        NoofSpans = 1 : NoofBlocks = 1 : XCount = 1 : PropType = ChangePropPos.PropTypes.PostProp : SpansInBlock(1) = 3 : ReAnalyse = 0
         SupportWidth(1) = 200 : SupportWidth(2) = 200
         For i = 1 To 4
             If i < 4 Then BlockSpan(1, i) = 2000 : OriginalSpanNo(1, i) = 1
