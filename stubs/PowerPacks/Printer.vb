@@ -179,8 +179,8 @@ Namespace Microsoft.VisualBasic.PowerPacks.Printing.Compatibility.VB6
 
         Public Function TextWidth(text As String) As Single
             Dim w As Single = 0
-            For Each part As String In If(text, "").Split(ChrW(10))
-                w = Math.Max(w, Width(part.TrimEnd(ChrW(13)), CurrentFont))
+            For Each part As String In If(text, "").Split(ControlChars.Lf)
+                w = Math.Max(w, Width(part.TrimEnd(ControlChars.Cr), CurrentFont))
             Next
             Return w * ScaleWidth / PageSize.Width
         End Function
@@ -196,7 +196,7 @@ Namespace Microsoft.VisualBasic.PowerPacks.Printing.Compatibility.VB6
         End Function
 
         Public Function TextHeight(text As String) As Single
-            Dim lines As Integer = If(text, "").Split(ChrW(10)).Length
+            Dim lines As Integer = If(text, "").Split(ControlChars.Lf).Length
             Return lines * CurrentFont.GetHeight(Measure) * 100 / Measure.DpiY * ScaleHeight / PageSize.Height
         End Function
 
