@@ -43,7 +43,7 @@ Namespace WindowsApi
             Return 0
         End Function
 
-        Public Function GetDeviceCaps(hDC As Integer, iCapabilitiy As Integer) As Integer
+        Public Function GetDeviceCaps(hDC As Integer, nIndex As Integer) As Integer
             Return 0
         End Function
 
