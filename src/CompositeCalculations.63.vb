@@ -25,7 +25,7 @@ Partial Module CompositeCalculations
     Public Sub AnalyseSlab()
         'Composite slab analysis: loads, unit load analyses, patterned load rows, design actions,
         'deflections and the drawing of the analysis results
-        Dim J, k, Pat, NoofPasses, Step_Renamed, w, MovPositions As Short
+        Dim J, k, Pat, NoofPasses, PassStep, w, MovPositions As Short
         Dim ConcWt, LiveFac, ShortFac As Double
         Dim Dd(4), Ll(4), Ss(4) As Double
 
@@ -130,9 +130,9 @@ Partial Module CompositeCalculations
         'Pass 1 gives the bending actions (point loads over their bending widths), pass 2 the shears.
         'Each pass moves the moving load from StartPoint to EndPoint twice: the first time keeps the
         'envelopes, the second draws each position to the scale of the whole envelope
-        For Step_Renamed = 0 To NoofPasses * (2 * MovPositions + 2) - 1
-            TryBendingShear = Step_Renamed \ (2 * MovPositions + 2) + 1
-            w = Step_Renamed Mod (2 * MovPositions + 2)
+        For PassStep = 0 To NoofPasses * (2 * MovPositions + 2) - 1
+            TryBendingShear = PassStep \ (2 * MovPositions + 2) + 1
+            w = PassStep Mod (2 * MovPositions + 2)
             StartMoving = w = 0
             EndMoving = w = 2 * MovPositions + 1
             'with a moving load, MomentRE redistributes the support moments of the whole envelope over
@@ -344,7 +344,7 @@ Partial Module CompositeCalculations
                 End If
             End If
             If w > MovPositions Then DrawOutputSlab(DrawOutputSlabPictureType)
-        Next Step_Renamed
+        Next PassStep
         TryBendingShear = 1
         CompAnalOutputForm.Refresh()
 
