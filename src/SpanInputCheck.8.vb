@@ -16,8 +16,8 @@ Partial Module SpanInputCheck
             .txtProjectName.Text = ProjectName
             .txtNoofSpans.Text = NoofSpans
             .lblCantilever.Visible = True
-            .lblBandBeamDepth.Visible = (BandBeam = 1)
-            .txtBandBeamDepth(1).Visible = (BandBeam = 1)
+            .lblBandBeamDepth.Visible = (BandBeam = clsBandBeam.Yes)
+            .txtBandBeamDepth(1).Visible = (BandBeam = clsBandBeam.Yes)
             For i = 1 To NoofSpans
                 .LblSpanNo(i).Visible = True
                 .txtSpanLength(i).Visible = True
@@ -26,7 +26,7 @@ Partial Module SpanInputCheck
                 .txtRHSDeckEnd(i).Visible = True
                 .lblSupportNo(i + 1).Visible = True
                 .txtSupportWidth(i + 1).Visible = True
-                .txtBandBeamDepth(i + 1).Visible = (BandBeam = 1)
+                .txtBandBeamDepth(i + 1).Visible = (BandBeam = clsBandBeam.Yes)
                 .txtSpanLength(i).Text = SpanLength(i)
                 .txtSlabDepth(i).Text = SlabDepth(i)
             Next i
@@ -34,7 +34,7 @@ Partial Module SpanInputCheck
             ' after them) find the others already filled.
             For i = NoofSpans + 1 To 1 Step -1
                 .txtSupportWidth(i).Text = SupportWidth(i)
-                If BandBeam = 1 Then .txtBandBeamDepth(i).Text = BandBeamDepth(i)
+                If BandBeam = clsBandBeam.Yes Then .txtBandBeamDepth(i).Text = BandBeamDepth(i)
             Next i
             ' The deck ends decide which overhang boxes are shown, so they come before the
             ' overhangs.
