@@ -92,7 +92,7 @@ TxtValidateErr:
         If Not dragging Or e.Button = System.Windows.Forms.MouseButtons.Right Then Exit Sub
         dragging = False
         picprop_Name = "_picProp_"
-        Index = CInt(sender.name.substring(picprop_Name.length, sender.name.length - picprop_Name.length))
+        Index = sender.name.substring(picprop_Name.length, sender.name.length - picprop_Name.length)
         If picprop(Index).Location.X = OldXCoord And picprop(Index).Location.Y = OldYCoord Then Exit Sub
         k = PropType
         If k < 1 Then k = 1
