@@ -147,9 +147,7 @@ RestoreForm:
                 Dim ControlName As String = "_txtMomReacCap2b_" & i
                 For Each loopControl In sender.controls
                     If loopControl.Name = ControlName Then
-                        Dim newFont As Font
-                        newFont = OriginalFonts(ControlName)
-                        loopControl.font = newFont
+                        loopControl.font = OriginalFonts(ControlName)
                         loopControl.Text = loopControl.Text
                     End If
                 Next
