@@ -4,7 +4,7 @@ Partial Public Class ChangePropPos
     Private SpanCheckFailed As Boolean
 
     Private Sub picProp_MouseDown(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.MouseEventArgs) Handles _picProp_1.MouseDown, _picProp_2.MouseDown, _picProp_3.MouseDown, _picProp_4.MouseDown, _picProp_5.MouseDown, _picProp_6.MouseDown, _picProp_7.MouseDown, _picProp_8.MouseDown, _picProp_9.MouseDown, _picProp_10.MouseDown, _picProp_11.MouseDown
-        On Error GoTo err_Renamed
+        On Error GoTo ErrHandler
         Dim picprop_Name As String
         Dim Index As Short
         picprop_Name = "_picProp_"
@@ -34,7 +34,7 @@ Partial Public Class ChangePropPos
             dragging = True
         End If
         Exit Sub
-err_Renamed:
+ErrHandler:
         ' A "Cancel was selected." error ends the handler silently. Any other error is shown and
         ' the project is saved.
         If ErrorToString(Err.Number) = "Cancel was selected." Then
@@ -47,7 +47,7 @@ err_Renamed:
     End Sub
 
     Private Sub picProp_MouseMove(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles _picProp_1.MouseMove, _picProp_2.MouseMove, _picProp_3.MouseMove, _picProp_4.MouseMove, _picProp_5.MouseMove, _picProp_6.MouseMove, _picProp_7.MouseMove, _picProp_8.MouseMove, _picProp_9.MouseMove, _picProp_10.MouseMove, _picProp_11.MouseMove
-        On Error GoTo err_Renamed
+        On Error GoTo ErrHandler
 
         Dim picprop_Name As String
         Dim Index As Short
@@ -77,7 +77,7 @@ err_Renamed:
         End If
         Exit Sub
 
-err_Renamed:
+ErrHandler:
         If ErrorToString(Err.Number) = "Cancel was selected." Then
             Exit Sub
         Else

@@ -85,7 +85,7 @@ TxtValidateErr:
     ''' leaves no room puts the box back where the drag started.
     ''' </summary>
     Private Sub picProp_MouseUp(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles _picProp_1.MouseUp, _picProp_2.MouseUp, _picProp_3.MouseUp, _picProp_4.MouseUp, _picProp_5.MouseUp, _picProp_6.MouseUp, _picProp_7.MouseUp, _picProp_8.MouseUp, _picProp_9.MouseUp, _picProp_10.MouseUp, _picProp_11.MouseUp
-        On Error GoTo err_Renamed
+        On Error GoTo ErrHandler
         Dim picprop_Name As String
         Dim Index, k, s, j As Short
         Dim RightLength As Double
@@ -147,7 +147,7 @@ TxtValidateErr:
 PutBack:
         picprop(Index).Location = New Point(OldXCoord, OldYCoord)
         Exit Sub
-err_Renamed:
+ErrHandler:
         If ErrorToString(Err.Number) = "Cancel was selected." Then
             Exit Sub
         Else

@@ -54,9 +54,9 @@ Partial Module CompositeCalculations
         ' NoofSpans must not exceed 11 here.
         Dim Ja(11), Jb(11), Jc(11), Load(11) As Double
 
-        ' Any runtime error in either pass jumps to Err_Renamed, leaving the arrays only as far as
+        ' Any runtime error in either pass jumps to ErrHandler, leaving the arrays only as far as
         ' they were filled.
-        On Error GoTo Err_Renamed
+        On Error GoTo ErrHandler
         'Calculate slabs statics for the applied loads
 
         For n = 1 To NoofSpans
@@ -422,7 +422,7 @@ Partial Module CompositeCalculations
 
         Next
         Exit Sub
-Err_Renamed:
+ErrHandler:
         ' A cancel leaves quietly, with no message and no save.
         If ErrorToString(Err.Number) = "Cancel was selected." Then Exit Sub
         ' Any other error is shown and the project is then saved.

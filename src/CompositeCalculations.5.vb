@@ -11,7 +11,7 @@ Partial Module CompositeCalculations
     ''' depend only on NoofSpans.
     ''' </summary>
     Sub FindDesMomentShearForEachSlab()
-        On Error GoTo Err_Renamed
+        On Error GoTo ErrHandler
 
 
         ' The trials are enveloped only when there is no point load or when TryBendingShear is 1.
@@ -188,7 +188,7 @@ Partial Module CompositeCalculations
         'This code is for the case with a point load within the slab span. Otherwise it is skipped
         Call MomentRE()
         Exit Sub
-Err_Renamed:
+ErrHandler:
         ' A cancelled operation is recognised by its message text and leaves without the message
         ' boxes or the save.
         If ErrorToString(Err.Number) = "Cancel was selected." Then

@@ -14,7 +14,7 @@ Partial Public Class CompositeInput
         ' must be named prefix plus span number, and that number is its slot in txtkcs.
         Dim index As Short = CInt(eventSender.name.substring(ControlPrefix.Length, eventSender.name.length - ControlPrefix.Length))
         Dim i As Short
-        On Error GoTo Err_Renamed
+        On Error GoTo ErrHandler
         ' The prompt appears only when span 1 is edited after its first value was committed and
         ' there is more than one span. Editing any other span changes only that span.
         If NokcsChange = 1 And index = 1 And SpanInputCheck.NoofSpans > 1 Then
@@ -36,7 +36,7 @@ Partial Public Class CompositeInput
 
         Call CompositeCalculations.CALCkcs()
         GoTo EventExitSub
-Err_Renamed:
+ErrHandler:
         ' Errors are told apart by their message text. Only "Cancel was selected." is ignored; any
         ' other error is shown and the project is saved.
         If ErrorToString(Err.Number) = "Cancel was selected." Then
@@ -59,7 +59,7 @@ EventExitSub:
         Dim ControlPrefix As String = "_txtLongTermFac_"
         Dim index As Short = CInt(sender.name.substring(ControlPrefix.Length, sender.name.length - ControlPrefix.Length))
         Dim i As Short
-        On Error GoTo Err_Renamed
+        On Error GoTo ErrHandler
         ' TextChanged fires on every keystroke, so partial entries such as ".", "0", "0." and ".4"
         ' must pass as prefixes of 0.4 or 0.6. Otherwise a value could never be typed in full.
         If Len(txtLongTermFac(index).Text) > 0 Then
@@ -151,7 +151,7 @@ EventExitSub:
             End If
         End If
         Exit Sub
-Err_Renamed:
+ErrHandler:
         If ErrorToString(Err.Number) = "Cancel was selected." Then
             Exit Sub
         Else
@@ -207,7 +207,7 @@ Err_Renamed:
         Dim ControlPrefix As String = "_txtLongTermFac_"
         Dim index As Short = CInt(eventSender.name.substring(ControlPrefix.Length, eventSender.name.length - ControlPrefix.Length))
         Dim i As Short
-        On Error GoTo Err_Renamed
+        On Error GoTo ErrHandler
         If NoLongTermFacChange = 1 And index = 1 And SpanInputCheck.NoofSpans > 1 Then
             If OldValue <> txtLongTermFac(index).Text Then
                 Dim response As Short
@@ -227,7 +227,7 @@ Err_Renamed:
             End If
         End If
         GoTo EventExitSub
-Err_Renamed:
+ErrHandler:
         If ErrorToString(Err.Number) = "Cancel was selected." Then
             'DO NOTHING
         Else
@@ -247,7 +247,7 @@ EventExitSub:
         Dim ControlPrefix As String = "_txtShortTermFac_"
         Dim index As Short = CInt(sender.name.substring(ControlPrefix.Length, sender.name.length - ControlPrefix.Length))
         Dim i As Short
-        On Error GoTo Err_Renamed
+        On Error GoTo ErrHandler
         If Len(txtShortTermFac(index).Text) > 0 Then
             ' Short-term checks run only under "AS". For any other standard, non-empty text is
             ' neither checked nor stored, so ShortTermFac keeps its previous value and only an
@@ -330,7 +330,7 @@ EventExitSub:
             End If
         End If
         Exit Sub
-Err_Renamed:
+ErrHandler:
         If ErrorToString(Err.Number) = "Cancel was selected." Then
             Exit Sub
         Else

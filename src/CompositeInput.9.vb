@@ -327,7 +327,7 @@ EventExitSub:
 
     Private Sub toolIR_Click(ByVal sender As Object, ByVal e As System.EventArgs)
 
-        On Error GoTo Err_Renamed
+        On Error GoTo ErrHandler
 
         ' Moving focus off the text box first lets its Leave and Validating handlers run before
         ' the flags below are forced to 1.
@@ -374,7 +374,7 @@ EventExitSub:
         End If
 
         Exit Sub
-Err_Renamed: 
+ErrHandler: 
         If ErrorToString(Err.Number) = "Cancel was selected." Then
             Exit Sub
         Else

@@ -25,7 +25,7 @@ Module FileManagement
     ''' yet or when Save_Or_SaveAs is "SaveAs".
     ''' </summary>
     Public Sub SaveProject()
-        On Error GoTo err_Renamed
+        On Error GoTo ErrHandler
 
         If SpanInputCheck.ProjectName = "" Then
             SpanInputCheck.msg = MsgBox("Enter a project name before saving", MsgBoxStyle.OkOnly, "Obsatra JalroLia® Slab Designer™")
@@ -319,7 +319,7 @@ Module FileManagement
         End If
 
         Exit Sub
-err_Renamed:
+ErrHandler:
         If ErrorToString(Err.Number) = "Cancel was selected." Then Exit Sub
 
         MsgBox(ErrorToString(Err.Number))
@@ -335,7 +335,7 @@ err_Renamed:
 
 
 
-        On Error GoTo err_Renamed
+        On Error GoTo ErrHandler
         Dim TempMoveProps As Boolean
         Dim TempNoofBlocks As Integer
         Dim TDRAchecked As Boolean = False
@@ -682,7 +682,7 @@ CloseProject:
 
         Exit Sub
 
-err_Renamed:
+ErrHandler:
         ' Leaves before the file is closed or any default is applied.
         If ErrorToString(Err.Number) = "Cancel was selected." Then Exit Sub
 

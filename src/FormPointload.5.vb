@@ -16,7 +16,7 @@ Partial Public Class FormPointload
         ' inputs.
         picDraw.Visible = False
         'Uses the line load width input text box in 2nd frame to calculate the linload width
-        On Error GoTo Err_Renamed
+        On Error GoTo ErrHandler
         If Len(txtlineloadwidth(Index).Text) > 0 Then
             ' A lone minus sign is caught first, so the user gets the "positive" message rather
             ' than "a number" while starting to type a negative value.
@@ -82,7 +82,7 @@ Partial Public Class FormPointload
             LineLoadWidth(Index + 1) = 0
         End If
         Exit Sub
-Err_Renamed:
+ErrHandler:
         ' A cancel error ends the handler quietly. Any other error shows its message, and then the
         ' project is saved.
         If ErrorToString(VB.Err.Number) = "Cancel was selected." Then
@@ -139,7 +139,7 @@ Err_Renamed:
         Dim Cancel As Boolean = eventArgs.Cancel
         Dim NamePrefix As String = "_txtlineloadwidth_"
         Dim Index As Short = CShort(CInt(eventSender.name.substring(NamePrefix.Length, eventSender.name.length - NamePrefix.Length)))
-        On Error GoTo Err_Renamed
+        On Error GoTo ErrHandler
         'check that the loads are within the length
         If Len(txtlineloadwidth(Index).Text) > 0 And txtlineloadwidth(Index).Visible = True Then
             ' A load covers half its width either side of its x coordinate. For example, x = 1.0
@@ -180,7 +180,7 @@ Err_Renamed:
             Next i
         End If
         GoTo EventExitSub
-Err_Renamed:
+ErrHandler:
         If ErrorToString(VB.Err.Number) = "Cancel was selected." Then
             GoTo EventExitSub
         Else
@@ -198,7 +198,7 @@ EventExitSub:
         Dim NamePrefix As String = "_txtLoadClassification_"
         Dim Index As Short = CShort(CInt(eventSender.name.substring(NamePrefix.Length, eventSender.name.length - NamePrefix.Length)))
         picDraw.Visible = False
-        On Error GoTo Err_Renamed
+        On Error GoTo ErrHandler
         If Len(txtLoadClassification(Index).Text) > 0 Then
             ' Only the first letter is checked, in either case. The text is rewritten to the full
             ' word, which starts with the same letter, so the re-entered handler stores the same
@@ -223,7 +223,7 @@ EventExitSub:
             LoadClass(Index + 1) = ""
         End If
         Exit Sub
-Err_Renamed:
+ErrHandler:
         If ErrorToString(VB.Err.Number) = "Cancel was selected." Then
             Exit Sub
         Else
@@ -261,7 +261,7 @@ Err_Renamed:
 
         Dim NamePrefix As String = "_txtloadlength_"
         Dim Index As Short = CShort(CInt(eventSender.name.substring(NamePrefix.Length, eventSender.name.length - NamePrefix.Length)))
-        On Error GoTo Err_Renamed
+        On Error GoTo ErrHandler
         picDraw.Visible = False
         If Len(txtloadlength(Index).Text) > 0 Then
             If txtloadlength(Index).Text = "-" Then
@@ -306,7 +306,7 @@ Err_Renamed:
 
         End If
         Exit Sub
-Err_Renamed:
+ErrHandler:
         If ErrorToString(VB.Err.Number) = "Cancel was selected." Then
             Exit Sub
         Else

@@ -17,7 +17,7 @@ Partial Public Class FormPointload
 		' The box index comes from the control name's suffix. For example, "_txtloadlength_3"
 		' gives 3.
 		Index = CInt(eventSender.name.substring(index1.length, (eventSender.name.length - index1.length)))
-		On Error GoTo err_Renamed
+		On Error GoTo ErrHandler
 		If Len(txtloadlength(Index).Text) > 0 Then
 			If LoadWidth(Index + 1) > 0 And LoadLength(Index + 1) > 0 And StaticLoad(Index + 1) = True Then
 				TotalLength = 0
@@ -80,7 +80,7 @@ Partial Public Class FormPointload
 			End If
 		End If
 		GoTo EventExitSub
-err_Renamed: 
+ErrHandler: 
 		' An error reading "Cancel was selected." is ignored. Any other error is shown, and then
 		' the project is saved.
 		If ErrorToString(Err.Number) = "Cancel was selected." Then 
@@ -97,7 +97,7 @@ EventExitSub:
 		Dim Index As Short
 		Dim index1 As String = "_txtloadvalue_"
 		Index = CInt(eventSender.name.substring(index1.length, (eventSender.name.length - index1.length)))
-		On Error GoTo err_Renamed
+		On Error GoTo ErrHandler
 		' The drawing is hidden whenever a value changes, so it never shows values that no longer
 		' match the inputs.
 		picDraw.Visible = False
@@ -142,7 +142,7 @@ EventExitSub:
 			PointLoadValue(Index + 1) = 0
 		End If
 		Exit Sub
-err_Renamed: 
+ErrHandler: 
 		If ErrorToString(Err.Number) = "Cancel was selected." Then Exit Sub
 		MsgBox(ErrorToString(Err.Number))
 		MsgBox("Please contact Obsatra Building Products for advice. The project data will now be saved.")
@@ -174,7 +174,7 @@ err_Renamed:
 		Dim Index As Short
 		Dim index1 As String = "_txtloadwidth_"
 		Index = CInt(eventSender.name.substring(index1.length, (eventSender.name.length - index1.length)))
-		On Error GoTo err_Renamed
+		On Error GoTo ErrHandler
 		picDraw.Visible = False
 		If Len(txtloadwidth(Index).Text) > 0 Then
 			If txtloadwidth(Index).Text = "-" Then
@@ -226,7 +226,7 @@ err_Renamed:
 			LoadWidth(Index + 1) = 0
 		End If
 		Exit Sub
-err_Renamed: 
+ErrHandler: 
 		If ErrorToString(Err.Number) = "Cancel was selected." Then Exit Sub
 		MsgBox(ErrorToString(Err.Number))
 		MsgBox("Please contact Obsatra Building Products for advice. The project data will now be saved.")

@@ -42,7 +42,7 @@ Partial Public Class FormPointload
 		Dim Cancel As Boolean = eventArgs.Cancel
 		Dim NamePrefix As String = "_txtWheelLength_"
 		Dim Index As Short = CInt(eventSender.name.substring(NamePrefix.Length, eventSender.name.length - NamePrefix.Length))
-		On Error GoTo err_Renamed
+		On Error GoTo ErrHandler
 		If Len(txtWheelLength(Index).Text) > 0 Then
 			If Len(txtxcoordinate(Index).Text) > 0 And txtxcoordinate(Index).Visible = True Then
 				' The wheel is centred on the coordinate, covering x - L/2 to x + L/2. TotalLength
@@ -104,7 +104,7 @@ Partial Public Class FormPointload
 ' The error path falls through to EventExitSub, so any Cancel already set still reaches eventArgs.
 ' An error whose text is "Cancel was selected." is ignored, and any other error shows its message
 ' and saves the project.
-err_Renamed: 
+ErrHandler: 
 		If ErrorToString(Err.Number) = "Cancel was selected." Then
 Else
 			MsgBox(ErrorToString(Err.Number))
@@ -118,7 +118,7 @@ EventExitSub:
 	Private Sub txtWheelLength_TextChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles _txtWheelLength_9.TextChanged, _txtWheelLength_8.TextChanged, _txtWheelLength_7.TextChanged, _txtWheelLength_6.TextChanged, _txtWheelLength_5.TextChanged, _txtWheelLength_4.TextChanged, _txtWheelLength_3.TextChanged, _txtWheelLength_2.TextChanged, _txtWheelLength_1.TextChanged, _txtWheelLength_0.TextChanged
 		Dim NamePrefix As String = "_txtWheelLength_"
 		Dim Index As Short = CInt(eventSender.name.substring(NamePrefix.Length, eventSender.name.length - NamePrefix.Length))
-		On Error GoTo err_Renamed
+		On Error GoTo ErrHandler
 		picDraw.Visible = False
 		If Len(txtWheelLength(Index).Text) > 0 Then
 			' A lone "-" is caught here so that typing a minus sign gets the positive-value
@@ -183,7 +183,7 @@ EventExitSub:
 			WheelLength(Index + 1) = 0
 		End If
 		Exit Sub
-err_Renamed: 
+ErrHandler: 
 		If ErrorToString(Err.Number) = "Cancel was selected." Then
 			
 Else
@@ -223,7 +223,7 @@ Else
 	Private Sub txtWheelWidth_TextChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles _txtWheelWidth_9.TextChanged, _txtWheelWidth_8.TextChanged, _txtWheelWidth_7.TextChanged, _txtWheelWidth_6.TextChanged, _txtWheelWidth_5.TextChanged, _txtWheelWidth_4.TextChanged, _txtWheelWidth_3.TextChanged, _txtWheelWidth_2.TextChanged, _txtWheelWidth_1.TextChanged, _txtWheelWidth_0.TextChanged
 		Dim NamePrefix As String = "_txtWheelWidth_"
 		Dim Index As Short = CInt(eventSender.name.substring(NamePrefix.Length, eventSender.name.length - NamePrefix.Length))
-		On Error GoTo err_Renamed
+		On Error GoTo ErrHandler
 		picDraw.Visible = False
 		If Len(txtWheelWidth(Index).Text) > 0 Then
 			If txtWheelWidth(Index).Text = "-" Then
@@ -274,7 +274,7 @@ Else
 			WheelWidth(Index + 1) = 0
 		End If
 		Exit Sub
-err_Renamed: 
+ErrHandler: 
 		If ErrorToString(Err.Number) = "Cancel was selected." Then
 			
 Else

@@ -12,7 +12,7 @@ Partial Public Class ReoInput
 		' It must match the array index. This parse runs before On Error, so a misnamed control
 		' raises an unhandled error.
 		Index = CShort(Indx.Substring(Prefix.Length, Indx.Length - Prefix.Length))
-		On Error GoTo err_Renamed
+		On Error GoTo ErrHandler
 		
 		
 		If Microsoft.VisualBasic.Left(txtPosReoEffLHS(Index).Text, 1) = "." Then txtPosReoEffLHS(Index).Text = "0" & txtPosReoEffLHS(Index).Text
@@ -27,7 +27,7 @@ Partial Public Class ReoInput
 		End If
 		
 		Exit Sub
-err_Renamed: 
+ErrHandler: 
 		' The error text is compared with "Cancel was selected." to let a cancelled action pass
 		' silently. Any other error is shown and the project is saved.
 		If ErrorToString(Err.Number) = "Cancel was selected." Then 
@@ -48,7 +48,7 @@ err_Renamed:
 		' span number.
 		Index = CShort(Indx.Substring(Prefix.Length, Indx.Length - Prefix.Length))
 		
-		On Error GoTo err_Renamed
+		On Error GoTo ErrHandler
 		'code for length>0
 		If Len(txtPosReoEffLHS(Index).Text) > 0 Then
 			If NoPosReoEffLHSChange = 1 And Index = 1 And NoofSpans > 1 Then
@@ -71,7 +71,7 @@ err_Renamed:
 		End If
 		
 		Exit Sub
-err_Renamed: 
+ErrHandler: 
 		If ErrorToString(Err.Number) = "Cancel was selected." Then 
 			
 		Else
@@ -88,7 +88,7 @@ err_Renamed:
 		Indx = eventSender.name
 		Index = CShort(Indx.Substring(Prefix.Length, Indx.Length - Prefix.Length))
 		Dim I As Short
-		On Error GoTo err_Renamed
+		On Error GoTo ErrHandler
 		If Len(txtPosReoEffRHS(Index).Text) > 0 Then
 			' A lone "-" is rejected here, because IsNumeric would also reject it with a less
 			' helpful message.
@@ -156,7 +156,7 @@ err_Renamed:
 			PosReoEffRHS(Index) = 0
 		End If
 		Exit Sub
-err_Renamed: 
+ErrHandler: 
 		If ErrorToString(Err.Number) = "Cancel was selected." Then 
 			Exit Sub
 		Else
@@ -204,7 +204,7 @@ err_Renamed:
 		Dim Indx As String
 		Indx = eventSender.name
 		Index = CShort(Indx.Substring(Prefix.Length, Indx.Length - Prefix.Length))
-		On Error GoTo err_Renamed
+		On Error GoTo ErrHandler
 		' A leading "." gets a zero added, so ".5" is kept as "0.5".
 		If Microsoft.VisualBasic.Left(txtPosReoEffRHS(Index).Text, 1) = "." Then txtPosReoEffRHS(Index).Text = "0" & txtPosReoEffRHS(Index).Text
 		If Index = 1 And Len(txtPosReoEffRHS(Index).Text) > 0 Then NoPosReoEffRHSChange = 1
@@ -215,7 +215,7 @@ err_Renamed:
 			PicReoPosRHS.Visible = False
 		End If
 		Exit Sub
-err_Renamed: 
+ErrHandler: 
 		If ErrorToString(Err.Number) = "Cancel was selected." Then 
 			Exit Sub
 		Else
@@ -232,7 +232,7 @@ err_Renamed:
 		Indx = eventSender.name
 		Index = CShort(Indx.Substring(Prefix.Length, Indx.Length - Prefix.Length))
 		
-		On Error GoTo err_Renamed
+		On Error GoTo ErrHandler
 		'code for length>0
 		If Len(txtPosReoEffRHS(Index).Text) > 0 Then
 			If NoPosReoEffRHSChange = 1 And Index = 1 And NoofSpans > 1 Then
@@ -254,7 +254,7 @@ err_Renamed:
 			End If
 		End If
 		Exit Sub
-err_Renamed: 
+ErrHandler: 
 		If ErrorToString(Err.Number) = "Cancel was selected." Then 
 			
 		Else
@@ -271,7 +271,7 @@ err_Renamed:
 		Indx = eventSender.name
 		Index = CShort(Indx.Substring(Prefix.Length, Indx.Length - Prefix.Length))
 		Dim I As Short
-		On Error GoTo err_Renamed
+		On Error GoTo ErrHandler
 		If Len(txtPosReoStrength(Index).Text) > 0 Then
 			If txtPosReoStrength(Index).Text = "-" Then
 				msg = MsgBox("strength must be positive", MsgBoxStyle.OkOnly, "Obsatra JalroLia® Slab Designer™")
@@ -339,7 +339,7 @@ err_Renamed:
 			PosReoStrength(Index) = 0
 		End If
 		Exit Sub
-err_Renamed: 
+ErrHandler: 
 		If ErrorToString(Err.Number) = "Cancel was selected." Then 
 			Exit Sub
 		Else

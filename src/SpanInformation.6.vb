@@ -14,7 +14,7 @@ Partial Public Class SpanInformation
         ' gives 3.
         Dim Index As Short = CInt(eventSender.name.substring(NamePrefix.Length, eventSender.name.length - NamePrefix.Length))
         'Span information has been changed
-        On Error GoTo Err_Renamed
+        On Error GoTo ErrHandler
         If Len(txtBandBeamDepth(Index).Text) > 0 Then
             SpanInputChanged = True 'A band beam depth has been changed
             If FmwkInputChanged = True Or SpanInputChanged = True Then
@@ -126,7 +126,7 @@ Partial Public Class SpanInformation
         End If
         Exit Sub
 
-Err_Renamed:
+ErrHandler:
         ' A cancel error exits quietly. Any other error is shown and the project is saved.
         If ErrorToString(Err.Number) = "Cancel was selected." Then Exit Sub
         MsgBox(ErrorToString(Err.Number))
@@ -136,7 +136,7 @@ Err_Renamed:
     Private Sub txtBandBeamDepth_Enter(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles _txtBandBeamDepth_11.Enter, _txtBandBeamDepth_10.Enter, _txtBandBeamDepth_9.Enter, _txtBandBeamDepth_8.Enter, _txtBandBeamDepth_7.Enter, _txtBandBeamDepth_6.Enter, _txtBandBeamDepth_5.Enter, _txtBandBeamDepth_4.Enter, _txtBandBeamDepth_3.Enter, _txtBandBeamDepth_2.Enter, _txtBandBeamDepth_1.Enter
         Dim NamePrefix As String = "_txtBandBeamDepth_"
         Dim Index As Short = CInt(eventSender.name.substring(NamePrefix.Length, eventSender.name.length - NamePrefix.Length))
-        On Error GoTo Err_Renamed
+        On Error GoTo ErrHandler
         If txtNoofSpans.Text = "" Then
             msg = MsgBox("No of spans must be entered first", MsgBoxStyle.OkOnly, "Obsatra JalroLia® Slab Designer™")
             If PrintSpanInfo = 0 Then
@@ -196,7 +196,7 @@ Err_Renamed:
         End If
         Exit Sub
 
-Err_Renamed:
+ErrHandler:
         If ErrorToString(Err.Number) = "Cancel was selected." Then Exit Sub
         MsgBox(ErrorToString(Err.Number))
         MsgBox("Please contact Obsatra Building Products for advice. The project data will now be saved.")
@@ -223,7 +223,7 @@ Err_Renamed:
         Dim Cancel As Boolean = eventArgs.Cancel
         Dim NamePrefix As String = "_txtBandBeamDepth_"
         Dim Index As Short = CInt(eventSender.name.substring(NamePrefix.Length, eventSender.name.length - NamePrefix.Length))
-        On Error GoTo Err_Renamed
+        On Error GoTo ErrHandler
 
         If Len(txtBandBeamDepth(Index).Text) > 0 Then
 
@@ -332,7 +332,7 @@ Err_Renamed:
         ' drop it.
         GoTo EventExitSub
 
-Err_Renamed:
+ErrHandler:
         If ErrorToString(Err.Number) = "Cancel was selected." Then
         Else
             MsgBox(ErrorToString(Err.Number))
@@ -345,7 +345,7 @@ EventExitSub:
     Private Sub txtLHSDeckOverhang_TextChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles _txtLHSDeckOverhang_10.TextChanged, _txtLHSDeckOverhang_9.TextChanged, _txtLHSDeckOverhang_8.TextChanged, _txtLHSDeckOverhang_7.TextChanged, _txtLHSDeckOverhang_6.TextChanged, _txtLHSDeckOverhang_5.TextChanged, _txtLHSDeckOverhang_4.TextChanged, _txtLHSDeckOverhang_3.TextChanged, _txtLHSDeckOverhang_2.TextChanged, _txtLHSDeckOverhang_1.TextChanged
         Dim NamePrefix As String = "_txtLHSDeckOverhang_"
         Dim Index As Short = CInt(eventSender.name.substring(NamePrefix.Length, eventSender.name.length - NamePrefix.Length))
-        On Error GoTo Err_Renamed
+        On Error GoTo ErrHandler
         ' Reset on every change. It goes False only when a visible box is left empty.
         LHSValid = True
         ' Hidden overhang boxes are ignored, so their stored values stay as they are here.
@@ -412,7 +412,7 @@ EventExitSub:
         End If
         Exit Sub
 
-Err_Renamed:
+ErrHandler:
         If ErrorToString(Err.Number) = "Cancel was selected." Then Exit Sub
         MsgBox(ErrorToString(Err.Number))
         MsgBox("Please contact Obsatra Building Products for advice. The project data will now be saved.")
