@@ -344,14 +344,14 @@ Form_load_error:
 
     End Sub
 
-    Private Sub Form_Terminate_Renamed()
+    Private Sub Form_Terminate()
 
-        On Error GoTo Form_Terminate_Renamed_Error
+        On Error GoTo Form_Terminate_Error
         If SpanInputCheck.NoofSpans > 0 And SpanInputCheck.ExitProgram = 0 And SpanInputCheck.PrintSpanInfo = 0 Then 'PRINT COMMAND ADDED 19AUG01 TO PREVENT RECORDING OF PRINT MENU CHOICE FOR NEXT LOAD
         End If
         Exit Sub
 
-Form_Terminate_Renamed_Error:
+Form_Terminate_Error:
         If ErrorToString(Err.Number) = "Cancel was selected." Then
             Exit Sub
         Else

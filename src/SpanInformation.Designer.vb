@@ -27,7 +27,7 @@ Partial Class SpanInformation
     Protected Overrides Sub Dispose(ByVal Disposing As Boolean)
         If Disposing Then
             If Not m_Terminate_Called Then
-                Form_Terminate_Renamed()
+                Form_Terminate()
                 m_Terminate_Called = True
             End If
             If Not (components Is Nothing) Then
