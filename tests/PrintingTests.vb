@@ -379,6 +379,10 @@ Public Class PrintingTests
         Dim flags = Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Static
         t.GetMethod("NewProject", flags).Invoke(Nothing, {False})
         t.GetMethod("Calculate", flags).Invoke(Nothing, {False})
+        ' the composite tests' box closer would also close the print previews of later tests
+        Dim closer = t.GetField("Closer", flags)
+        CType(closer.GetValue(Nothing), Timer).Stop()
+        closer.SetValue(Nothing, Nothing)
         Dialogs.MessagesOf(Sub() CompAnalOutputForm.CompDesignButton.PerformClick())
         Application.DoEvents()
         ' the next span screen is the main screen's own again
