@@ -14,6 +14,8 @@ Partial Module CompositeCalculations
         ' Bounds are inclusive, so NoofSpans = 3 gives indices 0 to 3 (four entries). Preserve
         ' keeps existing values up to the new bound, fills new slots with the element type's
         ' default (zero for numbers), and drops values past the bound when the count shrinks.
+        ' Preserve can change only the last bound, so the arrays of more than one dimension, whose
+        ' span or point load bound is not the last, are redimensioned without it and start at zero.
         ReDim Preserve Alpha(SpanInputCheck.NoofSpans), VBondCap(SpanInputCheck.NoofSpans), IeffPos(SpanInputCheck.NoofSpans)
         ReDim Preserve IeffNegLHS(SpanInputCheck.NoofSpans), IeffNegRHS(SpanInputCheck.NoofSpans), PhiVucPos(SpanInputCheck.NoofSpans)
         ReDim Preserve ISlab(SpanInputCheck.NoofSpans), IeffSlab(SpanInputCheck.NoofSpans), SlabWt(SpanInputCheck.NoofSpans)
@@ -44,34 +46,34 @@ Partial Module CompositeCalculations
         ReDim Preserve C1SlabDefDeadLd(SpanInputCheck.NoofSpans), C2SlabDefDeadLd(SpanInputCheck.NoofSpans), C3SlabDefDeadLd(SpanInputCheck.NoofSpans), C4SlabDefDeadLd(SpanInputCheck.NoofSpans), C5SlabDefDeadLd(SpanInputCheck.NoofSpans), C6SlabDefDeadLd(SpanInputCheck.NoofSpans)
         ' These have a second bound fixed at 2, giving three entries (0 to 2) per span; only the
         ' span count moves here.
-        ReDim Preserve C1MomDef(SpanInputCheck.NoofSpans, 2), C2MomDef(SpanInputCheck.NoofSpans, 2), C3MomDef(SpanInputCheck.NoofSpans, 2), C4MomDef(SpanInputCheck.NoofSpans, 2), C5MomDef(SpanInputCheck.NoofSpans, 2), C6MomDef(SpanInputCheck.NoofSpans, 2)
+        ReDim C1MomDef(SpanInputCheck.NoofSpans, 2), C2MomDef(SpanInputCheck.NoofSpans, 2), C3MomDef(SpanInputCheck.NoofSpans, 2), C4MomDef(SpanInputCheck.NoofSpans, 2), C5MomDef(SpanInputCheck.NoofSpans, 2), C6MomDef(SpanInputCheck.NoofSpans, 2)
         ReDim Preserve wSlabDef(SpanInputCheck.NoofSpans), C1SlabDef(SpanInputCheck.NoofSpans), C2SlabDef(SpanInputCheck.NoofSpans), C3SlabDef(SpanInputCheck.NoofSpans), C4SlabDef(SpanInputCheck.NoofSpans), C5SlabDef(SpanInputCheck.NoofSpans), C6SlabDef(SpanInputCheck.NoofSpans)
         ' The second bound is fixed at 12, giving thirteen entries (0 to 12) per span.
-        ReDim Preserve CC1PointDef(SpanInputCheck.NoofSpans, 12), CC2PointDef(SpanInputCheck.NoofSpans, 12), CC3PointDef(SpanInputCheck.NoofSpans, 12), CC4PointDef(SpanInputCheck.NoofSpans, 12), CC5PointDef(SpanInputCheck.NoofSpans, 12), CC6PointDef(SpanInputCheck.NoofSpans, 12), CC7PointDef(SpanInputCheck.NoofSpans, 12), CC8PointDef(SpanInputCheck.NoofSpans, 12)
+        ReDim CC1PointDef(SpanInputCheck.NoofSpans, 12), CC2PointDef(SpanInputCheck.NoofSpans, 12), CC3PointDef(SpanInputCheck.NoofSpans, 12), CC4PointDef(SpanInputCheck.NoofSpans, 12), CC5PointDef(SpanInputCheck.NoofSpans, 12), CC6PointDef(SpanInputCheck.NoofSpans, 12), CC7PointDef(SpanInputCheck.NoofSpans, 12), CC8PointDef(SpanInputCheck.NoofSpans, 12)
         ' These are sized one past the span count, so 3 spans gives indices 0 to 4 (five entries),
         ' one more than the per-span arrays.
         ReDim Preserve IBeam(SpanInputCheck.NoofSpans + 1), Asup(SpanInputCheck.NoofSpans + 1)
         'Point load design arrays
-        ReDim Preserve NegativeMomentLiveLoadLHS(SpanInputCheck.NoofSpans, SpanInputCheck.NoofSpans), NegativeMomentLiveLoadRHS(SpanInputCheck.NoofSpans, SpanInputCheck.NoofSpans), ShearForceLiveLoadLHS(SpanInputCheck.NoofSpans, SpanInputCheck.NoofSpans), ShearForceLiveLoadRHS(SpanInputCheck.NoofSpans, SpanInputCheck.NoofSpans)
-        ReDim Preserve NegativeMomentDeadLoadLHS(SpanInputCheck.NoofSpans, SpanInputCheck.NoofSpans), NegativeMomentDeadLoadRHS(SpanInputCheck.NoofSpans, SpanInputCheck.NoofSpans), ShearForceDeadLoadLHS(SpanInputCheck.NoofSpans, SpanInputCheck.NoofSpans), ShearForceDeadLoadRHS(SpanInputCheck.NoofSpans, SpanInputCheck.NoofSpans)
+        ReDim NegativeMomentLiveLoadLHS(SpanInputCheck.NoofSpans, SpanInputCheck.NoofSpans), NegativeMomentLiveLoadRHS(SpanInputCheck.NoofSpans, SpanInputCheck.NoofSpans), ShearForceLiveLoadLHS(SpanInputCheck.NoofSpans, SpanInputCheck.NoofSpans), ShearForceLiveLoadRHS(SpanInputCheck.NoofSpans, SpanInputCheck.NoofSpans)
+        ReDim NegativeMomentDeadLoadLHS(SpanInputCheck.NoofSpans, SpanInputCheck.NoofSpans), NegativeMomentDeadLoadRHS(SpanInputCheck.NoofSpans, SpanInputCheck.NoofSpans), ShearForceDeadLoadLHS(SpanInputCheck.NoofSpans, SpanInputCheck.NoofSpans), ShearForceDeadLoadRHS(SpanInputCheck.NoofSpans, SpanInputCheck.NoofSpans)
         ' The first bound follows NoofPointloads rather than the span count, so 4 point loads
         ' gives rows 0 to 6. These must be resized again whenever NoofPointloads changes, not only
         ' when spans change.
-        ReDim Preserve NegativeMomentPtLHS(NoofPointloads + 2, SpanInputCheck.NoofSpans), NegativeMomentPtRHS(NoofPointloads + 2, SpanInputCheck.NoofSpans), ShearForcePtLHS(NoofPointloads + 2, SpanInputCheck.NoofSpans), ShearForcePtRHS(NoofPointloads + 2, SpanInputCheck.NoofSpans)
+        ReDim NegativeMomentPtLHS(NoofPointloads + 2, SpanInputCheck.NoofSpans), NegativeMomentPtRHS(NoofPointloads + 2, SpanInputCheck.NoofSpans), ShearForcePtLHS(NoofPointloads + 2, SpanInputCheck.NoofSpans), ShearForcePtRHS(NoofPointloads + 2, SpanInputCheck.NoofSpans)
         ' The first bound is fixed at 90 (91 rows) whatever the point load count, unlike the live
         ' point load arrays that follow.
-        ReDim Preserve SaveNegMomPtMovLHS(90, SpanInputCheck.NoofSpans, 2), SaveNegMomPtMovRHS(90, SpanInputCheck.NoofSpans, 2), SaveShearPtMovLHS(90, SpanInputCheck.NoofSpans, 2), SaveShearPtMovRHS(90, SpanInputCheck.NoofSpans, 2)
+        ReDim SaveNegMomPtMovLHS(90, SpanInputCheck.NoofSpans, 2), SaveNegMomPtMovRHS(90, SpanInputCheck.NoofSpans, 2), SaveShearPtMovLHS(90, SpanInputCheck.NoofSpans, 2), SaveShearPtMovRHS(90, SpanInputCheck.NoofSpans, 2)
         ' This uses one row fewer than the point load arrays above, so 4 point loads gives rows 0
         ' to 5.
-        ReDim Preserve SaveNegMomLivePtLHS(NoofPointloads + 1, SpanInputCheck.NoofSpans, 2), SaveNegMomLivePtRHS(NoofPointloads + 1, SpanInputCheck.NoofSpans, 2)
-        ReDim Preserve SaveShearLivePtLHS(NoofPointloads + 1, SpanInputCheck.NoofSpans, 2), SaveShearLivePtRHS(NoofPointloads + 1, SpanInputCheck.NoofSpans, 2)
+        ReDim SaveNegMomLivePtLHS(NoofPointloads + 1, SpanInputCheck.NoofSpans, 2), SaveNegMomLivePtRHS(NoofPointloads + 1, SpanInputCheck.NoofSpans, 2)
+        ReDim SaveShearLivePtLHS(NoofPointloads + 1, SpanInputCheck.NoofSpans, 2), SaveShearLivePtRHS(NoofPointloads + 1, SpanInputCheck.NoofSpans, 2)
         ReDim Preserve DeadPtDefFEMLHS(SpanInputCheck.NoofSpans), DeadPtDefFEMRHS(SpanInputCheck.NoofSpans), DeadPtDefShearLHS(SpanInputCheck.NoofSpans), DeadPtDefShearRHS(SpanInputCheck.NoofSpans)
         ' The row count grows with the spans as 2 * NoofSpans + 11, so 3 spans gives rows 0 to 17
         ' and 1 span gives rows 0 to 13.
-        ReDim Preserve NegMomSlabLHS(2 * SpanInputCheck.NoofSpans + 11, SpanInputCheck.NoofSpans), NegMomSlabRHS(2 * SpanInputCheck.NoofSpans + 11, SpanInputCheck.NoofSpans), ShearSlabLHS(2 * SpanInputCheck.NoofSpans + 11, SpanInputCheck.NoofSpans), ShearSlabRHS(2 * SpanInputCheck.NoofSpans + 11, SpanInputCheck.NoofSpans), PosMomSlab(2 * SpanInputCheck.NoofSpans + 11, SpanInputCheck.NoofSpans)
+        ReDim NegMomSlabLHS(2 * SpanInputCheck.NoofSpans + 11, SpanInputCheck.NoofSpans), NegMomSlabRHS(2 * SpanInputCheck.NoofSpans + 11, SpanInputCheck.NoofSpans), ShearSlabLHS(2 * SpanInputCheck.NoofSpans + 11, SpanInputCheck.NoofSpans), ShearSlabRHS(2 * SpanInputCheck.NoofSpans + 11, SpanInputCheck.NoofSpans), PosMomSlab(2 * SpanInputCheck.NoofSpans + 11, SpanInputCheck.NoofSpans)
         ' The redistributed results use the same 2 * NoofSpans + 11 row bound as the
         ' unredistributed ones, so the two can be read row for row.
-        ReDim Preserve NegMomSlabRedistLHS(2 * SpanInputCheck.NoofSpans + 11, SpanInputCheck.NoofSpans), NegMomSlabRedistRHS(2 * SpanInputCheck.NoofSpans + 11, SpanInputCheck.NoofSpans), ShearSlabRedistLHS(2 * SpanInputCheck.NoofSpans + 11, SpanInputCheck.NoofSpans), ShearSlabRedistRHS(2 * SpanInputCheck.NoofSpans + 11, SpanInputCheck.NoofSpans)
+        ReDim NegMomSlabRedistLHS(2 * SpanInputCheck.NoofSpans + 11, SpanInputCheck.NoofSpans), NegMomSlabRedistRHS(2 * SpanInputCheck.NoofSpans + 11, SpanInputCheck.NoofSpans), ShearSlabRedistLHS(2 * SpanInputCheck.NoofSpans + 11, SpanInputCheck.NoofSpans), ShearSlabRedistRHS(2 * SpanInputCheck.NoofSpans + 11, SpanInputCheck.NoofSpans)
         ReDim Preserve MinPosMomDiff(SpanInputCheck.NoofSpans), AsecBarDia(SpanInputCheck.NoofSpans), MinPosMomDefDiff(SpanInputCheck.NoofSpans)
         'Shear calculations arrays
         ReDim Preserve AstNegBandBeamLHS(SpanInputCheck.NoofSpans), AstNegBandBeamRHS(SpanInputCheck.NoofSpans), MNegLHS(SpanInputCheck.NoofSpans), MNegRHS(SpanInputCheck.NoofSpans), MNegBandBeamLHS(SpanInputCheck.NoofSpans), MNegBandBeamRHS(SpanInputCheck.NoofSpans), VucLHS(SpanInputCheck.NoofSpans), VucRHS(SpanInputCheck.NoofSpans), VucBandBeamLHS(SpanInputCheck.NoofSpans), VucBandBeamRHS(SpanInputCheck.NoofSpans)
@@ -102,29 +104,29 @@ Partial Module CompositeCalculations
         ReDim Preserve IGrBeam(SpanInputCheck.NoofSpans + 1), ICrBeam(SpanInputCheck.NoofSpans + 1)
         ' The short term results share the 2 * NoofSpans + 11 row bound with the slab moment and
         ' shear arrays, so a row index valid in one is valid in the others.
-        ReDim Preserve ShortTermNegMomLHS(2 * SpanInputCheck.NoofSpans + 11, SpanInputCheck.NoofSpans), ShortTermNegMomRHS(2 * SpanInputCheck.NoofSpans + 11, SpanInputCheck.NoofSpans)
-        ReDim Preserve ShortTermPosMom(2 * SpanInputCheck.NoofSpans + 11, SpanInputCheck.NoofSpans), MinShortTermPosMom(2 * SpanInputCheck.NoofSpans + 11, SpanInputCheck.NoofSpans)
-        ReDim Preserve ShortTermShearLHS(2 * SpanInputCheck.NoofSpans + 11, SpanInputCheck.NoofSpans), ShortTermShearRHS(2 * SpanInputCheck.NoofSpans + 11, SpanInputCheck.NoofSpans)
-        ReDim Preserve ShortTermLiveLoad(2 * SpanInputCheck.NoofSpans + 11, SpanInputCheck.NoofSpans), ShortTermPosMomPostn(2 * SpanInputCheck.NoofSpans + 11, SpanInputCheck.NoofSpans), ShortTermMidspanMoment(2 * SpanInputCheck.NoofSpans + 11, SpanInputCheck.NoofSpans)
+        ReDim ShortTermNegMomLHS(2 * SpanInputCheck.NoofSpans + 11, SpanInputCheck.NoofSpans), ShortTermNegMomRHS(2 * SpanInputCheck.NoofSpans + 11, SpanInputCheck.NoofSpans)
+        ReDim ShortTermPosMom(2 * SpanInputCheck.NoofSpans + 11, SpanInputCheck.NoofSpans), MinShortTermPosMom(2 * SpanInputCheck.NoofSpans + 11, SpanInputCheck.NoofSpans)
+        ReDim ShortTermShearLHS(2 * SpanInputCheck.NoofSpans + 11, SpanInputCheck.NoofSpans), ShortTermShearRHS(2 * SpanInputCheck.NoofSpans + 11, SpanInputCheck.NoofSpans)
+        ReDim ShortTermLiveLoad(2 * SpanInputCheck.NoofSpans + 11, SpanInputCheck.NoofSpans), ShortTermPosMomPostn(2 * SpanInputCheck.NoofSpans + 11, SpanInputCheck.NoofSpans), ShortTermMidspanMoment(2 * SpanInputCheck.NoofSpans + 11, SpanInputCheck.NoofSpans)
         'Short term 1 results arrays
-        ReDim Preserve ShortTerm1NegMomLHS(2 * SpanInputCheck.NoofSpans + 11, SpanInputCheck.NoofSpans), ShortTerm1NegMomRHS(2 * SpanInputCheck.NoofSpans + 11, SpanInputCheck.NoofSpans)
-        ReDim Preserve ShortTerm1PosMom(2 * SpanInputCheck.NoofSpans + 11, SpanInputCheck.NoofSpans), MinShortTerm1PosMom(2 * SpanInputCheck.NoofSpans + 11, SpanInputCheck.NoofSpans)
-        ReDim Preserve ShortTerm1ShearLHS(2 * SpanInputCheck.NoofSpans + 11, SpanInputCheck.NoofSpans), ShortTerm1ShearRHS(2 * SpanInputCheck.NoofSpans + 11, SpanInputCheck.NoofSpans)
-        ReDim Preserve ShortTerm1LiveLoad(2 * SpanInputCheck.NoofSpans + 11, SpanInputCheck.NoofSpans), ShortTerm1PosMomPostn(2 * SpanInputCheck.NoofSpans + 11, SpanInputCheck.NoofSpans), ShortTerm1MidspanMoment(2 * SpanInputCheck.NoofSpans + 11, SpanInputCheck.NoofSpans)
+        ReDim ShortTerm1NegMomLHS(2 * SpanInputCheck.NoofSpans + 11, SpanInputCheck.NoofSpans), ShortTerm1NegMomRHS(2 * SpanInputCheck.NoofSpans + 11, SpanInputCheck.NoofSpans)
+        ReDim ShortTerm1PosMom(2 * SpanInputCheck.NoofSpans + 11, SpanInputCheck.NoofSpans), MinShortTerm1PosMom(2 * SpanInputCheck.NoofSpans + 11, SpanInputCheck.NoofSpans)
+        ReDim ShortTerm1ShearLHS(2 * SpanInputCheck.NoofSpans + 11, SpanInputCheck.NoofSpans), ShortTerm1ShearRHS(2 * SpanInputCheck.NoofSpans + 11, SpanInputCheck.NoofSpans)
+        ReDim ShortTerm1LiveLoad(2 * SpanInputCheck.NoofSpans + 11, SpanInputCheck.NoofSpans), ShortTerm1PosMomPostn(2 * SpanInputCheck.NoofSpans + 11, SpanInputCheck.NoofSpans), ShortTerm1MidspanMoment(2 * SpanInputCheck.NoofSpans + 11, SpanInputCheck.NoofSpans)
         'Slab Load Arrays
-        ReDim Preserve SlabLoad(2 * SpanInputCheck.NoofSpans + 11, SpanInputCheck.NoofSpans)
+        ReDim SlabLoad(2 * SpanInputCheck.NoofSpans + 11, SpanInputCheck.NoofSpans)
         'Longitudinal shear arrays
-        ReDim Preserve SaveTsh(SpanInputCheck.NoofSpans, 7), SaveTysh(SpanInputCheck.NoofSpans, 7), SaveTyst(SpanInputCheck.NoofSpans, 7), SaveTysec(SpanInputCheck.NoofSpans, 7)
+        ReDim SaveTsh(SpanInputCheck.NoofSpans, 7), SaveTysh(SpanInputCheck.NoofSpans, 7), SaveTyst(SpanInputCheck.NoofSpans, 7), SaveTysec(SpanInputCheck.NoofSpans, 7)
         ' The longitudinal shear arrays all keep a fixed second bound of 7, giving eight entries
         ' (0 to 7) per span.
-        ReDim Preserve SaveT(SpanInputCheck.NoofSpans, 7), SaveBeta1(SpanInputCheck.NoofSpans, 7), SaveK(SpanInputCheck.NoofSpans, 7), Saveysh(SpanInputCheck.NoofSpans, 7), Saveycst(SpanInputCheck.NoofSpans, 7), SavePhimuo(SpanInputCheck.NoofSpans, 7)
-        ReDim Preserve SaveMposSlab(SpanInputCheck.NoofSpans, 7), SaveMposSlabDef(SpanInputCheck.NoofSpans, 7)
+        ReDim SaveT(SpanInputCheck.NoofSpans, 7), SaveBeta1(SpanInputCheck.NoofSpans, 7), SaveK(SpanInputCheck.NoofSpans, 7), Saveysh(SpanInputCheck.NoofSpans, 7), Saveycst(SpanInputCheck.NoofSpans, 7), SavePhimuo(SpanInputCheck.NoofSpans, 7)
+        ReDim SaveMposSlab(SpanInputCheck.NoofSpans, 7), SaveMposSlabDef(SpanInputCheck.NoofSpans, 7)
         ReDim Preserve FlexBarDiaLHS(SpanInputCheck.NoofSpans), FlexBarDiaRHS(SpanInputCheck.NoofSpans), FlexBarDiaBandBeamLHS(SpanInputCheck.NoofSpans), FlexBarDiaBandBeamRHS(SpanInputCheck.NoofSpans), FlexBarDiaSpan(SpanInputCheck.NoofSpans)
         ReDim Preserve FlexBarSpacingLHS(SpanInputCheck.NoofSpans), FlexBarSpacingRHS(SpanInputCheck.NoofSpans), FlexBarSpacingSpan(SpanInputCheck.NoofSpans), FlexBarSpacingBandBeamLHS(SpanInputCheck.NoofSpans), FlexBarSpacingBandBeamRHS(SpanInputCheck.NoofSpans)
         ReDim Preserve McritLHS(SpanInputCheck.NoofSpans), McritRHS(SpanInputCheck.NoofSpans), McritSpan(SpanInputCheck.NoofSpans), McritBandBeamLHS(SpanInputCheck.NoofSpans), McritBandBeamRHS(SpanInputCheck.NoofSpans)
         ReDim Preserve FlexNegReoLHS(SpanInputCheck.NoofSpans), FlexNegReoRHS(SpanInputCheck.NoofSpans), FlexNegReoSpan(SpanInputCheck.NoofSpans), FlexNegReoBandBeamLHS(SpanInputCheck.NoofSpans), FlexNegReoBandBeamRHS(SpanInputCheck.NoofSpans)
         ' The width arrays keep a fixed second bound of 12, giving thirteen entries per span.
-        ReDim Preserve MomWidth(SpanInputCheck.NoofSpans, 12), ShearWidth(SpanInputCheck.NoofSpans, 12)
+        ReDim MomWidth(SpanInputCheck.NoofSpans, 12), ShearWidth(SpanInputCheck.NoofSpans, 12)
         ' This leaves the routine on success so the normal path does not fall into the error
         ' handler.
         Exit Sub

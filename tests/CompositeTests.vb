@@ -417,6 +417,18 @@ Public Class CompositeTests
         Next
     End Sub
 
+    ' A later resize after the span count and the point load count have changed (3 spans and 1
+    ' point load analysed, then 4 and 2): every array takes the new counts, with no error box.
+    <Fact>
+    Public Sub ResizeAfterMoreSpansAndPointLoads()
+        NewProject()
+        Calculate()
+        NoofSpans = 4 : NoofPointloads = 2
+        ReDimensioningArraysComposite()
+        Assert.Empty(Msgs)
+        Assert.Equal({4, 4, 4}, {Arr("C1MomDef").GetUpperBound(0), Arr("NegativeMomentPtLHS").GetUpperBound(0), Arr("MomWidth").GetUpperBound(0)})
+    End Sub
+
     ' A project without point loads after one with a point load off midspan is designed as from a
     ' fresh start: span 2's positive design moment and its last station.
     <Fact>
