@@ -57,7 +57,9 @@ Partial Module FormworkCalculations
 		' VB arrays start at 0, so bounds of (NoofBlocks, MaxNoofSpansInBlock) allow 1-based block
 		' and span indices with row and column 0 spare. For example, 3 blocks and 4 spans give 4 x
 		' 5 elements. Preserve keeps values already stored, but once an array exists only its last
-		' dimension may change size. An array that is still Nothing takes any shape.
+		' dimension may change size. An array that is still Nothing takes any shape, so when the
+		' block count has changed since the arrays were sized they are erased first and start at zero.
+		If Not Load1LHSSpanNegMomLHS Is Nothing AndAlso UBound(Load1LHSSpanNegMomLHS, 1) <> NoofBlocks Then ErasingArraysFormwork()
 		ReDim Preserve Load1LHSSpanNegMomLHS(NoofBlocks, MaxNoofSpansInBlock)
 		ReDim Preserve Load1SpanNegMomLHS(NoofBlocks, MaxNoofSpansInBlock)
 		ReDim Preserve Load1SpanNegMomRHS(NoofBlocks, MaxNoofSpansInBlock)

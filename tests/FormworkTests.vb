@@ -164,6 +164,18 @@ Public Class FormworkTests
         Assert.Empty(Application.OpenForms.OfType(Of FmwkModeResultsSummary))
     End Sub
 
+    ' A block added after the arrays exist (two blocks analysed, then three): the resize takes the
+    ' new block count, with no error box.
+    <Fact>
+    Public Sub ResizeAfterABlockIsAdded()
+        NewProject()
+        Calc()
+        NoofBlocks = 3 : SpansInBlock(3) = 1
+        Assert.Empty(MessagesOf(Sub() ReDimensioningArraysFmwk(), Sub(f) If f.Text = "Save As" Then f.Close()))
+        Dim reac = CType(GetType(FormworkCalculations).GetField("ReacSelfWtRHS", BindingFlags.NonPublic Or BindingFlags.Static).GetValue(Nothing), Array)
+        Assert.Equal(3, reac.GetUpperBound(0))
+    End Sub
+
     ' Six spans of 3600 in one block pass ten spans once propped; the run stops there.
     <Fact>
     Public Sub TooManySpansAfterProppingGoBackToTheSpanScreen()
