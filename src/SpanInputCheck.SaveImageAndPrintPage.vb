@@ -111,7 +111,7 @@ Partial Module SpanInputCheck
             ' scale of 9.
             Printerscalewidth = PrinterPageWidth / 100
             Printerscaleheight = PrinterPageHeight / 100
-            If SummaryPrint = True Then
+            If SummaryPrint = True And MessageformForm IsNot Nothing Then
                 MessageformForm.lblSubMessage.Text = "Generating input data ....."
                 MessageformForm.lblSubMessage2.Text = "Step " & thisstep & " of " & MaxSteps
                 thisstep = thisstep + 1
@@ -155,8 +155,10 @@ Partial Module SpanInputCheck
                     Exit Sub
                 Else
                     FmwkAuditComplete = True
-                    MessageformForm.lblSubMessage.Text = "Generating formwork audit results ....."
-                    MessageformForm.lblSubMessage2.Text = "Please wait while pages are prepared "
+                    If MessageformForm IsNot Nothing Then
+                        MessageformForm.lblSubMessage.Text = "Generating formwork audit results ....."
+                        MessageformForm.lblSubMessage2.Text = "Please wait while pages are prepared "
+                    End If
                 End If
             End If
         ElseIf CompAuditPrint = True Then
@@ -174,8 +176,10 @@ Partial Module SpanInputCheck
                     Exit Sub
                 Else
                     CompAuditComplete = True
-                    MessageformForm.lblSubMessage.Text = "Generating composite design audit results ....."
-                    MessageformForm.lblSubMessage2.Text = "Please wait while pages are prepared "
+                    If MessageformForm IsNot Nothing Then
+                        MessageformForm.lblSubMessage.Text = "Generating composite design audit results ....."
+                        MessageformForm.lblSubMessage2.Text = "Please wait while pages are prepared "
+                    End If
                 End If
             End If
         End If
@@ -184,7 +188,7 @@ Partial Module SpanInputCheck
                 ' Because of the ElseIf, the composite summary starts only on a call after the
                 ' formwork summary has been marked complete.
                 If FmwkSummaryComplete = False Then
-                    If FirstTitle = True Then
+                    If FirstTitle = True And MessageformForm IsNot Nothing Then
                         MessageformForm.lblSubMessage.Text = "Generating formwork design results ....."
                         MessageformForm.lblSubMessage2.Text = "Step " & thisstep & " of " & MaxSteps
                         thisstep = thisstep + 1
@@ -202,7 +206,7 @@ Partial Module SpanInputCheck
                         FmwkSummaryComplete = True
                     End If
                 ElseIf CompSummaryComplete = False Then
-                    If FirstTitle = True Then
+                    If FirstTitle = True And MessageformForm IsNot Nothing Then
                         MessageformForm.lblSubMessage.Text = "Generating composite design results ....."
                         MessageformForm.lblSubMessage2.Text = "Step " & thisstep & " of " & MaxSteps
                         thisstep = thisstep + 1

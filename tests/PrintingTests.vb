@@ -243,6 +243,26 @@ Public Class PrintingTests
         Assert.Equal(1, PrintPageNo)
     End Sub
 
+    ' The input data report as page images, after the user has closed the status window: the
+    ' pages go on to the end.
+    <Fact>
+    Public Sub InputDataFile_GoesOnAfterTheStatusWindowIsClosed()
+        SpanScreen()
+        MessageformForm = New MessageForm
+        MessageformForm.Show()
+        MessageformForm.Close()
+        SummaryPrint = True : FmwkSummaryComplete = True : CompSummaryComplete = True : FmwkAuditPrint = False : CompAuditPrint = False
+        InputOnly = True : ThisCancel = False : PrintPageNoFile = 0 : InputDataComplete = False : PrintLineFile = 100 : ThisNewPage = False
+        For n = 1 To 10
+            If InputDataComplete Then Exit For
+            pdoc = New PrintDocument With {.PrintController = New PreviewPrintController}
+            AddHandler pdoc.PrintPage, AddressOf SpanInputCheck.pdoc_PrintPage
+            pdoc.Print()
+        Next
+        SummaryPrint = False
+        Assert.True(InputDataComplete)
+    End Sub
+
     <Fact>
     Public Sub InputDataReport_LandsOnThePrinterWithTheProjectsNumbers()
         Dim f = SpanScreen()
