@@ -89,7 +89,7 @@ Partial Module SpanInputCheck
         ' depending on if it the first, second etc
         ' page is being printed.
         If Not ThisNewPage Then
-            pdoc.PrinterSettings.DefaultPageSettings.Landscape = True
+            pdoc.DefaultPageSettings.Landscape = True
             With pdoc.DefaultPageSettings
                 PrinterPageHeight = (pdoc.DefaultPageSettings.PaperSize.Height) - (pdoc.DefaultPageSettings.Margins.Top) - (pdoc.DefaultPageSettings.Margins.Bottom)
                 PrinterPageWidth = (pdoc.DefaultPageSettings.PaperSize.Width) - (pdoc.DefaultPageSettings.Margins.Left) - (pdoc.DefaultPageSettings.Margins.Right)
@@ -98,7 +98,7 @@ Partial Module SpanInputCheck
             End With
             ' In landscape the paper's height gives the printable width and the top and left
             ' margins swap roles, so the values set just above are overwritten.
-            If pdoc.PrinterSettings.DefaultPageSettings.Landscape Then
+            If pdoc.DefaultPageSettings.Landscape Then
                 With pdoc.DefaultPageSettings
                     PrinterPageWidth = (.PaperSize.Height) - (.Margins.Top) - (.Margins.Bottom)
                     PrinterPageHeight = (.PaperSize.Width) - (.Margins.Left) - (.Margins.Right)
