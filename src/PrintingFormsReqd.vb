@@ -58,6 +58,7 @@ Partial Module PrintingFormsReqd
         Dim blankimage As Image = New Bitmap("C:\Ixtelio\JalroLia PointLoadVersionB0509\JalroLia.NET\CHP Slab 2.3AS.ico")
 
         Dim aGUID As GUID
+        ReDim aGUID.Data4(7)
 
         aGUID.Data1 = &H20400
         aGUID.Data4(0) = &HC0
