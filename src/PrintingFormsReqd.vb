@@ -55,7 +55,7 @@ Partial Module PrintingFormsReqd
         Dim iCreatePic As Int32
         Dim hInterimPic As Int32
 
-        Dim blankimage As Image = New Bitmap("C:\Ixtelio\JalroLia PointLoadVersionB0509\JalroLia.NET\CHP Slab 2.3AS.ico")
+        Dim blankimage As Image = Nothing
 
         Dim aGUID As GUID
         ReDim aGUID.Data4(7)

@@ -130,6 +130,15 @@ Public Class PrintingTests
         Next
     End Sub
 
+    ' A screen capture off the author's machine: no error messages (and no save).
+    <Fact>
+    Public Sub CaptureWindow_ShowsNoErrors()
+        Dim f As New Form
+        f.Show()
+        Assert.Empty(Dialogs.MessagesOf(Sub() PrintingFormsReqd.CaptureWindow(f.Handle.ToInt32(), True, 0, 0, f.ClientSize.Width, f.ClientSize.Height)))
+        f.Close()
+    End Sub
+
     <Fact>
     Public Sub PrintOptions_KeepsTheChoicesAndCancelPrintsNothing()
         PrinterOptions = New PrinterOptionsClass
