@@ -155,7 +155,7 @@ subvery_bad:
     Function CaptureClient(ByRef frmSrc As Form) As Image
         On Error GoTo subVERY_bad
 
-        CaptureClient = New Bitmap("C:\Ixtelio\JalroLia PointLoadVersionB0509\JalroLia.NET\CHP Slab 2.3AS.ico")
+        CaptureClient = CaptureWindow(frmSrc.Handle.ToInt32, True, 0, 0, frmSrc.ClientSize.Width, frmSrc.ClientSize.Height)
         Exit Function
 
         ' error stuff

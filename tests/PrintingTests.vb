@@ -130,12 +130,13 @@ Public Class PrintingTests
         Next
     End Sub
 
-    ' A screen capture off the author's machine: no error messages (and no save).
+    ' A screen capture on any machine: no error messages (and no save).
     <Fact>
-    Public Sub CaptureWindow_ShowsNoErrors()
+    Public Sub CaptureRoutines_ShowNoErrors()
         Dim f As New Form
         f.Show()
         Assert.Empty(Dialogs.MessagesOf(Sub() PrintingFormsReqd.CaptureWindow(f.Handle.ToInt32(), True, 0, 0, f.ClientSize.Width, f.ClientSize.Height)))
+        Assert.Empty(Dialogs.MessagesOf(Sub() PrintingFormsReqd.CaptureClient(f)))
         f.Close()
     End Sub
 
