@@ -13,8 +13,8 @@ Public Class MessageForm
     End Sub
 
     Private Sub MessageForm_FormClosing(ByVal sender As System.Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
-        ' Clearing the global reference makes SaveImage skip its status updates once the window is
-        ' closed.
+        ' Clearing the global reference makes SaveImage and the page handler skip their status updates
+        ' once the window is closed.
         MessageformForm = Nothing
         InitializeMessageForm = False
         Me.Cursor = Cursors.Arrow
