@@ -1687,9 +1687,9 @@ Partial Module FormworkCalculations
                     PhiIntEndCont = 1
                 End If
                 If n <= SpansInBlock(XCount) Then
-                    RThis = (NegMomLHS1(XCount, n) / NegMomAcc(n)) ^ 2 + (Vallow(n) / ShearCapStage1 * PhiIntEndCont) ^ 2
+                    RThis = (NegMomLHS1(XCount, n) / NegMomAcc(n)) ^ 2 + (Vallow(n) / (ShearCapStage1 * PhiIntEndCont)) ^ 2
                 Else
-                    RThis = (NegMomRHS1(XCount, n - 1) / NegMomAcc(n)) ^ 2 + (Vallow(n) / ShearCapStage1 * PhiIntEndCont) ^ 2
+                    RThis = (NegMomRHS1(XCount, n - 1) / NegMomAcc(n)) ^ 2 + (Vallow(n) / (ShearCapStage1 * PhiIntEndCont)) ^ 2
                 End If
                 MomVAllow(n) = RThis
                 msg = Int(RThis * 100 + 0.5) / 100
@@ -2185,9 +2185,9 @@ Partial Module FormworkCalculations
                 PhiIntEndCont = 1
             End If
             If n <= SpansInBlock(XCount) Then
-                RThis = (NegMomLHS2a(XCount, n) / NegMomAcc(n)) ^ 2 + (Vallow(n) / ShearCapStage2 * PhiIntEndCont) ^ 2
+                RThis = (NegMomLHS2a(XCount, n) / NegMomAcc(n)) ^ 2 + (Vallow(n) / (ShearCapStage2 * PhiIntEndCont)) ^ 2
             Else
-                RThis = (NegMomRHS2a(XCount, n - 1) / NegMomAcc(n)) ^ 2 + (Vallow(n) / ShearCapStage2 * PhiIntEndCont) ^ 2
+                RThis = (NegMomRHS2a(XCount, n - 1) / NegMomAcc(n)) ^ 2 + (Vallow(n) / (ShearCapStage2 * PhiIntEndCont)) ^ 2
             End If
             MomVAllow(n) = RThis
             msg = Int(RThis * 100 + 0.5) / 100
@@ -2620,9 +2620,9 @@ Partial Module FormworkCalculations
                     PhiIntEndCont = 1
                 End If
                 If n <= SpansInBlock(XCount) Then
-                    RThis = (NegMomLHS2b(XCount, n) / NegMomAcc(n)) ^ 2 + (Vallow(n) / ShearCapStage2 * PhiIntEndCont) ^ 2
+                    RThis = (NegMomLHS2b(XCount, n) / NegMomAcc(n)) ^ 2 + (Vallow(n) / (ShearCapStage2 * PhiIntEndCont)) ^ 2
                 Else
-                    RThis = (NegMomRHS2b(XCount, n - 1) / NegMomAcc(n)) ^ 2 + (Vallow(n) / ShearCapStage2 * PhiIntEndCont) ^ 2
+                    RThis = (NegMomRHS2b(XCount, n - 1) / NegMomAcc(n)) ^ 2 + (Vallow(n) / (ShearCapStage2 * PhiIntEndCont)) ^ 2
                 End If
                 MomVAllow(n) = RThis
                 msg = Int(RThis * 100 + 0.5) / 100
@@ -4239,9 +4239,9 @@ ErrorHandler:
                     PhiIntEndCont = 1
                 End If
                 If n <= SpansInBlock(XCount) Then
-                    RThis = (NegMomLHS1(XCount, n) / NegMomAcc(n)) ^ 2 + (Vallow(n) / ShearCapStage1 * PhiIntEndCont) ^ 2
+                    RThis = (NegMomLHS1(XCount, n) / NegMomAcc(n)) ^ 2 + (Vallow(n) / (ShearCapStage1 * PhiIntEndCont)) ^ 2
                 Else
-                    RThis = (NegMomRHS1(XCount, n - 1) / NegMomAcc(n)) ^ 2 + (Vallow(n) / ShearCapStage1 * PhiIntEndCont) ^ 2
+                    RThis = (NegMomRHS1(XCount, n - 1) / NegMomAcc(n)) ^ 2 + (Vallow(n) / (ShearCapStage1 * PhiIntEndCont)) ^ 2
                 End If
                 MomVAllow(n) = RThis
                 msg = Int(RThis * 100 + 0.5) / 100
@@ -4707,9 +4707,9 @@ ErrorHandler:
                 PhiIntEndCont = 1
             End If
             If n <= SpansInBlock(XCount) Then
-                RThis = (NegMomLHS2a(XCount, n) / NegMomAcc(n)) ^ 2 + (Vallow(n) / ShearCapStage2 * PhiIntEndCont) ^ 2
+                RThis = (NegMomLHS2a(XCount, n) / NegMomAcc(n)) ^ 2 + (Vallow(n) / (ShearCapStage2 * PhiIntEndCont)) ^ 2
             Else
-                RThis = (NegMomRHS2a(XCount, n - 1) / NegMomAcc(n)) ^ 2 + (Vallow(n) / ShearCapStage2 * PhiIntEndCont) ^ 2
+                RThis = (NegMomRHS2a(XCount, n - 1) / NegMomAcc(n)) ^ 2 + (Vallow(n) / (ShearCapStage2 * PhiIntEndCont)) ^ 2
             End If
             MomVAllow(n) = RThis
             msg = Int(RThis * 100 + 0.5) / 100
@@ -5128,9 +5128,9 @@ ErrorHandler:
                     PhiIntEndCont = 1
                 End If
                 If n <= SpansInBlock(XCount) Then
-                    RThis = (NegMomLHS2b(XCount, n) / NegMomAcc(n)) ^ 2 + (Vallow(n) / ShearCapStage2 * PhiIntEndCont) ^ 2
+                    RThis = (NegMomLHS2b(XCount, n) / NegMomAcc(n)) ^ 2 + (Vallow(n) / (ShearCapStage2 * PhiIntEndCont)) ^ 2
                 Else
-                    RThis = (NegMomRHS2b(XCount, n - 1) / NegMomAcc(n)) ^ 2 + (Vallow(n) / ShearCapStage2 * PhiIntEndCont) ^ 2
+                    RThis = (NegMomRHS2b(XCount, n - 1) / NegMomAcc(n)) ^ 2 + (Vallow(n) / (ShearCapStage2 * PhiIntEndCont)) ^ 2
                 End If
                 MomVAllow(n) = RThis
                 msg = Int(RThis * 100 + 0.5) / 100
