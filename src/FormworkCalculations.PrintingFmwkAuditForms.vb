@@ -2160,8 +2160,13 @@ Partial Module FormworkCalculations
         CheckPageNewFmwk()
         Printer.Write("OK?")
         For n = 1 To SpansInBlock(XCount) + 1
+            If IntEndContinuity = 1 And HPPlusExtra = 1 And BlockSupIntEndCont(XCount, n) = 1 Then
+                PhiIntEndCont = 0.85
+            Else
+                PhiIntEndCont = 1
+            End If
             RThis = Vallow(n)
-            If RThis <= ShearCapStage2 Then
+            If RThis <= ShearCapStage2 * PhiIntEndCont Then
                 msg = "OK"
             Else
                 Printer.FontBold = True
@@ -2595,8 +2600,13 @@ Partial Module FormworkCalculations
             CheckPageNewFmwk()
             Printer.Write("OK?")
             For n = 1 To SpansInBlock(XCount) + 1
+                If IntEndContinuity = 1 And HPPlusExtra = 1 And BlockSupIntEndCont(XCount, n) = 1 Then
+                    PhiIntEndCont = 0.85
+                Else
+                    PhiIntEndCont = 1
+                End If
                 RThis = Vallow(n)
-                If RThis <= ShearCapStage2 Then
+                If RThis <= ShearCapStage2 * PhiIntEndCont Then
                     msg = "OK"
                 Else
                     Printer.FontBold = True
@@ -4682,8 +4692,13 @@ ErrorHandler:
         If AuditFilePageFull(sender, e) Then Exit Sub
         AuditFileWrite(e, "OK?")
         For n = 1 To SpansInBlock(XCount) + 1
+            If IntEndContinuity = 1 And HPPlusExtra = 1 And BlockSupIntEndCont(XCount, n) = 1 Then
+                PhiIntEndCont = 0.85
+            Else
+                PhiIntEndCont = 1
+            End If
             RThis = Vallow(n)
-            If RThis <= ShearCapStage2 Then
+            If RThis <= ShearCapStage2 * PhiIntEndCont Then
                 msg = "OK"
             Else
                 AuditFileBold = True
@@ -5103,8 +5118,13 @@ ErrorHandler:
             If AuditFilePageFull(sender, e) Then Exit Sub
             AuditFileWrite(e, "OK?")
             For n = 1 To SpansInBlock(XCount) + 1
+                If IntEndContinuity = 1 And HPPlusExtra = 1 And BlockSupIntEndCont(XCount, n) = 1 Then
+                    PhiIntEndCont = 0.85
+                Else
+                    PhiIntEndCont = 1
+                End If
                 RThis = Vallow(n)
-                If RThis <= ShearCapStage2 Then
+                If RThis <= ShearCapStage2 * PhiIntEndCont Then
                     msg = "OK"
                 Else
                     AuditFileBold = True

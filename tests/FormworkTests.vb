@@ -193,4 +193,41 @@ Public Class FormworkTests
         Assert.True(SpanInformationForm.Visible)
         Assert.Empty(Application.OpenForms.OfType(Of FmwkModeResultsSummary))
     End Sub
+    ' Three 3800 spans, the decking ending at support 3 with 10 typed on each side (the span
+    ' screen stores -10), every pan fixed and semi-continuity chosen: support 3 takes 0.85 of the
+    ' capacities. The audit checks each shear against the capacity printed above it, and its
+    ' interaction constant there is the one the design screen shows.
+    <Fact>
+    Public Sub AuditShearRowsUseTheReducedCapacityAtASemiContinuousSupport()
+        NewProject(Sub()
+                       BMT = 0.75
+                       For n = 0 To 4 : SlabDepth(n) = 240 : SpanLength(n) = 3800 : Next
+                       RHSDeckOverhang(2) = -10 : LHSDeckOverhang(3) = -10
+                       SpanInformationForm.SpanInformationFormClosing()
+                   End Sub)
+        FormworkInputForm.cmbPansFixed.SelectedIndex = 0
+        FormworkInputForm.cmbHPPlusExtra.SelectedIndex = 0
+        Calc()
+        Dim s = Summary()
+        Dim lines = PrintingTests.PrintedText(Sub()
+                                                  s.FmwkSummary.CurrentCell = s.FmwkSummary.Rows(0).Cells(0)
+                                                  s.SeeDetail.PerformClick()
+                                                  Application.DoEvents()
+                                                  FormworkAnalOutputForm.toolAudit.PerformClick()
+                                              End Sub).Split(ChrW(10)).Select(Function(l) l.Trim()).ToList()
+        Dim cells = Function(label As String, from As Integer) Text.RegularExpressions.Regex.Matches(lines.Skip(from).First(Function(l) l.StartsWith(label)).Substring(label.Length), "NOT OK|OK|[\d.]+").Cast(Of Text.RegularExpressions.Match).Select(Function(m) m.Value).ToList()
+        MessagesOf(Sub() FormworkAnalOutputForm.FmwkDesign.PerformClick())
+        Dim d = FormworkDesignForm
+        Dim shown = {d.txtMomShear1(3).Text, d.txtMomShear2a(3).Text, d.txtMomShear2b(3).Text}
+        Dim rows = Enumerable.Range(0, lines.Count).Where(Function(i) lines(i).StartsWith("Maximum Shear (V*)")).ToList()
+        Assert.Equal(3, rows.Count) ' stages I, IIa and IIb
+        For k = 0 To 2
+            Dim capAt = lines.FindIndex(rows(k), Function(l) l.StartsWith("Shear capacity (Vcap)"))
+            Dim v = cells("Maximum Shear (V*) (kN/m)", rows(k)), cap = cells("Shear capacity (Vcap) (kN/m)", capAt), ok = cells("OK?", capAt)
+            For c = 0 To 3
+                Assert.Equal(If(CDbl(v(c)) <= CDbl(cap(c)), "OK", "NOT OK"), ok(c))
+            Next
+            Assert.Equal(CDbl(shown(k)), CDbl(cells("(Mn*/Mncap)^2 + (V*/Vcap)^2 =", rows(k))(2)))
+        Next
+    End Sub
 End Class
