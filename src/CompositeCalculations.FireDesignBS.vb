@@ -899,6 +899,9 @@ RHS1:
                         AstPosFire(n) = (alpha2(n) * ConcStrength(n) * 1000 * x3 - PosReoStrength(n) * PosReoArea(n) * x1) / (x1 * FERStrength(n))
 
                         Deff = (PosReoStrength(n) * PosReoArea(n) * PosReoEffDepth(n) + FERStrength(n) * AstPosFire(n) * Temperature2) / (PosReoStrength(n) * PosReoArea(n) + FERStrength(n) * AstPosFire(n))
+                        ' cb, the reaction above, now takes the stress block's depth ratio, as x
+                        ' in FireDesignAS: x3 above 0.4 * Deff * cb means ku is above 0.4.
+                        cb = 0.85 - 0.007 * (ConcStrength(n) - 28)
                         ' Exit Sub leaves the whole routine here, not just this span. Spans after
                         ' n are not recalculated and keep whatever values they held before.
                         If x3 > 0.4 * Deff * cb Then

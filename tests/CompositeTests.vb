@@ -496,4 +496,22 @@ Public Class CompositeTests
         Assert.NotEqual("old", IO.File.ReadAllText(IO.Path.Combine(dir, "OldPg1.bmp")).Substring(0, 3))
     End Sub
 
+    ' The BS fire design, on the designed project's figures, of spans with bottom bars: under the
+    ' heavier load the neutral axis lies deeper than 0.4 of the depth and span 1 is flagged; under
+    ' the lighter one nothing is.
+    <Fact>
+    Public Sub FireDesignBSFlagsADeepNeutralAxis()
+        For Each q In {3, 10}
+            NewProject(False)
+            FireResPeriod = 60
+            For n = 0 To 3 : SpanLength(n) = 6000 : ImposedLoad(n) = q : PosReoArea(n) = 200 : PosReoEffDepth(n) = 80 : PosReoEffLHS(n) = 0 : PosReoEffRHS(n) = 0 : PosReoStrength(n) = 500 : Next
+            Calculate()
+            CompAnalOutputForm.CompDesignButton.PerformClick()
+            Msgs.Clear()
+            GetType(CompositeCalculations).GetMethod("FireDesignBS", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Static).Invoke(Nothing, Nothing)
+            Assert.Equal(q = 10, Msgs.Contains("Error in fire design calculations, ku>0.4"))
+            Assert.Equal(q = 10, CSng(Arr("AstPosFire")(1)) = -1000)
+        Next
+    End Sub
+
 End Class
