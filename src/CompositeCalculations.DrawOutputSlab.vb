@@ -279,8 +279,8 @@ Partial Module CompositeCalculations
                     ScaleDrawHeight = 500 * heightfac / MaximumPositive
                 End If
 
-                If MaximumPositive = 0 Or (Maximum * ScaleDrawHeight > 500 * heightfac) Then
-                    ScaleDrawHeight = 500 * heightfac / (Maximum)
+                If MaximumPositive = 0 Or (Math.Abs(Maximum) * ScaleDrawHeight > 500 * heightfac) Then
+                    ScaleDrawHeight = 500 * heightfac / Math.Abs(Maximum)
                 End If
                 ' Maximum dead-load-factor patterns; each one restarts at the same x origin as the
                 ' deck line.
