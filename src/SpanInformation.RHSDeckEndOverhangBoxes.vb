@@ -61,6 +61,7 @@ Partial Public Class SpanInformation
                         ' An empty box marks the right side invalid and clears the preview until a
                         ' value is given.
                         RHSDeckOverhang(index) = txtRHSDeckOverhang(index).Text
+                        If index < NoofSpans And RHSDeckOverhang(index) > 0 Then RHSDeckOverhang(index) = RHSDeckOverhang(index) * -1
                     ElseIf Len(txtRHSDeckOverhang(index).Text) = 0 Then
                         RHSValid = False
                         Picture1.Image = Nothing
@@ -72,6 +73,7 @@ Partial Public Class SpanInformation
                     txtLHSDeckOverhang(index + 1).Visible = True
                     If Len(txtLHSDeckOverhang(index + 1).Text) > 0 Then
                         LHSDeckOverhang(index + 1) = txtLHSDeckOverhang(index + 1).Text
+                        If LHSDeckOverhang(index + 1) > 0 Then LHSDeckOverhang(index + 1) = LHSDeckOverhang(index + 1) * -1
                     ElseIf Len(txtLHSDeckOverhang(index + 1).Text) = 0 Then
                         LHSValid = False
                         Picture1.Image = Nothing

@@ -202,6 +202,18 @@ Public Class SpanTests
         Assert.DoesNotContain("Please contact Obsatra Building Products for advice. The project data will now be saved.", Shown)
     End Sub
 
+    ' A deck end set to No and back to YES keeps the inner overhangs stored negative, as typed.
+    <Fact>
+    Public Sub DeckEndBackToYes_KeepsTheInnerOverhangsNegative()
+        Dim f = ThreeSpans()
+        Enter(f.txtRHSDeckEnd(1), "YES")
+        Enter(f.txtRHSDeckOverhang(1), "15")
+        Enter(f.txtLHSDeckOverhang(2), "15")
+        Enter(f.txtRHSDeckEnd(1), "No")
+        Enter(f.txtRHSDeckEnd(1), "YES")
+        Assert.Equal({-15.0F, -15.0F}, {RHSDeckOverhang(1), LHSDeckOverhang(2)})
+    End Sub
+
     ' A depth of 90 to 100 with a decimal part lies within the 90 to 1000 the message names.
     <Fact>
     Public Sub SlabDepthOf95Point5_IsKept()
