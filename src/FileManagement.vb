@@ -46,12 +46,12 @@ Module FileManagement
             If ProjectPath = "" Then
                 UserAction = SpanInformationForm.SavingProjectsSave.ShowDialog
                 ' A DialogResult of 2 is Cancel, so nothing is written.
-                If UserAction = 2 Then Exit Sub
+                If UserAction = 2 Then Cancelled = 1 : Exit Sub
                 ProjectPath = SpanInformationForm.SavingProjectsSave.FileName
             Else
                 If Save_Or_SaveAs = "SaveAs" Then
                     UserAction = SpanInformationForm.SavingProjectsSave.ShowDialog
-                    If UserAction = 2 Then Exit Sub
+                    If UserAction = 2 Then Cancelled = 1 : Exit Sub
                     ProjectPath = SpanInformationForm.SavingProjectsSave.FileName
                 End If
             End If

@@ -304,11 +304,9 @@ EventExitSub:
                 SavingProjectsOpen.Title = "Saving a Obsatra JalroLia® Slab Design Project"
                 SaveProject()
             Loop
-            If msg = vbNo Or Cancelled = 1 Then
+            ' Cancel, or a cancelled save, leaves the current project open and unchanged.
+            If msg = vbCancel Or Cancelled = 1 Then
                 Cancelled = 0
-            End If
-            ' Cancel leaves the current project open and unchanged.
-            If msg = vbCancel Then
                 Exit Sub
             End If
         End If

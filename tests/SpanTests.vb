@@ -214,6 +214,24 @@ Public Class SpanTests
         Assert.Equal({-15.0F, -15.0F}, {RHSDeckOverhang(1), LHSDeckOverhang(2)})
     End Sub
 
+    ' Yes to saving, then Cancel in the save dialog: New keeps the project open.
+    <Fact>
+    Public Sub CancelledSaveOnNew_KeepsTheProject()
+        Dim f = ThreeSpans()
+        FileManagement.ProjectPath = ""
+        Closer.Stop()
+        Dim saveDialogs = 0
+        Dim cancel = Sub(d As Form)
+                         saveDialogs += 1
+                         ' a dialog that keeps coming back is let go, so the run ends
+                         If saveDialogs > 1 Then FileManagement.Cancelled = 1
+                         d.Controls.OfType(Of Button)().First(Function(b) b.Text = "Cancel").PerformClick()
+                     End Sub
+        Dialogs.MessagesOf(Sub() f.toolNew1_Click(Nothing, EventArgs.Empty), cancel, DialogResult.Yes)
+        Assert.Equal({"3", "4000"}, {f.txtNoofSpans.Text, f.txtSpanLength(1).Text})
+        Assert.Equal(1, saveDialogs)
+    End Sub
+
     ' A depth of 90 to 100 with a decimal part lies within the 90 to 1000 the message names.
     <Fact>
     Public Sub SlabDepthOf95Point5_IsKept()
