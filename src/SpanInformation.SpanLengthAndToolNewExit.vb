@@ -351,8 +351,11 @@ ErrorHandler:
                 CommonDialog1Open.Title = "Saving a Obsatra JalroLia® Slab Design Project"
                 lblSave.Visible = True
                 Refresh()
+                Cancelled = 0
                 SaveProject()
                 lblSave.Visible = False
+                ' A cancelled or failed save keeps the program and the project open.
+                If Cancelled = 1 Or ProjectSaved = 0 Then Exit Sub
                 ExitProgram = 1
                 Application.Exit()
             ElseIf msg = CStr(vbCancel) Then

@@ -214,9 +214,9 @@ Public Class SpanTests
         Assert.Equal({-15.0F, -15.0F}, {RHSDeckOverhang(1), LHSDeckOverhang(2)})
     End Sub
 
-    ' Yes to saving, then Cancel in the save dialog: New keeps the project open.
+    ' Yes to saving, then Cancel in the save dialog: New and Exit keep the project open.
     <Fact>
-    Public Sub CancelledSaveOnNew_KeepsTheProject()
+    Public Sub CancelledSaveOnNewAndExit_KeepsTheProject()
         Dim f = ThreeSpans()
         FileManagement.ProjectPath = ""
         Closer.Stop()
@@ -229,7 +229,13 @@ Public Class SpanTests
                      End Sub
         Dialogs.MessagesOf(Sub() f.toolNew1_Click(Nothing, EventArgs.Empty), cancel, DialogResult.Yes)
         Assert.Equal({"3", "4000"}, {f.txtNoofSpans.Text, f.txtSpanLength(1).Text})
-        Assert.Equal(1, saveDialogs)
+        Dialogs.MessagesOf(Sub() f.ToolExit.PerformClick(), cancel, DialogResult.Yes)
+        Assert.Equal(2, saveDialogs)
+        Assert.False(f.IsDisposed)
+        ' A save that fails (no project name) keeps it open too.
+        ProjectName = ""
+        Assert.Contains("Enter a project name before saving", Dialogs.MessagesOf(Sub() f.ToolExit.PerformClick(), cancel, DialogResult.Yes))
+        Assert.False(f.IsDisposed)
     End Sub
 
     ' A depth of 90 to 100 with a decimal part lies within the 90 to 1000 the message names.
