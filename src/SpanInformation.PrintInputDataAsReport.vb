@@ -373,9 +373,12 @@ PrintError:
                 lblSave.Visible = True
                 Me.Refresh()
 
+                Cancelled = 0
                 SaveProject()
 
                 lblSave.Visible = False
+                ' A cancelled or failed save keeps the form open, as Exit does.
+                If Cancelled = 1 Or ProjectSaved = 0 Then e.Cancel = True
                 ExitProgram = 1
             ElseIf Msg = CStr(vbCancel) Then
                 ' Cancel keeps the form open.

@@ -236,6 +236,9 @@ Public Class SpanTests
         ProjectName = ""
         Assert.Contains("Enter a project name before saving", Dialogs.MessagesOf(Sub() f.ToolExit.PerformClick(), cancel, DialogResult.Yes))
         Assert.False(f.IsDisposed)
+        ' So does the window's close box.
+        Assert.Contains("Enter a project name before saving", Dialogs.MessagesOf(Sub() f.Close(), cancel, DialogResult.Yes))
+        Assert.False(f.IsDisposed)
     End Sub
 
     ' A depth of 90 to 100 with a decimal part lies within the 90 to 1000 the message names.
