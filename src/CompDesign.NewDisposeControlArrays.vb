@@ -5,8 +5,8 @@ Partial Public Class CompDesign
     Public Sub New()
         MyBase.New()
         ' InitializeComponent runs only while the shared Common.InitializeCompDesign flag is
-        ' False. After the first instance is built, later instances skip it and get no designer
-        ' controls.
+        ' False. Its callers clear the flag before each New CompDesign, and FormClosing and the
+        ' Back buttons clear it again, so each new form builds its controls.
         If Not Common.InitializeCompDesign Then
             InitializeComponent()
             ' The flag is set only after InitializeComponent returns, so if it throws, the next
