@@ -27,11 +27,14 @@ Module FileManagement
     Public Sub SaveProject()
         On Error GoTo ErrHandler
 
+        ' A refusal ends the callers' save loops, as a cancelled dialog does.
         If SpanInputCheck.ProjectName = "" Then
             SpanInputCheck.msg = MsgBox("Enter a project name before saving", MsgBoxStyle.OkOnly, "Obsatra JalroLia® Slab Designer™")
+            Cancelled = 1
             Exit Sub
         ElseIf SpanInputCheck.NoofSpans = 0 Then
             SpanInputCheck.msg = MsgBox("There must be more than 1 span before saving", MsgBoxStyle.OkOnly, "Obsatra JalroLia® Slab Designer™")
+            Cancelled = 1
             Exit Sub
         End If
 

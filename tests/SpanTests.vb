@@ -241,6 +241,22 @@ Public Class SpanTests
         Assert.False(f.IsDisposed)
     End Sub
 
+    ' Yes to saving a named project that has no spans yet: New says why once and keeps the name.
+    <Fact>
+    Public Sub NewWithoutSpans_SaysWhyOnceAndKeepsTheProject()
+        Dim f = SpanScreen()
+        Enter(f.txtProjectName, "NoSpans")
+        f.txtNoofSpans.Focus()
+        Closer.Stop()
+        Dim breaker As New Timer With {.Interval = 3000}
+        AddHandler breaker.Tick, Sub() FileManagement.Cancelled = 1 ' ends a save loop that never would
+        breaker.Start()
+        Dim texts = Dialogs.MessagesOf(Sub() f.toolNew1_Click(Nothing, EventArgs.Empty), Nothing, DialogResult.Yes)
+        breaker.Dispose()
+        Assert.Equal(1, texts.Where(Function(t) t.StartsWith("There must be")).Count())
+        Assert.Equal("NoSpans", f.txtProjectName.Text)
+    End Sub
+
     ' A depth of 90 to 100 with a decimal part lies within the 90 to 1000 the message names.
     <Fact>
     Public Sub SlabDepthOf95Point5_IsKept()
