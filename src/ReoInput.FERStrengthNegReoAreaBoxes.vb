@@ -45,9 +45,9 @@ Partial Public Class ReoInput
                     ' typing.
                     If Len(txtFERStrength(Index).Text) >= 3 Then
                         If txtFERStrength(Index).Text <> "." And FERStrength(Index) >= 300 And FERStrength(Index) <= 550 Then
-                            ' Every in-range keystroke overwrites OldValue, so Validating compares
-                            ' against the last in-range text, not only the value on entry.
-                            OldValue = txtFERStrength(Index).Text
+                            ' While span 1 still copies, every in-range keystroke overwrites
+                            ' OldValue; after that Validating compares against the value on entry.
+                            If NoFERStrengthChange = 0 Then OldValue = txtFERStrength(Index).Text
 
                             ' The copy happens once, because the flag is set straight after.
                             ' Typing "450.5" copies "450", and later keystrokes stay in span 1.

@@ -197,4 +197,29 @@ Public Class ReoPointLoadTests
         Assert.Empty(Dialogs.MessagesOf(Sub() f.BackToComposite.PerformClick()))
         CloseComposite()
     End Sub
+
+    ' Span 1's fire reo strength and support 2's negative area, changed after their first entry,
+    ' ask on leaving whether all spans change.
+    <Fact>
+    Public Sub ChangedSpan1FireStrengthAndSupport2AreaAskToChangeAllSpans()
+        NewProject()
+        NoofSpans = 3 : FireResPeriod = 60
+        Dim f = OpenReo()
+        f.txtNegReoArea(2).Focus()
+        f.txtNegReoArea(2).Text = "300"
+        f.txtFERStrength(1).Focus()
+        Dim messages = Dialogs.MessagesOf(Sub()
+                                              For Each typed In {"4", "45", "450"} : f.txtFERStrength(1).Text = typed : Next
+                                              f.txtNegReoArea(2).Focus()
+                                              For Each typed In {"2", "25", "250"} : f.txtNegReoArea(2).Text = typed : Next
+                                              f.txtFERStrength(1).Focus()
+                                          End Sub, answer:=DialogResult.Yes)
+        Dim copied = {f.txtFERStrength(3).Text, f.txtNegReoArea(3).Text}
+        f.txtNegReoCentre(2).Text = "30" : f.txtNegReoEffLHS(2).Text = "800" : f.txtNegReoEffRHS(2).Text = "800"
+        Dialogs.MessagesOf(Sub() f.BackToComposite.PerformClick())
+        CloseComposite()
+        Assert.Null(ReoInputForm)
+        Assert.Equal({"Do you want all fire reo strengths to change?", "Do you want all areas of negative reinforcement to change?"}, messages)
+        Assert.Equal({"450", "250"}, copied)
+    End Sub
 End Class
