@@ -54,8 +54,8 @@ Partial Public Class CompositeInput
                     frmPointLine.Visible = False
                 End If
                 ' Span 1 fills every other span only while the flag is 0 and ExistingProjectComp
-                ' is 0. After one copy the flag becomes 1, and later edits to span 1 are offered
-                ' for copying in the Validating handler instead.
+                ' is 0. Validating sets the flag when span 1 is left with a value, and later edits
+                ' to span 1 are offered for copying there instead.
                 If Index = 1 And NoSlabDefLimitChange = 0 And ExistingProjectComp = 0 Then
                     For a = 2 To NoofSpans
                         SlabDefLimit(a) = CSng(txtSlabDefLimit(1).Text)
@@ -63,7 +63,6 @@ Partial Public Class CompositeInput
                         ' Index is above 1, that call never copies any further.
                         txtSlabDefLimit(a).Text = txtSlabDefLimit(1).Text
                     Next a
-                    NoSlabDefLimitChange = 1
                 End If
             Else
                 msg = MsgBox("Value must be between 1 and 1000", MsgBoxStyle.OkOnly, "Obsatra JalroLia® Slab Designer™")

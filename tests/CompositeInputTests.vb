@@ -100,4 +100,17 @@ Public Class CompositeInputTests
                                End Sub)
         Assert.Equal({"Check superimposed dead loads"}, shown.ToArray())
     End Sub
+
+    ' A deflection limit typed key by key into span 1 goes whole to the other spans.
+    <Fact>
+    Public Sub Span1DeflectionLimitTypedKeyByKeyGoesWholeToTheOtherSpans()
+        Dim copied As String() = Nothing
+        MessagesOf(Sub()
+                       Dim f = OpenScreen()
+                       For Each typed In {"3", "30", "300"} : f.txtSlabDefLimit(1).Text = typed : Next
+                       copied = {f.txtSlabDefLimit(2).Text, f.txtSlabDefLimit(3).Text, CStr(SlabDefLimit(3))}
+                       CloseScreen(f)
+                   End Sub)
+        Assert.Equal({"300", "300", "300"}, copied)
+    End Sub
 End Class
