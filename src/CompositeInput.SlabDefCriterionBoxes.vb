@@ -200,12 +200,12 @@ ErrLabel:
                 If SpanInputCheck.FormStartCompInput = 1 And txtSlabDefLimit(Indexvariable).Text = "" Then 'form first time filled
                     ' The default limit for Incremental is 500, under the same first-fill,
                     ' empty-box rule.
-                    txtSlabDefLimit(Indexvariable).Text = "500"
+                    SpanInputCheck.SlabDefLimit(Indexvariable) = 500
                 End If
 
                 If SpanInputCheck.FormStartCompInput = 1 And txtSlabDefLimit(Indexvariable).Text = "" Then 'form first time filled
 
-                    SpanInputCheck.SlabDefLimit(Indexvariable) = 500
+                    txtSlabDefLimit(Indexvariable).Text = "500"
                 End If
                 ' Unlike Total, the Incremental copy also requires ExistingProjectComp to be 0.
                 If Indexvariable = 1 And NoSlabDefCriterionChange = 0 And ExistingProjectComp = 0 Then
