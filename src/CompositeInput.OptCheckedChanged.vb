@@ -237,8 +237,8 @@ optCheckedErr:
 			On Error GoTo optCheckedErr
 
 			' The mapping is inverted: index 0 sets DeckIncluded = 1.
-			If cmbShrinkFireReo.SelectedIndex = 0 Then DeckIncluded = 1
-			If cmbShrinkFireReo.SelectedIndex = 1 Then DeckIncluded = 0
+			If cmbDeckFireReo.SelectedIndex = 0 Then DeckIncluded = 1
+			If cmbDeckFireReo.SelectedIndex = 1 Then DeckIncluded = 0
 		End If
 		Exit Sub
 optCheckedErr:
