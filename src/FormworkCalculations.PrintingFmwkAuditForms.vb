@@ -1473,11 +1473,11 @@ Partial Module FormworkCalculations
                         RThis = ReacCapIntStage1 * PhiIntEndCont + XPosThis * PhiIntEndCont * RIntAcc
                     End If
                     ' Attachment on every span: the increment is added here because the
-                    ' recomputation above discarded the one added at the top. Support 1 takes
-                    ' REndAcc when it has bearing. Every other support, including the last, takes
-                    ' RIntAcc here.
+                    ' recomputation above discarded the one added at the top. Support 1 and the
+                    ' last support take REndAcc when they have bearing, as in Stage II. Every
+                    ' other support takes RIntAcc here.
                     If RibAttach = 1 And (HPPlusEnds = 0 Or HPPlusEnds = 1 And HPPlusAllSpans(XCount) = 1) Then
-                        If n = 1 Then
+                        If n = 1 Or n = SpansInBlock(XCount) + 1 Then
                             If BlockBearing(XCount, n) < 1 Then
                                 RThis = 0.001
                             Else
@@ -4058,7 +4058,7 @@ ErrorHandler:
                         RThis = ReacCapIntStage1 * PhiIntEndCont + XPosThis * PhiIntEndCont * RIntAcc
                     End If
                     If RibAttach = 1 And (HPPlusEnds = 0 Or HPPlusEnds = 1 And HPPlusAllSpans(XCount) = 1) Then
-                        If n = 1 Then
+                        If n = 1 Or n = SpansInBlock(XCount) + 1 Then
                             If BlockBearing(XCount, n) < 1 Then
                                 RThis = 0.001
                             Else

@@ -230,4 +230,26 @@ Public Class FormworkTests
             Assert.Equal(CDbl(shown(k)), CDbl(cells("(Mn*/Mncap)^2 + (V*/Vcap)^2 =", rows(k))(2)))
         Next
     End Sub
+
+    ' Rib attachment on every span: the audit's stage I reaction capacity at block 1's last
+    ' support (3, where the decking ends) takes the end increment, as the design screen does.
+    <Fact>
+    Public Sub AuditStageIReactionAtABlocksLastSupportTakesTheEndIncrement()
+        NewProject(Sub()
+                       RibAttach = 1 : REndAcc = 6.85 : RIntAcc = 19.55 ' as the span screen sets them
+                   End Sub)
+        Calc()
+        Dim s = Summary()
+        Dim row = PrintingTests.PrintedText(Sub()
+                                                s.FmwkSummary.CurrentCell = s.FmwkSummary.Rows(0).Cells(0)
+                                                s.SeeDetail.PerformClick()
+                                                Application.DoEvents()
+                                                FormworkAnalOutputForm.toolAudit.PerformClick()
+                                            End Sub).Split(ChrW(10)).Select(Function(l) l.Trim()).First(Function(l) l.StartsWith("Reaction capacity (Rcap) (kN/m)"))
+        MessagesOf(Sub() FormworkAnalOutputForm.FmwkDesign.PerformClick())
+        Dim caps = Text.RegularExpressions.Regex.Matches(row.Substring(31), "[\d.]+").Cast(Of Text.RegularExpressions.Match).Select(Function(m) CDbl(m.Value)).ToList()
+        Assert.Equal(3, caps.Count)
+        Assert.Equal(CDbl(FormworkDesignForm.txtReactCap1(1).Text), caps(0))
+        Assert.Equal(CDbl(FormworkDesignForm.txtReactCap1(3).Text), caps(2))
+    End Sub
 End Class
