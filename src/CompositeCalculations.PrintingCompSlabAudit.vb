@@ -74,14 +74,12 @@ Partial Module CompositeCalculations
         MessageformForm.Width = MessageformForm.Panel1.Width
         System.Windows.Forms.Application.DoEvents()
         ' thisform is used only to centre the message form and to set the wait cursor.
-        ' CompDesignForm takes priority. CompAnalOutputForm is considered only when CompDesignForm
-        ' is Nothing, not when it is merely hidden.
+        ' A visible CompDesignForm takes priority. CompAnalOutputForm is considered when
+        ' CompDesignForm is Nothing or hidden.
         Dim thisform
         thisform = New System.Object
-        If Not CompDesignForm Is Nothing Then
-            If CompDesignForm.Visible = True Then
-                thisform = CompDesignForm
-            End If
+        If Not CompDesignForm Is Nothing AndAlso CompDesignForm.Visible = True Then
+            thisform = CompDesignForm
         Else
             If Not CompAnalOutputForm Is Nothing Then
                 If CompAnalOutputForm.Visible = True Then
@@ -2780,10 +2778,8 @@ Err1:
             System.Windows.Forms.Application.DoEvents()
             Dim thisform
             thisform = New System.Object
-            If Not CompDesignForm Is Nothing Then
-                If CompDesignForm.Visible = True Then
-                    thisform = CompDesignForm
-                End If
+            If Not CompDesignForm Is Nothing AndAlso CompDesignForm.Visible = True Then
+                thisform = CompDesignForm
             Else
                 If Not CompAnalOutputForm Is Nothing Then
                     If CompAnalOutputForm.Visible = True Then

@@ -441,6 +441,17 @@ Public Class PrintingTests
         Assert.DoesNotContain("COMPOSITE SLAB DATA", without)
     End Sub
 
+    ' A design form that is made but hidden leaves the audit's wait window to the results screen.
+    <Fact>
+    Public Sub CompositeAudit_GoesOnWhileADesignFormIsHidden()
+        Dim f = CompositeDesign()
+        InitializeCompDesign = False
+        CompDesignForm = New CompDesign
+        Dim audit = PrintedText(Sub() f.toolAudit.PerformClick())
+        CompDesignForm.Close() : CompDesignForm = Nothing
+        Assert.Contains("END OF COMPOSITE SLAB DESIGN AUDIT TRAIL", audit)
+    End Sub
+
     <Fact>
     Public Sub CompositeAuditFileForm_GoesOnPageByPageToTheEnd()
         CompositeDesign()
