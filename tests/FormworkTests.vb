@@ -47,6 +47,17 @@ Public Class FormworkTests
         Return Application.OpenForms.OfType(Of FmwkModeResultsSummary).Single()
     End Function
 
+    ' Block 1's audit, printed from its detail screen, a trimmed line each.
+    Private Function AuditLines() As List(Of String)
+        Dim s = Summary()
+        Return PrintingTests.PrintedText(Sub()
+                                             s.FmwkSummary.CurrentCell = s.FmwkSummary.Rows(0).Cells(0)
+                                             s.SeeDetail.PerformClick()
+                                             Application.DoEvents()
+                                             FormworkAnalOutputForm.toolAudit.PerformClick()
+                                         End Sub).Split(ChrW(10)).Select(Function(l) l.Trim()).ToList()
+    End Function
+
     <Fact>
     Public Sub FormworkInputRunsAnalysisSummaryDetailAndDesign()
         NewProject()
@@ -208,13 +219,7 @@ Public Class FormworkTests
         FormworkInputForm.cmbPansFixed.SelectedIndex = 0
         FormworkInputForm.cmbHPPlusExtra.SelectedIndex = 0
         Calc()
-        Dim s = Summary()
-        Dim lines = PrintingTests.PrintedText(Sub()
-                                                  s.FmwkSummary.CurrentCell = s.FmwkSummary.Rows(0).Cells(0)
-                                                  s.SeeDetail.PerformClick()
-                                                  Application.DoEvents()
-                                                  FormworkAnalOutputForm.toolAudit.PerformClick()
-                                              End Sub).Split(ChrW(10)).Select(Function(l) l.Trim()).ToList()
+        Dim lines = AuditLines()
         Dim cells = Function(label As String, from As Integer) Text.RegularExpressions.Regex.Matches(lines.Skip(from).First(Function(l) l.StartsWith(label)).Substring(label.Length), "NOT OK|OK|[\d.]+").Cast(Of Text.RegularExpressions.Match).Select(Function(m) m.Value).ToList()
         MessagesOf(Sub() FormworkAnalOutputForm.FmwkDesign.PerformClick())
         Dim d = FormworkDesignForm
@@ -239,13 +244,7 @@ Public Class FormworkTests
                        RibAttach = 1 : REndAcc = 6.85 : RIntAcc = 19.55 ' as the span screen sets them
                    End Sub)
         Calc()
-        Dim s = Summary()
-        Dim row = PrintingTests.PrintedText(Sub()
-                                                s.FmwkSummary.CurrentCell = s.FmwkSummary.Rows(0).Cells(0)
-                                                s.SeeDetail.PerformClick()
-                                                Application.DoEvents()
-                                                FormworkAnalOutputForm.toolAudit.PerformClick()
-                                            End Sub).Split(ChrW(10)).Select(Function(l) l.Trim()).First(Function(l) l.StartsWith("Reaction capacity (Rcap) (kN/m)"))
+        Dim row = AuditLines().First(Function(l) l.StartsWith("Reaction capacity (Rcap) (kN/m)"))
         MessagesOf(Sub() FormworkAnalOutputForm.FmwkDesign.PerformClick())
         Dim caps = Text.RegularExpressions.Regex.Matches(row.Substring(31), "[\d.]+").Cast(Of Text.RegularExpressions.Match).Select(Function(m) CDbl(m.Value)).ToList()
         Assert.Equal(3, caps.Count)
